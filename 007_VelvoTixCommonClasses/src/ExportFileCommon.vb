@@ -1,0 +1,3 @@
+Public Class ExportFileCommon
+
+End Class
