@@ -60,6 +60,20 @@ Public Enum AccountingDataTypes
     <ListDescription("Sales Order"), FileAbbreviation("so"), IsVisible(True)> SalesOrder
     <ListDescription("Timesheet"), FileAbbreviation("ts"), IsVisible(True)> Timesheet
     <ListDescription("Vendor"), FileAbbreviation("ve"), IsVisible(True)> Vendor
+    <ListDescription("Bank Account"), FileAbbreviation("bk"), IsVisible(False)> BankAccount
+    <ListDescription("Credit Card"), FileAbbreviation("ccd"), IsVisible(False)> CreditCard
+    <ListDescription("Payee"), FileAbbreviation("py"), IsVisible(False)> Payee
+    <ListDescription("Customer"), FileAbbreviation("cus"), IsVisible(False)> Customers
+    <ListDescription("Vendor"), FileAbbreviation("ven"), IsVisible(False)> Vendors
+    <ListDescription("Employee"), FileAbbreviation("emp"), IsVisible(False)> Employees
+    <ListDescription("Other Name"), FileAbbreviation("onm"), IsVisible(False)> OtherNames
+    <ListDescription("Item"), FileAbbreviation("it"), IsVisible(False)> Item
+    <ListDescription("Item"), FileAbbreviation("its"), IsVisible(False)> Items
+    <ListDescription("Invoice Line"), FileAbbreviation("il"), IsVisible(False)> InvoiceLine
+    <ListDescription("Purchase Order Line"), FileAbbreviation("pol"), IsVisible(False)> PurchaseOrderLine
+    <ListDescription("Bill / Vendor Credit"), FileAbbreviation("bcc"), IsVisible(False)> BillsChecksCardChgs
+    <ListDescription("Expense Line"), FileAbbreviation("bel"), IsVisible(False)> BillItemLinesCardChgs
+    <ListDescription("Item Line"), FileAbbreviation("bil"), IsVisible(False)> BillItemLinesCardChgsNoLinks
 End Enum
 
 Public Enum AccountingSoftwareTypes

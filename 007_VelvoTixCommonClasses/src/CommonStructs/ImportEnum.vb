@@ -18,6 +18,9 @@ Public Enum ImportType
     XLS = 4
     Invoice = 5
     SalesReceipt = 6
+    BankAcct = BankAccount
+    CashCheck = 7
+    Generic = 8
 End Enum
 
 End Namespace
