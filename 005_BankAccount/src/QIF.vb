@@ -322,9 +322,9 @@ Module QIF
                     Else
                         bankTran.Status = "Unmatched"
                     End If
-                    ' The row is added unless the amount is null, or the amount is 0 together with
-                    ' a null date.
-                    If Not bankTran.IsAmountNull And Not (bankTran.Amount = 0 And bankTran.IsTranDateNull) Then
+                    ' The row is added unless the amount is null, or it still holds the defaults
+                    ' (amount 0, date 1/1/1900) left after a closing "^".
+                    If Not bankTran.IsAmountNull And Not (bankTran.Amount = 0 And bankTran.TranDate = #1/1/1900#) Then
                         bankTranTable.AddBankTransactionsRow(bankTran)
                     End If
 
@@ -669,7 +669,7 @@ Module QIF
                     Else
                         bankTran.Status = "Unmatched"
                     End If
-                    If Not bankTran.IsAmountNull And Not bankTran.IsTranDateNull Then
+                    If Not bankTran.IsAmountNull And Not bankTran.IsTranDateNull And Not (bankTran.Amount = 0 And bankTran.TranDate = #1/1/1900#) Then
                         bankTranTable.AddBankTransactionsRow(bankTran)
                     End If
 
