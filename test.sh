@@ -3,7 +3,7 @@
 # Writes the totals to .ci/totals ("passed failed") and exits non-zero on any failure.
 cd "$(dirname "$0")"
 missing=""
-for p in mono-complete xvfb xauth; do dpkg -s $p >/dev/null 2>&1 || missing="$missing $p"; done
+for p in mono-complete xvfb xauth make gcc libssl-dev; do dpkg -s $p >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
   apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing || exit 1
 fi
@@ -11,7 +11,7 @@ dotnet build eZImport.sln -c Debug -nologo -v q || { echo "0 1" > .ci/totals; ex
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 passed=0; failed=0
 for dll in */tests/*/bin/Debug/net48/*.Tests.dll; do
-  out=$(cd "$(dirname "$dll")" && MONO_IOMAP=all xvfb-run -a mono "$runner" "$(basename "$dll")" 2>&1)
+  out=$(cd "$(dirname "$dll")" && MONO_IOMAP=all xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi

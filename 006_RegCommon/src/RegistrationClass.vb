@@ -276,7 +276,7 @@ Public Class SoftwareKey
             Dim pbData As IntPtr
         End Structure
         Private Declare Auto Function CryptProtectData Lib "crypt32.dll" (ByRef pPlainText As DATA_BLOB, ByVal szDescription As String, ByRef pEntropy As DATA_BLOB, ByVal pReserved As IntPtr, ByRef pPrompt As CRYPTPROTECT_PROMPTSTRUCT, ByVal dwFlags As Int32, ByRef pCipherText As DATA_BLOB) As Boolean
-        Private Declare Auto Function CryptUnprotectData Lib "crypt32.dll" (ByRef pCipherText As DATA_BLOB, ByRef pszDescription As String, ByRef pEntropy As DATA_BLOB, ByVal pReserved As IntPtr, ByRef pPrompt As CRYPTPROTECT_PROMPTSTRUCT, ByVal dwFlags As Int32, ByRef pPlainText As DATA_BLOB) As Boolean
+        Private Declare Auto Function CryptUnprotectData Lib "crypt32.dll" (ByRef pCipherText As DATA_BLOB, <MarshalAs(UnmanagedType.LPTStr)> ByRef pszDescription As String, ByRef pEntropy As DATA_BLOB, ByVal pReserved As IntPtr, ByRef pPrompt As CRYPTPROTECT_PROMPTSTRUCT, ByVal dwFlags As Int32, ByRef pPlainText As DATA_BLOB) As Boolean
         Const CRYPTPROTECT_UI_FORBIDDEN As Int32 = 1
         Const CRYPTPROTECT_LOCAL_MACHINE As Int32 = 4
         Public Enum KeyType
