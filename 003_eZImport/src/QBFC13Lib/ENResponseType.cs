@@ -1,11 +1,8 @@
 namespace QBFC13Lib
 {
     /// <summary>
-    /// The TypeIdentifier scope and name make this enum type-equivalent with the same enum embedded
-    /// in any other assembly. Both strings must stay identical to the type library's, or values
-    /// passed between assemblies become distinct, non-interchangeable types.
+    /// The kind of a response, as its Type reports it.
     /// </summary>
-    [System.Runtime.InteropServices.TypeIdentifier("0cb030a6-7b72-42ce-b92a-849b4a4a2cfb", "QBFC13Lib.ENResponseType")]
     public enum ENResponseType
     {
         /// <summary>
@@ -526,5 +523,11 @@ namespace QBFC13Lib
         /// past the highest kind in any contiguous sense.
         /// </summary>
         rtThisIsNotTheLast_MoreToComeInTheFuture = 1498,
+        /// <summary>
+        /// Other names for the answers of three list queries, as QBClass tests them.
+        /// </summary>
+        rtCreditCardChargeRetList = rtCreditCardChargeQueryRs,
+        rtCreditCardCreditRetList = rtCreditCardCreditQueryRs,
+        rtPayrollItemWageRetList = rtPayrollItemWageQueryRs,
     }
 }

@@ -9,8 +9,7 @@ namespace QBFC13Lib
     /// </summary>
     [Guid("DF330728-953C-4813-BAEC-F65DDBBFEB5B")]
     [ComImport]
-    [TypeIdentifier]
-    public interface IAccountFilter : IQBBase
+    public partial interface IAccountFilter : IQBBase
     {
         /// <summary>
         /// DispId 4 is the dispatch slot used for late-bound calls, so it must match the library.

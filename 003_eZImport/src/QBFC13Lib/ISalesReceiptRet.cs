@@ -10,8 +10,7 @@ namespace QBFC13Lib
     /// </summary>
     [ComImport]
     [Guid("DF330644-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
-    public interface ISalesReceiptRet : IQBBase
+    public partial interface ISalesReceiptRet : IQBBase
     {
         [DispId(4)]
         IQBIDType TxnID

@@ -10,7 +10,6 @@ namespace QBFC13Lib
     /// </summary>
     [ComImport]
     [Guid("DF330811-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     public interface ITimeTrackingRet : IQBBase
     {
         /// <summary>

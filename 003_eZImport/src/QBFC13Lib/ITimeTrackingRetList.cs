@@ -9,7 +9,6 @@ namespace QBFC13Lib
     /// </summary>
     [ComImport]
     [Guid("DF331073-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     public interface ITimeTrackingRetList : IQBBase
     {
         /// <summary>

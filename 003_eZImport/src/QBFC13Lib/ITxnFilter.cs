@@ -6,8 +6,7 @@ namespace QBFC13Lib
 {
     [ComImport]
     [Guid("DF330228-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
-    public interface ITxnFilter : IQBBase
+    public partial interface ITxnFilter : IQBBase
     {
         /// <summary>
         /// DispId 5 is the binding key; the property name can change without effect, the number

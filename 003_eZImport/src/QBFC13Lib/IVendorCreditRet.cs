@@ -10,8 +10,7 @@ namespace QBFC13Lib
     /// </summary>
     [ComImport]
     [Guid("DF330511-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
-    public interface IVendorCreditRet : IQBBase
+    public partial interface IVendorCreditRet : IQBBase
     {
         [DispId(4)]
         IQBIDType TxnID

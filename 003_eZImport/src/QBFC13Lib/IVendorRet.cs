@@ -6,8 +6,7 @@ namespace QBFC13Lib {
     /// </summary>
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.GuidAttribute("DF330683-953C-4813-BAEC-F65DDBBFEB5B")]
-    [System.Runtime.InteropServices.TypeIdentifierAttribute()]
-    public interface IVendorRet : IQBBase {
+    public partial interface IVendorRet : IQBBase {
         
         /// <summary>
         /// The DispId values must match the dispatch IDs of the QuickBooks type library, since COM

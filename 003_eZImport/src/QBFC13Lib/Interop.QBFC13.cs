@@ -10,7 +10,7 @@ namespace QBFC13Lib
     /// ORDepositLineAdd
     /// </summary>
     [ComImport(), ComVisible(false), Guid("DF330289-953C-4813-BAEC-F65DDBBFEB5B")]
-    public interface IORDepositLineAdd : QBFC13Lib.IQBBase
+    public partial interface IORDepositLineAdd : QBFC13Lib.IQBBase
     {
         
         /// <summary>
@@ -165,7 +165,7 @@ namespace QBFC13Lib
     /// ORInvoiceQuery
     /// </summary>
     [ComImport(), ComVisible(false), Guid("DF330223-953C-4813-BAEC-F65DDBBFEB5B")]
-    public interface IORInvoiceQuery : QBFC13Lib.IQBBase
+    public partial interface IORInvoiceQuery : QBFC13Lib.IQBBase
     {
         
         /// <summary>
@@ -286,7 +286,7 @@ namespace QBFC13Lib
     /// ORListQuery
     /// </summary>
     [ComImport(), ComVisible(false), Guid("DF330125-953C-4813-BAEC-F65DDBBFEB5B")]
-    public interface IORListQuery : QBFC13Lib.IQBBase
+    public partial interface IORListQuery : QBFC13Lib.IQBBase
     {
         
         /// <summary>
@@ -748,7 +748,7 @@ namespace QBFC13Lib
     /// ORTxnNoAccountQuery
     /// </summary>
     [ComImport(), ComVisible(false), Guid("DF330234-953C-4813-BAEC-F65DDBBFEB5B")]
-    public interface IORTxnNoAccountQuery : QBFC13Lib.IQBBase
+    public partial interface IORTxnNoAccountQuery : QBFC13Lib.IQBBase
     {
         
         /// <summary>
@@ -767,7 +767,7 @@ namespace QBFC13Lib
     /// ORTxnQuery
     /// </summary>
     [ComImport(), ComVisible(false), Guid("DF330229-953C-4813-BAEC-F65DDBBFEB5B")]
-    public interface IORTxnQuery : QBFC13Lib.IQBBase
+    public partial interface IORTxnQuery : QBFC13Lib.IQBBase
     {
         
         /// <summary>

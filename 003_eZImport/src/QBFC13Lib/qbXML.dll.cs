@@ -6,13 +6,12 @@ namespace QBFC13Lib
 
 
     /// <summary>
-    /// Embedded COM interop type: the GUID must match the library's interface, and only members
+    /// COM interop type: the GUID must match the library's interface, and only members
     /// declared here can be called, so add any other member with its exact DispId.
     /// </summary>
     [Guid("DF331095-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     [ComImport()]
-    public interface IBillRetList : IQBBase
+    public partial interface IBillRetList : IQBBase
     {
         /// <summary>
         /// Index is passed to the COM list unchecked; its range and base come from the library, not
@@ -25,9 +24,8 @@ namespace QBFC13Lib
     }
 
     [Guid("DF330280-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     [ComImport()]
-    public interface ICheckQuery : IQBBase
+    public partial interface ICheckQuery : IQBBase
     {
         /// <summary>
         /// ORTxnQuery selects between querying by transaction ID and by filter; the same DispId 7
@@ -46,9 +44,8 @@ namespace QBFC13Lib
     }
 
     [Guid("DF330686-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     [ComImport()]
-    public interface ICheckRet : IQBBase
+    public partial interface ICheckRet : IQBBase
     {
         /// <summary>
         /// TxnID plus EditSequence are what a later modify request needs to target this check.
@@ -79,9 +76,8 @@ namespace QBFC13Lib
     }
 
     [Guid("DF330281-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     [ComImport()]
-    public interface ICreditCardChargeQuery : IQBBase
+    public partial interface ICreditCardChargeQuery : IQBBase
     {
         [DispId(7)]
         IORTxnQuery ORTxnQuery
@@ -95,13 +91,12 @@ namespace QBFC13Lib
     }
 
     /// <summary>
-    /// Members of a TypeIdentifier interface are matched by DispId, so attribute order within an
+    /// Members of a COM interface are matched by DispId, so attribute order within an
     /// accessor does not matter.
     /// </summary>
     [Guid("DF330976-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier()]
     [ComImport()]
-    public interface ICreditCardChargeRet : IQBBase
+    public partial interface ICreditCardChargeRet : IQBBase
     {
         [DispId(4)]
         IQBIDType TxnID
@@ -129,9 +124,8 @@ namespace QBFC13Lib
     }
 
     [Guid("DF330282-953C-4813-BAEC-F65DDBBFEB5B")]
-    [TypeIdentifier]
     [ComImport()]
-    public interface ICreditCardCreditQuery : IQBBase
+    public partial interface ICreditCardCreditQuery : IQBBase
     {
         [DispId(7)]
         IORTxnQuery ORTxnQuery
@@ -145,8 +139,7 @@ namespace QBFC13Lib
 
     [Guid("DF330697-953C-4813-BAEC-F65DDBBFEB5B")]
     [ComImport()]
-    [TypeIdentifier]
-    public interface ICreditCardCreditRet : IQBBase
+    public partial interface ICreditCardCreditRet : IQBBase
     {
         [DispId(4)]
         IQBIDType TxnID
