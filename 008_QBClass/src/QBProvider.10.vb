@@ -225,7 +225,7 @@ Partial Public Class QBProvider
                 nrow.ToBeEmailed = False
                 nrow.ToBePrinted = False
                 ' CType of an enum to String yields its numeric value as text, not its name.
-                nrow.TranType = CType(TransactionTypes.SalesReceipt, String)
+                nrow.TranType = CType(AccountingDataTypes.SalesReceipt, String)
                 posInvs.AddInvoiceRow(nrow)
             Next
             Return (posInvs)
@@ -299,7 +299,7 @@ Partial Public Class QBProvider
                 nrow.Status = "SUCCESS"
                 nrow.ToBeEmailed = False
                 nrow.ToBePrinted = False
-                nrow.TranType = CType(TransactionTypes.SalesReceipt, String)
+                nrow.TranType = CType(AccountingDataTypes.SalesReceipt, String)
                 posInvs.AddInvoiceRow(nrow)
             Next
             Return (posInvs)

@@ -653,7 +653,7 @@ Partial Public Class QBProvider
 
                 'added blank for payment method as this value is no longer used as it is not a payment method but ttype incorrectly
                 lbanktrans.AddBankTransactionsRow(telldate, ttype, camount, txnid, customer, rnumber, "", False _
-                            , "", "", , txnid, "", "", "", , , , , False, False, False, "", "", "", "", "", "", "", "", "", "", "", 0)
+                            , "", "", Nothing, txnid, "", "", "", Nothing, Nothing, Nothing, Nothing, False, False, False, "", "", "", "", "", "", "", "", "", "", "", 0, "")
 
 
             Next

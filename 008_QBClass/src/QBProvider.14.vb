@@ -447,7 +447,7 @@ Partial Public Class QBProvider
     ''' Sends one deposit request for the row. ParseRspStatus writes the response status back onto
     ''' the row. Without an open session this throws ConnectionFailure and sends nothing.
     ''' </summary>
-    Public Sub ReceivePayment(ByRef iBankTran As BankTransactionsRow)
+    Public Overloads Sub ReceivePayment(ByRef iBankTran As BankTransactionsRow)
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         Try
             If Not QBSessionMgr Is Nothing Then

@@ -1,6 +1,6 @@
 Imports VelvoTix.CommonClasses
 Imports VelvoTix.CommonClasses.CommonTables
-Imports AcctSoftBaseClass.AcctSoftBaseClass
+Imports AcctingBaseClass.AcctSoftBaseClass
 Imports QBFC13Lib
 Imports log4net
 

@@ -247,7 +247,7 @@ Partial Public Class QBProvider
     ''' <param name="filtervalue"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Function GetVendorCredits(ByVal filter() As String, ByVal filtervalue() As String) As VelvoTix.CommonClasses.CommonTables.BillsDataTable
+    Overloads Function GetVendorCredits(ByVal filter() As String, ByVal filtervalue() As String) As VelvoTix.CommonClasses.CommonTables.BillsDataTable
         log.Debug("Enter:" & Reflection.MethodBase.GetCurrentMethod().Name)
         Try
             If QBSessionMgr Is Nothing Then Throw New Exception("Connection to QB required for QB Bill Retrieval")

@@ -5,7 +5,7 @@ using System.Reflection;
 using AcctingBaseClass;
 using TelleRex;
 
-using static AcctingBaseClass.AcctSoftCommon;
+using AcctingBaseClass.AcctSoftCommon;
 
 namespace eZImport
 {

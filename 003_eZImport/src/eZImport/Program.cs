@@ -11,7 +11,7 @@ using RegCommon;
 using System.Linq;
 using System.Data;
 using System.Configuration;
-using Intuit.Ipp.Data;
+using QuickBooksOnline;
 using Intuit.Ipp.Core;
 using Intuit.Ipp.QueryFilter;
 using Intuit.Ipp.DataService;
@@ -145,9 +145,9 @@ namespace eZImport
 
             // For these two FSPID values, the software key and registration data are kept in the
             // user data store rather than the default store.
-            if (eZImport.Configuration.ProductConfig.ApplicationConfig.FSPID == 14 || eZImport.Configuration.ProductConfig.ApplicationConfig.FSPID == 16)
+            if (Configuration.ProductConfig.ApplicationConfig.FSPID == 14 || Configuration.ProductConfig.ApplicationConfig.FSPID == 16)
             {
-                eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore = true;
+                Configuration.ProductConfig.PartnerConfig.IsUserDataStore = true;
                 Logger.Info("Set User Data Store to true");
             }
             #endregion
@@ -185,7 +185,7 @@ namespace eZImport
             Application.DoEvents();
 
             #region Software Key Validation and Registration
-            _SoftwareKey = new SoftwareKey(Application.ProductName, logFolder, eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore);
+            _SoftwareKey = new SoftwareKey(Application.ProductName, logFolder, Configuration.ProductConfig.PartnerConfig.IsUserDataStore);
 
             activationForm = new webSoftwareKey();
 
@@ -213,21 +213,21 @@ namespace eZImport
                 {
                     GRegConfig = RegConfiguration.ReadRegistrationConfigFromFile(Application.ProductName, logFolder);
                     Logger.Info("Has Registered. Showing Activation Page");
-                    activationForm.SetData(eZImport.Configuration.ProductConfig.ApplicationConfig.ServiceName
+                    activationForm.SetData(Configuration.ProductConfig.ApplicationConfig.ServiceName
                                                                         ,logFolder
                                                                         , GRegConfig.BusinessID 
-                                                                        ,eZImport.Configuration.ProductConfig.PartnerConfig.Partner_CS_URL 
-                                                                        ,eZImport.Configuration.ProductConfig.ApplicationConfig.FSPID);
+                                                                        ,Configuration.ProductConfig.PartnerConfig.Partner_CS_URL 
+                                                                        ,Configuration.ProductConfig.ApplicationConfig.FSPID);
                     activationForm.TopLevel = true;
                     // IsUserStore is set only after the dialog has closed, so the form uses
                     // whatever value it already held. The activation path after registration sets
                     // it both before and after.
                     activationForm.ShowDialog();
-                    activationForm.IsUserStore = eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore;
+                    activationForm.IsUserStore = Configuration.ProductConfig.PartnerConfig.IsUserDataStore;
                     // After a successful activation the key is re-created so that it reads what
                     // the activation form stored.
                     if (!activationForm.IsDemo)
-                        _SoftwareKey = new SoftwareKey(Application.ProductName, logFolder, eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore);
+                        _SoftwareKey = new SoftwareKey(Application.ProductName, logFolder, Configuration.ProductConfig.PartnerConfig.IsUserDataStore);
 
                     IsDemo = activationForm.IsDemo;
                 }
@@ -243,10 +243,10 @@ namespace eZImport
                     {
                         frmSplash.Hide();
                         Application.DoEvents();
-                        regForm.SetData(eZImport.Configuration.ProductConfig.ApplicationConfig.ServiceName
+                        regForm.SetData(Configuration.ProductConfig.ApplicationConfig.ServiceName
                                                                         , logFolder 
-                                                                        , eZImport.Configuration.ProductConfig.PartnerConfig.Partner_CS_URL 
-                                                                        , eZImport.Configuration.ProductConfig.ApplicationConfig.FSPID);
+                                                                        , Configuration.ProductConfig.PartnerConfig.Partner_CS_URL 
+                                                                        , Configuration.ProductConfig.ApplicationConfig.FSPID);
                         regForm.TopLevel = true;
                         Logger.Info("Hasn't Registered. Showing Registration Page");
                         regForm.ShowDialog();
@@ -266,18 +266,18 @@ namespace eZImport
                             GRegConfig = RegConfiguration.ReadRegistrationConfigFromFile(Application.ProductName, logFolder);
 
                             Logger.Info("Just Registered. Showing Activation Page");
-                            activationForm.SetData(eZImport.Configuration.ProductConfig.ApplicationConfig.ServiceName
+                            activationForm.SetData(Configuration.ProductConfig.ApplicationConfig.ServiceName
                                                                         , logFolder
                                                                         , GRegConfig.BusinessID 
-                                                                        , eZImport.Configuration.ProductConfig.PartnerConfig.Partner_CS_URL 
-                                                                        , eZImport.Configuration.ProductConfig.ApplicationConfig.FSPID);
+                                                                        , Configuration.ProductConfig.PartnerConfig.Partner_CS_URL 
+                                                                        , Configuration.ProductConfig.ApplicationConfig.FSPID);
 
-                            activationForm.IsUserStore = eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore;
+                            activationForm.IsUserStore = Configuration.ProductConfig.PartnerConfig.IsUserDataStore;
                             activationForm.TopLevel = true;
                             activationForm.ShowDialog();
-                            activationForm.IsUserStore = eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore;
+                            activationForm.IsUserStore = Configuration.ProductConfig.PartnerConfig.IsUserDataStore;
                             if (!activationForm.IsDemo)
-                                _SoftwareKey = new SoftwareKey(Application.ProductName, logFolder, eZImport.Configuration.ProductConfig.PartnerConfig.IsUserDataStore);
+                                _SoftwareKey = new SoftwareKey(Application.ProductName, logFolder, Configuration.ProductConfig.PartnerConfig.IsUserDataStore);
 
                             IsDemo = activationForm.IsDemo;
                         }
@@ -309,8 +309,8 @@ namespace eZImport
                         RegCommon.wsEVRETIX.SubscriptionStatus ss = _SoftwareKey.VerifySubscription(GRegConfig.FSPID, Application.ProductName, GRegConfig.BusinessID);
                         Application.DoEvents();
 
-                        // Expired, GraceEnd, NA and Invalid each stop the product after showing a
-                        // message. Unknown and Warning are only logged and let it run. Any status
+                        // Expired, GraceExpired, InstallInactive and Invalid each stop the product after showing a
+                        // message. Unknown and ActiveWarn are only logged and let it run. Any status
                         // not listed falls to default and also lets it run.
                         switch (ss)
                         {
@@ -321,7 +321,7 @@ namespace eZImport
                                                                             , "Subscription Validation");
                                 exitApplication = true;
                                 break;
-                            case RegCommon.wsEVRETIX.SubscriptionStatus.GraceEnd:
+                            case RegCommon.wsEVRETIX.SubscriptionStatus.GraceExpired:
                                 Logger.Info("Subsription Grace period ended.");
                                 Microsoft.VisualBasic.Interaction.MsgBox("Your subscription has expired. Please visit Selbemex Systems, support@vendor.example, , " +
                                                                              " to renew your subsription."
@@ -329,7 +329,7 @@ namespace eZImport
                                                                             , "Subscription Verification");
                                 exitApplication = true;
                                 break;
-                            case RegCommon.wsEVRETIX.SubscriptionStatus.NA:
+                            case RegCommon.wsEVRETIX.SubscriptionStatus.InstallInactive:
                                 Logger.Info("Subsription is invalid");
                                 Microsoft.VisualBasic.Interaction.MsgBox("Subscription Validation Error.  Please contact support for assistance."
                                                                             , Microsoft.VisualBasic.MsgBoxStyle.Information
@@ -347,7 +347,7 @@ namespace eZImport
                                                                             , "Subscription Validation");
                                 exitApplication = true;
                                 break;
-                            case RegCommon.wsEVRETIX.SubscriptionStatus.Warning:
+                            case RegCommon.wsEVRETIX.SubscriptionStatus.ActiveWarn:
                                 Logger.Info("Subsription is expiring");
                                 break;
                             default:
@@ -368,11 +368,11 @@ namespace eZImport
                             // ".../eZImport/GettingStarted.aspx?FSPID=0014&ProductName=eZ
                             // Import&BusinessID=000042". ProductName is appended without encoding,
                             // so its space is left as it is.
-                            string gettingStartedURL = eZImport.Configuration.ProductConfig.PartnerConfig.Partner_CS_URL +
-                                                            eZImport.Configuration.ProductConfig.ApplicationConfig.ServiceName.Replace(" ","") 
+                            string gettingStartedURL = Configuration.ProductConfig.PartnerConfig.Partner_CS_URL +
+                                                            Configuration.ProductConfig.ApplicationConfig.ServiceName.Replace(" ","") 
                                                                             + "/GettingStarted.aspx?FSPID="
-                                                        + eZImport.Configuration.ProductConfig.ApplicationConfig.FSPID.ToString("0000")
-                                                        + "&ProductName=" + eZImport.Configuration.ProductConfig.ApplicationConfig.ServiceName
+                                                        + Configuration.ProductConfig.ApplicationConfig.FSPID.ToString("0000")
+                                                        + "&ProductName=" + Configuration.ProductConfig.ApplicationConfig.ServiceName
                                                         + "&BusinessID=" + GRegConfig.BusinessID.ToString("000000");
 
                             WebWindowFm = new fmWebWindow(gettingStartedURL);
@@ -623,7 +623,7 @@ namespace eZImport
                 // first call.
                 if (QbProvider == null)
                 {
-                    QbProvider = new QbProvider(Program.ProductName, "QuickBooks Pro", "2017", "US");
+                    QbProvider = new QBClass.QBProvider(Program.ProductName, "QuickBooks Pro", "2017", "US");
                     QbProvider.BeginSession();
                 }
             }
@@ -917,15 +917,13 @@ namespace eZImport
                         {
 
                             // Every branch copies the same four columns, so each account code
-                            // returns all accounts without filtering by type. The account table's
-                            // display column is named "Display", while the item table uses
-                            // "DisplayName".
+                            // returns all accounts without filtering by type.
                             switch (qbDataItem)
                             {
                                 case "AccountIncome":
                                     comboRow = _ComboDisplayDataTable.NewComboDisplayRow();
                                     comboRow.FullName = acct["FullName"].ToString();
-                                    comboRow.DisplayName = acct["Display"].ToString();
+                                    comboRow.DisplayName = acct["DisplayName"].ToString();
                                     comboRow.ListID = acct["ListID"].ToString();
                                     comboRow.EditSequence = acct["EditSequence"].ToString();
                                     _ComboDisplayDataTable.AddComboDisplayRow(comboRow);
@@ -933,7 +931,7 @@ namespace eZImport
                                 case "AccountExpense":
                                     comboRow = _ComboDisplayDataTable.NewComboDisplayRow();
                                     comboRow.FullName = acct["FullName"].ToString();
-                                    comboRow.DisplayName = acct["Display"].ToString();
+                                    comboRow.DisplayName = acct["DisplayName"].ToString();
                                     comboRow.ListID = acct["ListID"].ToString();
                                     comboRow.EditSequence = acct["EditSequence"].ToString();
                                     _ComboDisplayDataTable.AddComboDisplayRow(comboRow);
@@ -941,7 +939,7 @@ namespace eZImport
                                 case "AccountCOGS":
                                     comboRow = _ComboDisplayDataTable.NewComboDisplayRow();
                                     comboRow.FullName = acct["FullName"].ToString();
-                                    comboRow.DisplayName = acct["Display"].ToString();
+                                    comboRow.DisplayName = acct["DisplayName"].ToString();
                                     comboRow.ListID = acct["ListID"].ToString();
                                     comboRow.EditSequence = acct["EditSequence"].ToString();
                                     _ComboDisplayDataTable.AddComboDisplayRow(comboRow);
@@ -950,7 +948,7 @@ namespace eZImport
                                 case "AccountAsset":
                                     comboRow = _ComboDisplayDataTable.NewComboDisplayRow();
                                     comboRow.FullName = acct["FullName"].ToString();
-                                    comboRow.DisplayName = acct["Display"].ToString();
+                                    comboRow.DisplayName = acct["DisplayName"].ToString();
                                     comboRow.ListID = acct["ListID"].ToString();
                                     comboRow.EditSequence = acct["EditSequence"].ToString();
                                     _ComboDisplayDataTable.AddComboDisplayRow(comboRow);
@@ -958,7 +956,7 @@ namespace eZImport
                                 default:
                                     comboRow = _ComboDisplayDataTable.NewComboDisplayRow();
                                     comboRow.FullName = acct["FullName"].ToString();
-                                    comboRow.DisplayName = acct["Display"].ToString();
+                                    comboRow.DisplayName = acct["DisplayName"].ToString();
                                     comboRow.ListID = acct["ListID"].ToString();
                                     comboRow.EditSequence = acct["EditSequence"].ToString();
                                     _ComboDisplayDataTable.AddComboDisplayRow(comboRow);

@@ -8,8 +8,9 @@ using System.Net;
 using System.Reflection;
 using System.Windows.Forms;
 using AcctingBaseClass;
+using AcctingBaseClass.AcctSoftCommon;
 using Intuit.Ipp.Core;
-using Intuit.Ipp.Data;
+using QuickBooksOnline;
 using Intuit.Ipp.DataService;
 using Intuit.Ipp.QueryFilter;
 using Intuit.Ipp.Security;
@@ -18,21 +19,21 @@ using Newtonsoft.Json;
 using OAuth2Base;
 using VelvoTix.CommonClasses;
 using VelvoTix.CommonClasses.CommonFucntions;
-using VelvoTix.CommonClasses.CommonTables;
-using Account = Intuit.Ipp.Data.Account;
-using AccountTypeEnum = Intuit.Ipp.Data.AccountTypeEnum;
+using static VelvoTix.CommonClasses.CommonTables;
+using Account = QuickBooksOnline.Account;
+using AccountTypeEnum = QuickBooksOnline.AccountTypeEnum;
 using ComboDisplayDataTable = VelvoTix.CommonClasses.CommonTables.ComboDisplayDataTable;
-using Department = Intuit.Ipp.Data.Department;
-using Employee = Intuit.Ipp.Data.Employee;
-using Invoice = Intuit.Ipp.Data.Invoice;
-using Item = Intuit.Ipp.Data.Item;
-using Line = Intuit.Ipp.Data.Line;
+using Department = QuickBooksOnline.Department;
+using Employee = QuickBooksOnline.Employee;
+using Invoice = QuickBooksOnline.Invoice;
+using Item = QuickBooksOnline.Item;
+using Line = QuickBooksOnline.Line;
 using OAuth2RequestValidator = Intuit.Ipp.Security.OAuth2RequestValidator;
-using Payment = Intuit.Ipp.Data.Payment;
-using PaymentMethod = Intuit.Ipp.Data.PaymentMethod;
+using Payment = QuickBooksOnline.Payment;
+using PaymentMethod = QuickBooksOnline.PaymentMethod;
 using ServiceContext = Intuit.Ipp.Core.ServiceContext;
-using Vendor = Intuit.Ipp.Data.Vendor;
-using VendorCredit = Intuit.Ipp.Data.VendorCredit;
+using Vendor = QuickBooksOnline.Vendor;
+using VendorCredit = QuickBooksOnline.VendorCredit;
 
 namespace eZImport
 {
@@ -395,46 +396,46 @@ namespace eZImport
 
         /// <summary>
         /// Maps the SDK account type to the base-class enum. Any value without a case falls back to
-        /// OTHER_CURRENT_LIABILITY.
+        /// OtherCurrentLiability.
         /// </summary>
         private AccountTypes GetAccountType(AccountTypeEnum acctType)
         {
             switch (acctType)
             {
                 case AccountTypeEnum.Bank:
-                    return AccountTypes.BANK;
+                    return AccountTypes.Bank;
                 case AccountTypeEnum.AccountsPayable:
-                    return AccountTypes.ACCOUNTS_PAYABLE;
+                    return AccountTypes.AccountsPayable;
                 case AccountTypeEnum.AccountsReceivable:
-                    return AccountTypes.ACCOUNTS_RECEIVABLE;
+                    return AccountTypes.AccountsReceivable;
                 case AccountTypeEnum.CostofGoodsSold:
-                    return AccountTypes.COST_OF_GOODS_SOLD;
+                    return AccountTypes.CostofGoodsSold;
                 case AccountTypeEnum.CreditCard:
-                    return AccountTypes.CREDIT_CARD;
+                    return AccountTypes.CreditCard;
                 case AccountTypeEnum.Equity:
-                    return AccountTypes.EQUITY;
+                    return AccountTypes.Equity;
                 case AccountTypeEnum.Expense:
-                    return AccountTypes.EXPENSE;
+                    return AccountTypes.Expense;
                 case AccountTypeEnum.FixedAsset:
-                    return AccountTypes.FIXED_ASSET;
+                    return AccountTypes.FixedAsset;
                 case AccountTypeEnum.Income:
-                    return AccountTypes.INCOME;
+                    return AccountTypes.Income;
                 case AccountTypeEnum.OtherAsset:
-                    return AccountTypes.OTHER_ASSET;
+                    return AccountTypes.OtherAsset;
                 case AccountTypeEnum.OtherCurrentAsset:
-                    return AccountTypes.OTHER_CURRENT_ASSET;
+                    return AccountTypes.OtherCurrentAsset;
                 case AccountTypeEnum.OtherCurrentLiability:
-                    return AccountTypes.OTHER_CURRENT_LIABILITY;
+                    return AccountTypes.OtherCurrentLiability;
                 case AccountTypeEnum.OtherExpense:
-                    return AccountTypes.OTHER_EXPENSE;
+                    return AccountTypes.OtherExpense;
                 case AccountTypeEnum.OtherIncome:
-                    return AccountTypes.OTHER_INCOME;
+                    return AccountTypes.OtherIncome;
                 case AccountTypeEnum.LongTermLiability:
-                    return AccountTypes.LONG_TERM_LIABILITY;
+                    return AccountTypes.LongTermLiability;
                 case AccountTypeEnum.NonPosting:
-                    return AccountTypes.NON_POSTING;
+                    return AccountTypes.NonPosting;
                 default:
-                    return AccountTypes.OTHER_CURRENT_LIABILITY;
+                    return AccountTypes.OtherCurrentLiability;
             }
 
         }
@@ -446,37 +447,37 @@ namespace eZImport
         {
             switch (accountType)
             {
-                case AccountTypes.BANK:
+                case AccountTypes.Bank:
                     return AccountTypeEnum.Bank;
-                case AccountTypes.ACCOUNTS_PAYABLE:
+                case AccountTypes.AccountsPayable:
                     return AccountTypeEnum.AccountsPayable;
-                case AccountTypes.ACCOUNTS_RECEIVABLE:
+                case AccountTypes.AccountsReceivable:
                     return AccountTypeEnum.AccountsReceivable;
-                case AccountTypes.COST_OF_GOODS_SOLD:
+                case AccountTypes.CostofGoodsSold:
                     return AccountTypeEnum.CostofGoodsSold;
-                case AccountTypes.CREDIT_CARD:
+                case AccountTypes.CreditCard:
                     return AccountTypeEnum.CreditCard;
-                case AccountTypes.EQUITY:
+                case AccountTypes.Equity:
                     return AccountTypeEnum.Equity;
-                case AccountTypes.EXPENSE:
+                case AccountTypes.Expense:
                     return AccountTypeEnum.Expense;
-                case AccountTypes.FIXED_ASSET:
+                case AccountTypes.FixedAsset:
                     return AccountTypeEnum.FixedAsset;
-                case AccountTypes.INCOME:
+                case AccountTypes.Income:
                     return AccountTypeEnum.Income;
-                case AccountTypes.OTHER_ASSET:
+                case AccountTypes.OtherAsset:
                     return AccountTypeEnum.OtherAsset;
-                case AccountTypes.OTHER_CURRENT_ASSET:
+                case AccountTypes.OtherCurrentAsset:
                     return AccountTypeEnum.OtherCurrentAsset;
-                case AccountTypes.OTHER_CURRENT_LIABILITY:
+                case AccountTypes.OtherCurrentLiability:
                     return AccountTypeEnum.OtherCurrentLiability;
-                case AccountTypes.OTHER_EXPENSE:
+                case AccountTypes.OtherExpense:
                     return AccountTypeEnum.OtherExpense;
-                case AccountTypes.OTHER_INCOME:
+                case AccountTypes.OtherIncome:
                     return AccountTypeEnum.OtherIncome;
-                case AccountTypes.LONG_TERM_LIABILITY:
+                case AccountTypes.LongTermLiability:
                     return AccountTypeEnum.LongTermLiability;
-                case AccountTypes.NON_POSTING:
+                case AccountTypes.NonPosting:
                     return AccountTypeEnum.NonPosting;
                 default:
                     return AccountTypeEnum.OtherCurrentLiability;
@@ -633,6 +634,7 @@ namespace eZImport
                             if (_TimeActivity.AnyIntuitObject != null)
                             {
                                 _TimeActivity.NameOf = TimeActivityTypeEnum.Vendor;
+                                _TimeActivity.ItemElementName = ItemChoiceType5.VendorRef;
                                 _TimeActivity.AnyIntuitObject.type = "Vendor";
                             }
                             else
@@ -899,6 +901,34 @@ namespace eZImport
         public override void EndSession()
         {
             
+        }
+        public override void Dispose()
+        {
+        }
+
+        public override bool SetClearStatus(string iTranID, ClearStatus clearStat)
+        {
+            // Clear status is never changed. The method always reports false.
+            return false;
+        }
+
+        /// <summary>
+        /// This provider reports bill payments, payments and undeposited funds as unsupported, so
+        /// callers can skip those features.
+        /// </summary>
+        public override bool SupportsBillPayments()
+        {
+            return false;
+        }
+
+        public override bool SupportsPayments()
+        {
+            return false;
+        }
+
+        public override bool SupportsUndepositedFunds()
+        {
+            return false;
         }
 
         public override void VendorAdd(ref DataRow vendor)
@@ -1539,7 +1569,7 @@ namespace eZImport
                 _ExpenseLine.DetailTypeSpecified = true;
                 // The detail object is attached before it is filled. Later assignments still reach
                 // the line because the line holds the same object.
-                _ExpenseLine.AnyIntuitObject = _AccountBasedLineDetail;
+                _ExpenseLine.Item = _AccountBasedLineDetail;
 
                 if (lineItem.Table.Columns.Contains("AccountRef.FullName") && !string.IsNullOrEmpty(lineItem["AccountRef.FullName"].ToString()))
                 {
@@ -1574,7 +1604,7 @@ namespace eZImport
                     // The cast needs a boolean column. False leaves BillableStatus unspecified.
                     if ((bool)lineItem["BillableStatus"])
                     {
-                        _AccountBasedLineDetail.BillableStatus = Intuit.Ipp.Data.BillableStatusEnum.Billable;
+                        _AccountBasedLineDetail.BillableStatus = QuickBooksOnline.BillableStatusEnum.Billable;
                         _AccountBasedLineDetail.BillableStatusSpecified = true;
                     }
                 }
@@ -1607,7 +1637,7 @@ namespace eZImport
                 _ExpenseLine.DetailType = LineDetailTypeEnum.SalesItemLineDetail;
                 var _AccountBasedLineDetail = new SalesItemLineDetail();
                 _ExpenseLine.DetailTypeSpecified = true;
-                _ExpenseLine.AnyIntuitObject = _AccountBasedLineDetail;
+                _ExpenseLine.Item = _AccountBasedLineDetail;
 
                 if (lineItem.Table.Columns.Contains("ItemRef.FullName") && !string.IsNullOrEmpty(lineItem["ItemRef.FullName"].ToString()))
                 {
@@ -2496,6 +2526,92 @@ namespace eZImport
             _dvAccounts = new DataView(_Accounts);
             return _Accounts;
         }
+
+        /// <summary>
+        /// Reloads every account through GetAllAccounts and keeps the rows of one type.
+        /// </summary>
+        private AccountsDataTable GetAccounts(AccountTypes accountType)
+        {
+            AccountsDataTable _TypedAccounts = new AccountsDataTable();
+            AccountsDataTable _AllAccounts = GetAllAccounts();
+            if (_AllAccounts == null) return _TypedAccounts;
+            foreach (DataRow _Row in _AllAccounts.Select("AcctType = '" + GetAccountType(accountType).ToString() + "'"))
+            {
+                _TypedAccounts.ImportRow(_Row);
+            }
+            return _TypedAccounts;
+        }
+        public override AccountsDataTable GetAPAccts()
+        {
+            return GetAccounts(AccountTypes.AccountsPayable);
+        }
+        public override AccountsDataTable GetARAccts()
+        {
+            return GetAccounts(AccountTypes.AccountsReceivable);
+        }
+        public override AccountsDataTable GetBankAccts()
+        {
+            return GetAccounts(AccountTypes.Bank);
+        }
+        public override AccountsDataTable GetCGSAccts()
+        {
+            return GetAccounts(AccountTypes.CostofGoodsSold);
+        }
+        public override AccountsDataTable GetCreditCardAccts()
+        {
+            return GetAccounts(AccountTypes.CreditCard);
+        }
+        /// <summary>
+        /// The same type as GetBankAccts.
+        /// </summary>
+        public override AccountsDataTable GetCurrentAssetAccts()
+        {
+            return GetAccounts(AccountTypes.Bank);
+        }
+        public override AccountsDataTable GetEquityAccts()
+        {
+            return GetAccounts(AccountTypes.Equity);
+        }
+        public override AccountsDataTable GetExpAccts()
+        {
+            return GetAccounts(AccountTypes.Expense);
+        }
+        public override AccountsDataTable GetFixedAssetAccts()
+        {
+            return GetAccounts(AccountTypes.FixedAsset);
+        }
+        public override AccountsDataTable GetIncAccts()
+        {
+            return GetAccounts(AccountTypes.Income);
+        }
+        public override AccountsDataTable GetLongLiabAccts()
+        {
+            return GetAccounts(AccountTypes.LongTermLiability);
+        }
+        public override AccountsDataTable GetNonPostingAccts()
+        {
+            return GetAccounts(AccountTypes.NonPosting);
+        }
+        public override AccountsDataTable GetOtherAssetsAccts()
+        {
+            return GetAccounts(AccountTypes.OtherAsset);
+        }
+        public override AccountsDataTable GetOtherCurrentAccts()
+        {
+            return GetAccounts(AccountTypes.OtherCurrentAsset);
+        }
+        public override AccountsDataTable GetOtherCurrentLiabAccts()
+        {
+            return GetAccounts(AccountTypes.OtherCurrentLiability);
+        }
+        public override AccountsDataTable GetOtherExpAccts()
+        {
+            return GetAccounts(AccountTypes.OtherExpense);
+        }
+        public override AccountsDataTable GetOtherIncAccts()
+        {
+            return GetAccounts(AccountTypes.OtherIncome);
+        }
         public override ClassesDataTable GetClasses()
         {
             log.Debug("Enter GetClasses");
@@ -2785,7 +2901,7 @@ namespace eZImport
 
 
             _Employees = new EmployeesDataTable();
-            foreach (Intuit.Ipp.Data.Employee item in targetEntities.OrderBy(x => x.FullyQualifiedName))
+            foreach (QuickBooksOnline.Employee item in targetEntities.OrderBy(x => x.FullyQualifiedName))
             {
                 DataRow dr = _Employees.NewRow();
                 dr["Name"] = item.DisplayName;

@@ -12,6 +12,8 @@ using TelleRex;
 using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinGrid.ExcelExport;
 using Infragistics.Win;
+using ColumnStyle = Infragistics.Win.UltraWinGrid.ColumnStyle;
+using AutoCompleteMode = Infragistics.Win.AutoCompleteMode;
 using Ipp = Intuit.Ipp;
 using Configuration;
 using System.ComponentModel;
@@ -39,6 +41,7 @@ namespace eZImport
 
         public ReviewForm()
         {
+            InitializeComponent();
             CloseApp = true;
         }
 

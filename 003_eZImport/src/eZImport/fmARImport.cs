@@ -2,7 +2,7 @@ using VelvoTix.CommonClasses.CommonFucntions;
 using AcctingBaseClass;
 using Infragistics.Win;
 using Infragistics.Win.UltraWinGrid;
-using ReflectionCommons;
+using ColumnStyle = Infragistics.Win.UltraWinGrid.ColumnStyle;
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -767,8 +767,8 @@ namespace eZImport
             foreach (UltraGridRow r in ugReport.Rows)
             {
                 // For Select All, a Yes checks every row, and a No checks only rows that are
-                // "Ready for Import" or "Error". For Deselect All, every row ends unchecked.
-                if ((r.Cells["Status"].Value.ToString().Equals("Ready for Import") || r.Cells["Status"].Value.ToString().Equals("Error")) | answerYes)
+                // new ("New Invoice" etc.) or "Error". For Deselect All, every row ends unchecked.
+                if ((r.Cells["Status"].Value.ToString().Equals(_unMatchedString) || r.Cells["Status"].Value.ToString().Equals("Error")) | answerYes)
                 {
                     r.Cells["Import"].Value = (btnSelect.Text.Equals("Select All")) ? true : false;
                 }

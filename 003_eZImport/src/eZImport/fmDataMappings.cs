@@ -4,7 +4,7 @@ namespace eZImport {
     using System.Data;
     using System.Windows.Forms;
     using Infragistics.Win.UltraWinGrid;
-    using TranMappings;
+    using static TelleRex.TranMappings;
     using VelvoTix.CommonClasses.CommonFucntions;
 
     /// <summary>

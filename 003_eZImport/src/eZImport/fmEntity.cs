@@ -9,7 +9,7 @@ namespace eZImport
     using System.Drawing;
     using System.IO;
     using System.Windows.Forms;
-    using TranMappings;
+    using static TelleRex.TranMappings;
     using Appearance = Infragistics.Win.Appearance;
     using ColumnStyle = System.Windows.Forms.ColumnStyle;
 

@@ -6,8 +6,6 @@ using Infragistics.Win.UltraWinGrid;
 using Infragistics;
 using System.Collections.Generic;
 using System.Drawing;
-using AcctSoftReporting;
-using AcctSoftBaseClass;
 using AcctingBaseClass;
 using System.Linq;
 using VelvoTix.CommonClasses.CommonFucntions;
@@ -308,7 +306,7 @@ namespace eZImport
                     }
                     else
                     {
-                        iRow.Cells["Status"].Value = "Ready";
+                        iRow.Cells["Status"].Value = "Ready for Import";
                         iRow.Cells["Import"].Value = true;
                         iRow.ToolTipText = "";
                     }

@@ -5,7 +5,6 @@ using System.Drawing;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using AcctingBaseClass;
-using Utilities;
 using QBClass;
 using Infragistics.Win;
 using Infragistics.Win.UltraWinGrid;
@@ -392,7 +391,7 @@ namespace eZImport
                 foreach (UltraGridRow dr in ugReport.Rows)
                 {
                     // A reference number that already exists in QuickBooks marks the row "Exists"
-                    // and unticks it. Every other row starts "Ready" and ticked.
+                    // and unticks it. Every other row starts "Ready for Import" and ticked.
                     if (dr.Cells.Exists("RefNumber") && (QBData.QbProvider.HasBill(dr.Cells["refNumber"].Value.ToString(), ref strTxnID, ref strList)))
                     {
                         dr.Cells["Status"].Value = "Exists";
@@ -402,7 +401,7 @@ namespace eZImport
                     }
                     else
                     {
-                        dr.Cells["Status"].Value = "Ready";
+                        dr.Cells["Status"].Value = "Ready for Import";
                         dr.Cells["Import"].Value = true;
                         dr.ToolTipText = "";
                     }

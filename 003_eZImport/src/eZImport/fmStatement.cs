@@ -4,6 +4,7 @@ using System.Data;
 using System.Windows.Forms;
 using System.Collections.Generic;
 using Infragistics.Win.UltraWinGrid;
+using ColumnStyle = Infragistics.Win.UltraWinGrid.ColumnStyle;
 using VelvoTix.CommonClasses.CommonFucntions;
 
 namespace eZImport
@@ -1241,7 +1242,7 @@ namespace eZImport
         }
         
         /// <summary>
-        /// The toggle applies to rows whose Status is "Ready for Import" or "Error". When the
+        /// The toggle applies to rows whose Status is "New Transaction" or "Error". When the
         /// button reads "Select All", the user is asked first, and a Yes sets every row.
         /// </summary>
         private void btnSelect_Click(object sender, EventArgs e)
@@ -1255,7 +1256,7 @@ namespace eZImport
             {
                 // The non-short-circuit | evaluates both sides. A Yes answer overrides the status
                 // test.
-                if ((r.Cells["Status"].Value.ToString().Equals("Ready for Import") || r.Cells["Status"].Value.ToString().Equals("Error")) | confirmResult)
+                if ((r.Cells["Status"].Value.ToString().Equals(_unMatchedString) || r.Cells["Status"].Value.ToString().Equals("Error")) | confirmResult)
                 {
                     // When the button reads "Deselect All", confirmResult is false and this
                     // assigns false. The else branch also clears the other rows, so deselect

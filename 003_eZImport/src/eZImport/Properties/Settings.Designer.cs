@@ -57,6 +57,46 @@ namespace eZImport.Properties
         }
 
         [UserScopedSetting]
+        [DefaultSettingValue("")]
+        public string QboBaseUrl
+        {
+            get { return (string)this["QboBaseUrl"]; }
+            set { this["QboBaseUrl"] = value; }
+        }
+
+        [UserScopedSetting]
+        [DefaultSettingValue("")]
+        public string QboOAuthSite
+        {
+            get { return (string)this["QboOAuthSite"]; }
+            set { this["QboOAuthSite"] = value; }
+        }
+
+        [UserScopedSetting]
+        [DefaultSettingValue("")]
+        public string QboDiscoveryUri
+        {
+            get { return (string)this["QboDiscoveryUri"]; }
+            set { this["QboDiscoveryUri"] = value; }
+        }
+
+        [UserScopedSetting]
+        [DefaultSettingValue("")]
+        public string QboClientId
+        {
+            get { return (string)this["QboClientId"]; }
+            set { this["QboClientId"] = value; }
+        }
+
+        [UserScopedSetting]
+        [DefaultSettingValue("")]
+        public string QboClientSecret
+        {
+            get { return (string)this["QboClientSecret"]; }
+            set { this["QboClientSecret"] = value; }
+        }
+
+        [UserScopedSetting]
         [DefaultSettingValue("1000, 650")]
         public Size ba_Size
         {
