@@ -45,8 +45,11 @@ namespace Infragistics.Win.UltraWinTabControl
         public new void AddRange(IEnumerable<Control> controls) => base.AddRange(controls);
     }
 
-    public class UltraTabControl : TabControl
+    public class UltraTabControl : TabControl, System.ComponentModel.ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
+
         private UltraTab selected;
         private bool syncing;
 

@@ -393,7 +393,7 @@ namespace eZImport
             // dlgSelectImportType
             // 
             this.AcceptButton = this.btnOK;
-            this.ClientSize = new Size(560, 250);
+            this.ClientSize = new Size(560, 215);
             this.Controls.Add(table);
             this.FormBorderStyle = FormBorderStyle.FixedDialog;
             this.MaximizeBox = false;

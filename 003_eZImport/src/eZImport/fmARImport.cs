@@ -105,7 +105,7 @@ namespace eZImport
             else
                 ReverseTax = reverseTaxRows[0]["Value"].ToString().ToLower() == "reverse";
 
-            DataRow[] reverseDiscRows = _transactionFileMapping.FileMappings.Select("DataItemName like 'SingleDiscountAmount'");
+            DataRow[] reverseDiscRows = _transactionFileMapping.FileMappings.Select("DataItemName like 'SingleLineDiscountAmount'");
             bool ReverseDiscount = false;
             if (reverseDiscRows.Length == 0)
                 ReverseDiscount = false;
