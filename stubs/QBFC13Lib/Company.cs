@@ -279,9 +279,17 @@ namespace QBFC13Lib
             }
         }
 
-        /// <summary>Sets a list object's FullName and Sublevel and refuses a name already in use.</summary>
+        /// <summary>
+        /// Sets a list object's FullName and Sublevel (an employee's Name from its first, middle and
+        /// last names) and refuses a name already in use.
+        /// </summary>
         void Name(XElement o, string kind)
         {
+            if (kind == "Employee")
+            {
+                var person = string.Join(" ", new[] { "FirstName", "MiddleName", "LastName" }.Select(n => Field(o, n)).Where(n => n != ""));
+                if (person != "") o.SetElementValue("Name", person);
+            }
             var parent = o.Element("ParentRef");
             var full = (parent == null ? "" : Field(parent, "FullName") + ":") + Field(o, "Name");
             var kinds = Kinds(kind == "Customer" || kind == "Vendor" || kind == "Employee" || kind == "OtherName" ? "EntityRef" : kind.StartsWith("Item") ? "ItemRef" : kind + "Ref") ?? new[] { kind };

@@ -471,7 +471,7 @@ namespace QBFC13Lib
         IQBDateTimeType ToModifiedDate { get; }
         IORNameFilter ORNameFilter { get; }
     }
-    public interface ICustomerMod : IQBBase
+    public partial interface ICustomerMod : IQBBase
     {
         IQBIDType ListID { get; }
         IQBStringType Email { get; }
@@ -586,7 +586,7 @@ namespace QBFC13Lib
         ENTxnTypeFilter GetAt(int index);
         void Add(ENTxnTypeFilter val);
     }
-    public interface IEmployeeMod : IQBBase
+    public partial interface IEmployeeMod : IQBBase
     {
         IQBIDType ListID { get; }
         IQBStringType Email { get; }
@@ -919,7 +919,7 @@ namespace QBFC13Lib
         IQBBaseRef ListObjRef { get; }
     }
     public interface IListFilter : IQBBase { IQBENActiveStatusType ActiveStatus { get; } }
-    public interface IMsgSetRequest : IQBBase
+    public partial interface IMsgSetRequest : IQBBase
     {
         ISalesReceiptQuery AppendSalesReceiptQueryRq();
         IInvoiceAdd AppendInvoiceAddRq();
@@ -1053,7 +1053,7 @@ namespace QBFC13Lib
         IVendorListFilter VendorListFilter { get; }
         IBSTRList FullNameList { get; }
     }
-    public interface IOtherNameMod : IQBBase
+    public partial interface IOtherNameMod : IQBBase
     {
         IQBIDType ListID { get; }
         IQBStringType Email { get; }
@@ -1487,7 +1487,7 @@ namespace QBFC13Lib
         IQBIntType MaxReturned { get; }
         IQBENActiveStatusType ActiveStatus { get; }
     }
-    public interface IVendorMod : IQBBase
+    public partial interface IVendorMod : IQBBase
     {
         IQBIDType ListID { get; }
         IQBStringType Email { get; }

@@ -663,7 +663,7 @@ namespace eZImport
                             {
                                 //Add it to the customers in QB since it is a new Customer
                                 DataRow CustInQB = QBData.CustomersJobs.NewRow();
-                                CustInQB["ID"] = Customer["ListID"];
+                                CustInQB["ListID"] = Customer["ListID"];
                                 CustInQB["FullName"] = TransactionRow["CustomerRef.FullName"];
                                 QBData.CustomersJobs.Rows.Add(CustInQB);
                                 ImportTransaction(ref TransactionRow, ref dvAllLines);
@@ -868,7 +868,7 @@ namespace eZImport
                     _dvCustomersToAdd.RowFilter = $"TxnID like '{ CommonFunctions.FilterSafeString( ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString() )}'";
 
                 bool IsActiveInvoice = ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported";
-                _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null, _dvCustomersToAdd, _customerFileMapping, null, null, AcctSoftCommon.AccountingDataTypes.InvoiceLine, IsActiveInvoice);
+                _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null, null, null, _dvCustomersToAdd, _customerFileMapping, AcctSoftCommon.AccountingDataTypes.InvoiceLine, IsActiveInvoice);
             }
         }
 
@@ -917,7 +917,7 @@ namespace eZImport
                 if (_dvCustomersToAdd.Count > 0)
                     _dvCustomersToAdd.RowFilter = $"TxnID like '{ CommonFunctions.FilterSafeString(r.Cells["TxnID"].Value.ToString())}'";
 
-                _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null, _dvCustomersToAdd, _customerFileMapping, null,null, AcctSoftCommon.AccountingDataTypes.InvoiceLine, true);
+                _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null, null, null, _dvCustomersToAdd, _customerFileMapping, AcctSoftCommon.AccountingDataTypes.InvoiceLine, true);
 
                 // A true result from ValidateLines marks the row's Status as invalid and clears
                 // Valid.

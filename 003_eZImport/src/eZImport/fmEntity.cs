@@ -172,9 +172,9 @@ namespace eZImport
                     string firstName = this._transactions.Columns.Contains("FirstName") ? row["FirstName"].ToString() : string.Empty;
                     string middleInitial = this._transactions.Columns.Contains("MiddleInitial") ? row["MiddleInitial"].ToString() : string.Empty;
                     string lastName = this._transactions.Columns.Contains("LastName") ? row["LastName"].ToString() : string.Empty;
-                    // Employees are matched on FullName joined with single spaces. With no middle
-                    // initial, "Ann" and "Lee" become "Ann  Lee" with two spaces.
-                    string fullName = $"{firstName} {middleInitial} {lastName}";
+                    // Employees are matched on FullName: the names given, joined with single
+                    // spaces, as the provider's employee list builds it ("Ann Lee", "Ann B Lee").
+                    string fullName = string.Join(" ", Array.FindAll(new[] { firstName, middleInitial, lastName }, n => n.Length > 0));
                     existingView.RowFilter = $"FullName like '{VelvoTix.CommonClasses.CommonFucntions.CommonFunctions.FilterSafeString(fullName)}'";
                 }
                 else

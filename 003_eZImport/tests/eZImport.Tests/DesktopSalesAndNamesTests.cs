@@ -1,0 +1,133 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using System.Xml.Linq;
+using Infragistics.Win.UltraWinGrid;
+using Xunit;
+
+namespace eZImport.Tests
+{
+    /// <summary>
+    /// Jobs 4 and 9 on a desktop company, as a user runs them: the main window opens the review
+    /// screen for the file and its mapping (Data/), "Import Into QuickBooks" sends the rows, and
+    /// the grid's Status and the stand-in company show the outcome.
+    /// </summary>
+    public class DesktopSalesAndNamesTests
+    {
+        static readonly string Source = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "Data");
+
+        /// <summary>Copies the sample files into the test's folder (screens write beside their mappings); returns the first.</summary>
+        static string Data(params string[] names)
+        {
+            foreach (string name in names) File.Copy(Path.Combine(Source, name), Path.Combine(Setup.Folder, name), true);
+            return Path.Combine(Setup.Folder, names[0]);
+        }
+
+        /// <summary>Chooses the import type, the file and its mapping in the main window and presses OK.</summary>
+        static ReviewForm OpenFromHub(string importType, string file, string mapping)
+        {
+            var hub = new dlgSelectImportType();
+            hub.Show();
+            var types = (ComboBox)hub.Controls.Find("cboImportType", true)[0];
+            types.SelectedIndex = types.FindStringExact(importType);
+            hub.Controls.Find("txtFile", true)[0].Text = file;
+            hub.Controls.Find("txtMapping", true)[0].Text = mapping;
+            Click(hub, "btnOK");
+            return (ReviewForm)hub.OwnedForms.Single();
+        }
+
+        static void Click(Form form, string button) => ((Button)form.Controls.Find(button, true)[0]).PerformClick();
+
+        static string[] Cells(ReviewForm screen, string column) =>
+            screen.GetGrid().Rows.Select(r => Convert.ToString(r.Cells[column].Value)).ToArray();
+
+        static XElement Company() => XDocument.Load(Environment.GetEnvironmentVariable("QBFC_COMPANY")).Root;
+
+        static XElement Named(string kind, string name) =>
+            Company().Elements(kind + "Ret").SingleOrDefault(e => (string)e.Element("Name") == name);
+
+        [Theory]
+        [InlineData("Invoice", "Invoice")]
+        [InlineData("Sales Order", "SalesOrder")]
+        [InlineData("Sales Receipt", "SalesReceipt")]
+        public void SalesFile_AddsTheNewCustomerAndTheSalesWithTheirLines_ThenShowsThemAsExisting(string importType, string kind)
+        {
+            Setup.DesktopCompany();
+            string file = Data("sales.csv", "sales.map", "sales.map_il", "sales.map_cu");
+            string mapping = Path.Combine(Setup.Folder, "sales.map");
+
+            ReviewForm screen = OpenFromHub(importType, file, mapping);
+            Click(screen, "btnImport");
+
+            Assert.Equal(new[] { "Imported", "Imported" }, Cells(screen, "Status"));
+            Assert.Equal("Riverton", (string)Named("Customer", "Delta Dental").Element("BillAddress").Element("City"));
+            var sales = Company().Elements(kind + "Ret").ToDictionary(t => (string)t.Element("RefNumber"));
+            Assert.Equal("Delta Dental", (string)sales["S-9002"].Element("CustomerRef").Element("FullName"));
+            // Two item lines, the discount line the screen builds from the line's discount columns,
+            // and the shipping and tax lines it builds from the header's.
+            var lines = sales["S-9001"].Descendants().Where(e => e.Name.LocalName.EndsWith("LineRet") && e.Element("ItemRef") != null).ToList();
+            Assert.Equal(new[] { "Widget", "Consulting", "Discount", "Shipping", "State Tax" },
+                lines.Select(l => (string)l.Element("ItemRef").Element("FullName")));
+            Assert.Equal(50m + 190m - 5m + 10m + 3.63m, lines.Sum(l => (decimal)l.Element("Amount")));
+
+            ReviewForm again = OpenFromHub(importType, file, mapping);
+            Assert.All(Cells(again, "Status"), s => Assert.Equal("Existing " + kind, s));
+            Assert.All(Cells(again, "Import"), i => Assert.Equal("False", i));
+        }
+
+        [Fact]
+        public void InvoiceTheCompanyRefuses_EndsInErrorWithItsMessage()
+        {
+            Setup.DesktopCompany();
+            Data("sales.map", "sales.map_il", "sales.map_cu");
+            string file = Path.Combine(Setup.Folder, "unknown-item.csv");
+            File.WriteAllLines(file, new[]
+            {
+                "Number,Customer,Date,Item,Qty,Rate,Ship Item,Shipping,Tax Item,Tax,Discount Item,Discount,City,Location",
+                "S-9100,Acme Corporation,2024-03-05,Gadget,1,9.99,Shipping,5.00,State Tax,0.72,,,Springfield,",
+            });
+
+            ReviewForm screen = OpenFromHub("Invoice", file, Path.Combine(Setup.Folder, "sales.map"));
+            Click(screen, "btnImport");
+
+            Assert.Equal("Error", Cells(screen, "Status").Single());
+            Assert.Contains("\"Gadget\"", Cells(screen, "StatusMessage").Single());
+            Assert.Empty(Company().Elements("InvoiceRet"));
+        }
+
+        [Fact]
+        public void CustomerFile_AddsTheNewOne_AndWithUpdateMatchedModifiesTheMatchedOne()
+        {
+            Setup.DesktopCompany();
+            ReviewForm screen = OpenFromHub("Customer", Data("customers.csv", "customers.map"), Path.Combine(Setup.Folder, "customers.map"));
+            Assert.Equal(new[] { "Existing Customers", "New Customers" }, Cells(screen, "Status"));
+
+            ((RadioButton)screen.Controls.Find("rbUpdateYes", true)[0]).Checked = true;
+            Click(screen, "btnImport");
+
+            Assert.Equal(new[] { "Updated", "Imported" }, Cells(screen, "Status"));
+            XElement matched = Named("Customer", "Cole Consulting");
+            Assert.Equal("555-0301", (string)matched.Element("Phone"));
+            Assert.Equal("Cole Consulting LLC", (string)matched.Element("CompanyName"));
+            Assert.Equal("Riverton", (string)Named("Customer", "Evergreen Farms").Element("BillAddress").Element("City"));
+        }
+
+        [Theory]
+        [InlineData("Vendor", "vendors", "Vendor", "City Power", "Harbor Supply", "VendorAddress")]
+        [InlineData("Employee", "employees", "Employee", "Frank Ford", "Grace Hill", "EmployeeAddress")]
+        [InlineData("Other Name", "othernames", "OtherName", "Owner Draw", "Petty Cash", "OtherNameAddress")]
+        public void NameFile_AddsTheNewOne_AndWithUpdateMatchedModifiesTheMatchedOne(string importType, string file, string kind, string matched, string added, string address)
+        {
+            Setup.DesktopCompany();
+            ReviewForm screen = OpenFromHub(importType, Data(file + ".csv", file + ".map"), Path.Combine(Setup.Folder, file + ".map"));
+            ((RadioButton)screen.Controls.Find("rbUpdateYes", true)[0]).Checked = true;
+            Click(screen, "btnImport");
+
+            Assert.Equal(new[] { "Updated", "Imported" }, Cells(screen, "Status"));
+            Assert.Equal(Cells(screen, "Phone")[0], (string)Named(kind, matched).Element("Phone"));
+            Assert.Equal(Cells(screen, "Phone")[1], (string)Named(kind, added).Element("Phone"));
+            Assert.Equal(Cells(screen, address + ".City")[1], (string)Named(kind, added).Element(address).Element("City"));
+        }
+    }
+}
