@@ -8,10 +8,11 @@ if [ -n "$missing" ]; then
   apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing || exit 1
 fi
 dotnet build eZImport.sln -c Debug -nologo -v q || { echo "0 1" > .ci/totals; exit 1; }
+bash stubs/QboServer/make-cert.sh >/dev/null || { echo "0 1" > .ci/totals; exit 1; }
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 passed=0; failed=0
 for dll in */tests/*/bin/Debug/net48/*.Tests.dll; do
-  out=$(cd "$(dirname "$dll")" && MONO_IOMAP=all xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
+  out=$(cd "$(dirname "$dll")" && MONO_IOMAP=all timeout 1800 xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi

@@ -8,6 +8,9 @@
 //          Content-Type: application/xml; charset=utf-8
 //          body   <Customer xmlns=ns>...</Customer>
 //          answer <IntuitResponse xmlns=ns><Customer>...stored entity, with its Id...</Customer></IntuitResponse>
+//   Update: the same POST to {entity}?operation=update, the body carrying Id and the SyncToken last
+//          read (and sparse="true" to keep the fields it leaves out); the answer holds the stored
+//          entity with its new SyncToken.
 //   Query: GET {BaseUrl.Qbo}/v3/company/{realm}/query?query={query, URL-encoded}&minorversion={MinorVersion.Qbo}
 //          answer <IntuitResponse xmlns=ns><QueryResponse startPosition="1" maxResults="n" totalCount="n">
 //                   <Customer>...</Customer>...</QueryResponse></IntuitResponse>
@@ -30,7 +33,7 @@ namespace Intuit.Ipp.DataService
     using Intuit.Ipp.Exception;
     using QuickBooksOnline;
 
-    /// <summary>Adds entities to the company of a ServiceContext.</summary>
+    /// <summary>Adds and updates entities in the company of a ServiceContext.</summary>
     public class DataService
     {
         private readonly ServiceContext _context;
@@ -42,6 +45,17 @@ namespace Intuit.Ipp.DataService
 
         /// <summary>Posts the entity and returns it as the service stored it (with Id, SyncToken...).</summary>
         public T Add<T>(T entity) where T : IntuitEntity
+        {
+            return Post(entity, typeof(T).Name.ToLowerInvariant(), "add");
+        }
+
+        /// <summary>Posts the changes of an entity named by Id and SyncToken; returns it as stored.</summary>
+        public T Update<T>(T entity) where T : IntuitEntity
+        {
+            return Post(entity, typeof(T).Name.ToLowerInvariant() + "?operation=update", "update");
+        }
+
+        private T Post<T>(T entity, string resource, string operation) where T : IntuitEntity
         {
             string name = typeof(T).Name;
             byte[] body;
@@ -55,10 +69,10 @@ namespace Intuit.Ipp.DataService
                 }
                 body = stream.ToArray();
             }
-            XmlDocument answer = IdsRequest.Send(_context, "POST", name.ToLowerInvariant(), body);
+            XmlDocument answer = IdsRequest.Send(_context, "POST", resource, body);
             XmlElement stored = IdsRequest.Children(answer.DocumentElement, name).FirstOrDefault()
                 ?? (answer.DocumentElement.LocalName == name ? answer.DocumentElement : null);
-            if (stored == null) throw new IdsException(string.Format("The answer to {0} add holds no {0}.", name));
+            if (stored == null) throw new IdsException(string.Format("The answer to {0} {1} holds no {0}.", name, operation));
             return IdsRequest.Read<T>(stored);
         }
     }

@@ -525,8 +525,18 @@ namespace eZImport
 
                     // The depth column is the number of colon-separated segments:
                     // "Smith:Kitchen:Phase 1" gives 3. FullyQualifiedName must be present on every
-                    // customer, or the Split throws and the catch below ends the fill.
-                    _Customers.Rows.Add(item.Id, item.DisplayName, item.FullyQualifiedName, item.FullyQualifiedName.Split(':').Length, item.AcctNum);
+                    // customer, or the Split throws and the catch below ends the fill. ListID and
+                    // EditSequence carry the Id and SyncToken that CustomerMod sends.
+                    DataRow dr = _Customers.NewRow();
+                    dr["ID"] = item.Id;
+                    dr["Name"] = item.DisplayName;
+                    dr["FullName"] = item.FullyQualifiedName;
+                    dr["DisplayName"] = item.DisplayName;
+                    dr["SubLevel"] = item.FullyQualifiedName.Split(':').Length;
+                    dr["AccountNumber"] = item.AcctNum;
+                    dr["ListID"] = item.Id;
+                    dr["EditSequence"] = item.SyncToken;
+                    _Customers.Rows.Add(dr);
                 }
             }
             catch (Exception ex)
@@ -931,27 +941,70 @@ namespace eZImport
             return false;
         }
 
+        /// <summary>
+        /// Same flow as CustomerAdd: Status is cleared, the vendor is built from the row and sent
+        /// only if no field set Error. ListID and EditSequence receive the new vendor's Id and
+        /// SyncToken.
+        /// </summary>
         public override void VendorAdd(ref DataRow vendor)
         {
             try
             {
+                vendor["Status"] = string.Empty;
+                vendor["StatusMessage"] = string.Empty;
+
+                Vendor _Vendor = VendorAddBuildRequest(vendor);
+                if (string.IsNullOrEmpty(vendor["Status"].ToString()))
+                {
+                    Vendor newVendor = _DataService.Add<Vendor>(_Vendor);
+                    vendor["Status"] = "Imported";
+                    vendor["ListID"] = newVendor.Id;
+                    vendor["EditSequence"] = newVendor.SyncToken;
+                }
                 log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
             }
             catch (Exception ex)
             {
                 log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                throw ex;
+                vendor["Status"] = "Error";
+                vendor["StatusMessage"] = ex.Message;
             }
         }
 
-        private void VendorAddBuildRequest(DataRow vendor)
+        /// <summary>
+        /// Name becomes DisplayName and is required; the other name fields are sent when given.
+        /// The model's Vendor holds no address, so the VendorAddress columns are not sent.
+        /// </summary>
+        private Vendor VendorAddBuildRequest(DataRow vendor)
         {
-            
+            Vendor _Vendor = new Vendor();
+            _Vendor.DisplayName = RowText(vendor, "Name");
+            if (_Vendor.DisplayName == null)
+            {
+                vendor["Status"] = "Error";
+                vendor["StatusMessage"] = string.Format("{0}Name is a required field and is empty.{1}", vendor["StatusMessage"], System.Environment.NewLine);
+            }
+            SetNameFields(_Vendor, vendor);
+            _Vendor.AcctNum = RowText(vendor, "AccountNumber");
+            return _Vendor;
         }
+
+        /// <summary>
+        /// Sparse update of the vendor the screen matched (ListID, EditSequence): only the columns
+        /// given change. Status becomes Updated; a failure leaves Status and fills StatusMessage.
+        /// </summary>
         public override void VendorMod(ref DataRow vendor)
         {
             try
             {
+                vendor["StatusMessage"] = string.Empty;
+                Vendor _Vendor = VendorAddBuildRequest(vendor);
+                if (string.IsNullOrEmpty(vendor["StatusMessage"].ToString()))
+                {
+                    Vendor updated = _DataService.Update<Vendor>(ModRequest(_Vendor, vendor));
+                    vendor["Status"] = "Updated";
+                    vendor["EditSequence"] = updated.SyncToken;
+                }
                 log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
             }
             catch (Exception ex)
@@ -966,159 +1019,50 @@ namespace eZImport
             
         }
 
+        /// <summary>The column's text, or null when the row has no such column or it is empty.</summary>
+        private static string RowText(DataRow row, string column)
+        {
+            return row.Table.Columns.Contains(column) && !string.IsNullOrEmpty(row[column].ToString()) ? row[column].ToString() : null;
+        }
+
+        /// <summary>The name, e-mail and phone columns that vendors and employees share.</summary>
+        private static void SetNameFields(NameBase entity, DataRow row)
+        {
+            entity.CompanyName = RowText(row, "CompanyName");
+            entity.Title = RowText(row, "Salutation");
+            entity.GivenName = RowText(row, "FirstName");
+            entity.MiddleName = RowText(row, "MiddleName") ?? RowText(row, "MiddleInitial");
+            entity.FamilyName = RowText(row, "LastName");
+            if (RowText(row, "Email") != null) entity.PrimaryEmailAddr = new EmailAddress { Address = RowText(row, "Email") };
+            if (RowText(row, "Phone") != null) entity.PrimaryPhone = new TelephoneNumber { FreeFormNumber = RowText(row, "Phone") };
+        }
+
         /// <summary>
-        /// Status is cleared first. Each validation failure below sets Error, and the customer is
-        /// sent only if Status is still empty at the end.
+        /// Names the entity to update by the Id and SyncToken the screen matched it with (ListID,
+        /// EditSequence) and makes the update sparse, so fields left out keep their values.
+        /// </summary>
+        private static T ModRequest<T>(T entity, DataRow row) where T : IntuitEntity
+        {
+            entity.Id = row["ListID"].ToString();
+            entity.SyncToken = row["EditSequence"].ToString();
+            entity.sparse = true;
+            entity.sparseSpecified = true;
+            return entity;
+        }
+
+        /// <summary>
+        /// Status is cleared first. Each validation failure in CustomerAddBuildRequest sets Error,
+        /// and the customer is sent only if Status is still empty at the end.
         /// </summary>
         public override void CustomerAdd(ref DataRow customer)
         {
             log.Debug("Enter Bill Add");
             try
             {
-                Customer _Customer = new Customer();
-
                 customer["Status"] = string.Empty;
                 customer["StatusMessage"] = string.Empty;
 
-                if (customer.Table.Columns.Contains("Name") && !string.IsNullOrEmpty(customer["Name"].ToString()))
-                    _Customer.DisplayName = customer["Name"].ToString();
-                else
-                {
-                    customer["Status"] = "Error";
-                    // Name becomes DisplayName and is the only required field. Without it the row
-                    // ends in Error and no request is made.
-                    customer["StatusMessage"] = string.Format("{0}Name is a required field and is empty.{1}", customer["StatusMessage"], System.Environment.NewLine);
-                }
-                if (customer.Table.Columns.Contains("CompanyName") && !string.IsNullOrEmpty(customer["CompanyName"].ToString()))
-                    _Customer.CompanyName = customer["CompanyName"].ToString();
-                if (customer.Table.Columns.Contains("Salutation") && !string.IsNullOrEmpty(customer["Salutation"].ToString()))
-                    _Customer.Title = customer["Salutation"].ToString();
-                if (customer.Table.Columns.Contains("FirstName") && !string.IsNullOrEmpty(customer["FirstName"].ToString()))
-                    _Customer.GivenName = customer["FirstName"].ToString();
-                if (customer.Table.Columns.Contains("MiddleName") && !string.IsNullOrEmpty(customer["MiddleName"].ToString()))
-                    _Customer.MiddleName = customer["MiddleName"].ToString();
-                if (customer.Table.Columns.Contains("LastName") && !string.IsNullOrEmpty(customer["LastName"].ToString()))
-                    _Customer.FamilyName = customer["LastName"].ToString();
-                // The address is attached only if at least one of its parts was given, so no empty
-                // BillAddr is sent.
-                PhysicalAddress _QUickBooksAddress = new PhysicalAddress();
-                bool addressRequired = false;
-                if (customer.Table.Columns.Contains("BillAddress.Addr1") && !string.IsNullOrEmpty(customer["BillAddress.Addr1"].ToString()))
-                {
-                    _QUickBooksAddress.Line1 = customer["BillAddress.Addr1"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.Addr2") && !string.IsNullOrEmpty(customer["BillAddress.Addr2"].ToString()))
-                {
-                    _QUickBooksAddress.Line2 = customer["BillAddress.Addr2"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.Addr3") && !string.IsNullOrEmpty(customer["BillAddress.Addr3"].ToString()))
-                {
-                    _QUickBooksAddress.Line3 = customer["BillAddress.Addr3"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.Addr4") && !string.IsNullOrEmpty(customer["BillAddress.Addr4"].ToString()))
-                {
-                    _QUickBooksAddress.Line4 = customer["BillAddress.Addr4"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.City") && !string.IsNullOrEmpty(customer["BillAddress.City"].ToString()))
-                {
-                    _QUickBooksAddress.City = customer["BillAddress.City"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.State") && !string.IsNullOrEmpty(customer["BillAddress.State"].ToString()))
-                {
-                    _QUickBooksAddress.CountrySubDivisionCode = customer["BillAddress.State"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.PostalCode") && !string.IsNullOrEmpty(customer["BillAddress.PostalCode"].ToString()))
-                {
-                    _QUickBooksAddress.PostalCode = customer["BillAddress.PostalCode"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.Country") && !string.IsNullOrEmpty(customer["BillAddress.Country"].ToString()))
-                {
-                    _QUickBooksAddress.Country = customer["BillAddress.Country"].ToString();
-                    addressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("BillAddress.Note") && !string.IsNullOrEmpty(customer["BillAddress.Note"].ToString()))
-                {
-                    _QUickBooksAddress.Note = customer["BillAddress.Note"].ToString();
-                    addressRequired = true;
-                }
-                if (addressRequired)
-                {
-                    _Customer.BillAddr = _QUickBooksAddress;
-                }
-
-                // Same rule for the shipping address: it is attached only when some part of it is
-                // present.
-                PhysicalAddress _QUickBooksShippingAddress = new PhysicalAddress();
-                bool shippingAddressRequired = false;
-                if (customer.Table.Columns.Contains("ShipAddress.Addr1") && !string.IsNullOrEmpty(customer["ShipAddress.Addr1"].ToString()))
-                {
-                    _QUickBooksShippingAddress.Line1 = customer["ShipAddress.Addr1"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.Addr2") && !string.IsNullOrEmpty(customer["ShipAddress.Addr2"].ToString()))
-                {
-                    _QUickBooksShippingAddress.Line2 = customer["ShipAddress.Addr2"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.Addr3") && !string.IsNullOrEmpty(customer["ShipAddress.Addr3"].ToString()))
-                {
-                    _QUickBooksShippingAddress.Line3 = customer["ShipAddress.Addr3"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.Addr4") && !string.IsNullOrEmpty(customer["ShipAddress.Addr4"].ToString()))
-                {
-                    _QUickBooksShippingAddress.Line4 = customer["ShipAddress.Addr4"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.City") && !string.IsNullOrEmpty(customer["ShipAddress.City"].ToString()))
-                {
-                    _QUickBooksShippingAddress.City = customer["ShipAddress.City"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.State") && !string.IsNullOrEmpty(customer["ShipAddress.State"].ToString()))
-                {
-                    _QUickBooksShippingAddress.CountrySubDivisionCode = customer["ShipAddress.State"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.PostalCode") && !string.IsNullOrEmpty(customer["ShipAddress.PostalCode"].ToString()))
-                {
-                    _QUickBooksShippingAddress.PostalCode = customer["ShipAddress.PostalCode"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.Country") && !string.IsNullOrEmpty(customer["ShipAddress.Country"].ToString()))
-                {
-                    _QUickBooksShippingAddress.Country = customer["ShipAddress.Country"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (customer.Table.Columns.Contains("ShipAddress.Note") && !string.IsNullOrEmpty(customer["ShipAddress.Note"].ToString()))
-                {
-                    _QUickBooksShippingAddress.Note = customer["ShipAddress.Note"].ToString();
-                    shippingAddressRequired = true;
-                }
-                if (shippingAddressRequired)
-                {
-                    _Customer.ShipAddr = _QUickBooksShippingAddress;
-                }
-
-                if (customer.Table.Columns.Contains("Email") && !string.IsNullOrEmpty(customer["Email"].ToString()))
-                {
-                    _Customer.PrimaryEmailAddr = new EmailAddress();
-                    _Customer.PrimaryEmailAddr.Address = customer["Email"].ToString();
-                }
-
-                if (customer.Table.Columns.Contains("Phone") && !string.IsNullOrEmpty(customer["Phone"].ToString()))
-                {
-                    TelephoneNumber phone = new TelephoneNumber();
-                    phone.FreeFormNumber = (string)customer["Phone"].ToString();
-                    _Customer.PrimaryPhone = phone;
-                }
+                Customer _Customer = CustomerAddBuildRequest(customer);
 
                 if (string.IsNullOrEmpty(customer["Status"].ToString()))
                 {
@@ -1143,16 +1087,171 @@ namespace eZImport
             }           
         }
 
-        private void CustomerAddBuildRequest(DataRow customer)
+        /// <summary>
+        /// Builds the customer from the row's columns, only those given. Without Name the row is set
+        /// to Error. CustomerAdd and CustomerMod send what it builds.
+        /// </summary>
+        private Customer CustomerAddBuildRequest(DataRow customer)
         {
+            Customer _Customer = new Customer();
 
-            
+            if (customer.Table.Columns.Contains("Name") && !string.IsNullOrEmpty(customer["Name"].ToString()))
+                _Customer.DisplayName = customer["Name"].ToString();
+            else
+            {
+                customer["Status"] = "Error";
+                // Name becomes DisplayName and is the only required field. Without it the row
+                // ends in Error and no request is made.
+                customer["StatusMessage"] = string.Format("{0}Name is a required field and is empty.{1}", customer["StatusMessage"], System.Environment.NewLine);
+            }
+            if (customer.Table.Columns.Contains("CompanyName") && !string.IsNullOrEmpty(customer["CompanyName"].ToString()))
+                _Customer.CompanyName = customer["CompanyName"].ToString();
+            if (customer.Table.Columns.Contains("Salutation") && !string.IsNullOrEmpty(customer["Salutation"].ToString()))
+                _Customer.Title = customer["Salutation"].ToString();
+            if (customer.Table.Columns.Contains("FirstName") && !string.IsNullOrEmpty(customer["FirstName"].ToString()))
+                _Customer.GivenName = customer["FirstName"].ToString();
+            if (customer.Table.Columns.Contains("MiddleName") && !string.IsNullOrEmpty(customer["MiddleName"].ToString()))
+                _Customer.MiddleName = customer["MiddleName"].ToString();
+            if (customer.Table.Columns.Contains("LastName") && !string.IsNullOrEmpty(customer["LastName"].ToString()))
+                _Customer.FamilyName = customer["LastName"].ToString();
+            // The address is attached only if at least one of its parts was given, so no empty
+            // BillAddr is sent.
+            PhysicalAddress _QUickBooksAddress = new PhysicalAddress();
+            bool addressRequired = false;
+            if (customer.Table.Columns.Contains("BillAddress.Addr1") && !string.IsNullOrEmpty(customer["BillAddress.Addr1"].ToString()))
+            {
+                _QUickBooksAddress.Line1 = customer["BillAddress.Addr1"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.Addr2") && !string.IsNullOrEmpty(customer["BillAddress.Addr2"].ToString()))
+            {
+                _QUickBooksAddress.Line2 = customer["BillAddress.Addr2"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.Addr3") && !string.IsNullOrEmpty(customer["BillAddress.Addr3"].ToString()))
+            {
+                _QUickBooksAddress.Line3 = customer["BillAddress.Addr3"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.Addr4") && !string.IsNullOrEmpty(customer["BillAddress.Addr4"].ToString()))
+            {
+                _QUickBooksAddress.Line4 = customer["BillAddress.Addr4"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.City") && !string.IsNullOrEmpty(customer["BillAddress.City"].ToString()))
+            {
+                _QUickBooksAddress.City = customer["BillAddress.City"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.State") && !string.IsNullOrEmpty(customer["BillAddress.State"].ToString()))
+            {
+                _QUickBooksAddress.CountrySubDivisionCode = customer["BillAddress.State"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.PostalCode") && !string.IsNullOrEmpty(customer["BillAddress.PostalCode"].ToString()))
+            {
+                _QUickBooksAddress.PostalCode = customer["BillAddress.PostalCode"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.Country") && !string.IsNullOrEmpty(customer["BillAddress.Country"].ToString()))
+            {
+                _QUickBooksAddress.Country = customer["BillAddress.Country"].ToString();
+                addressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("BillAddress.Note") && !string.IsNullOrEmpty(customer["BillAddress.Note"].ToString()))
+            {
+                _QUickBooksAddress.Note = customer["BillAddress.Note"].ToString();
+                addressRequired = true;
+            }
+            if (addressRequired)
+            {
+                _Customer.BillAddr = _QUickBooksAddress;
+            }
+
+            // Same rule for the shipping address: it is attached only when some part of it is
+            // present.
+            PhysicalAddress _QUickBooksShippingAddress = new PhysicalAddress();
+            bool shippingAddressRequired = false;
+            if (customer.Table.Columns.Contains("ShipAddress.Addr1") && !string.IsNullOrEmpty(customer["ShipAddress.Addr1"].ToString()))
+            {
+                _QUickBooksShippingAddress.Line1 = customer["ShipAddress.Addr1"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.Addr2") && !string.IsNullOrEmpty(customer["ShipAddress.Addr2"].ToString()))
+            {
+                _QUickBooksShippingAddress.Line2 = customer["ShipAddress.Addr2"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.Addr3") && !string.IsNullOrEmpty(customer["ShipAddress.Addr3"].ToString()))
+            {
+                _QUickBooksShippingAddress.Line3 = customer["ShipAddress.Addr3"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.Addr4") && !string.IsNullOrEmpty(customer["ShipAddress.Addr4"].ToString()))
+            {
+                _QUickBooksShippingAddress.Line4 = customer["ShipAddress.Addr4"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.City") && !string.IsNullOrEmpty(customer["ShipAddress.City"].ToString()))
+            {
+                _QUickBooksShippingAddress.City = customer["ShipAddress.City"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.State") && !string.IsNullOrEmpty(customer["ShipAddress.State"].ToString()))
+            {
+                _QUickBooksShippingAddress.CountrySubDivisionCode = customer["ShipAddress.State"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.PostalCode") && !string.IsNullOrEmpty(customer["ShipAddress.PostalCode"].ToString()))
+            {
+                _QUickBooksShippingAddress.PostalCode = customer["ShipAddress.PostalCode"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.Country") && !string.IsNullOrEmpty(customer["ShipAddress.Country"].ToString()))
+            {
+                _QUickBooksShippingAddress.Country = customer["ShipAddress.Country"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (customer.Table.Columns.Contains("ShipAddress.Note") && !string.IsNullOrEmpty(customer["ShipAddress.Note"].ToString()))
+            {
+                _QUickBooksShippingAddress.Note = customer["ShipAddress.Note"].ToString();
+                shippingAddressRequired = true;
+            }
+            if (shippingAddressRequired)
+            {
+                _Customer.ShipAddr = _QUickBooksShippingAddress;
+            }
+
+            if (customer.Table.Columns.Contains("Email") && !string.IsNullOrEmpty(customer["Email"].ToString()))
+            {
+                _Customer.PrimaryEmailAddr = new EmailAddress();
+                _Customer.PrimaryEmailAddr.Address = customer["Email"].ToString();
+            }
+
+            if (customer.Table.Columns.Contains("Phone") && !string.IsNullOrEmpty(customer["Phone"].ToString()))
+            {
+                TelephoneNumber phone = new TelephoneNumber();
+                phone.FreeFormNumber = (string)customer["Phone"].ToString();
+                _Customer.PrimaryPhone = phone;
+            }
+            return _Customer;
         }
+        /// <summary>
+        /// Sparse update of the customer the screen matched, built as CustomerAdd builds it. Status
+        /// becomes Updated; a failure leaves Status and fills StatusMessage.
+        /// </summary>
         public override void CustomerMod(ref DataRow customer)
         {
-            
             try
             {
+                customer["StatusMessage"] = string.Empty;
+                Customer _Customer = CustomerAddBuildRequest(customer);
+                if (string.IsNullOrEmpty(customer["StatusMessage"].ToString()))
+                {
+                    Customer updated = _DataService.Update<Customer>(ModRequest(_Customer, customer));
+                    customer["Status"] = "Updated";
+                    customer["EditSequence"] = updated.SyncToken;
+                }
                 log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
             }
             catch (Exception ex)
@@ -1205,28 +1304,49 @@ namespace eZImport
         
         }
 
+        /// <summary>
+        /// Same flow as VendorAdd. The service names the employee from its first, middle and last
+        /// names, as the employee list and the screen's matching read it.
+        /// </summary>
         public override void EmployeeAdd(ref DataRow employee)
         {
             try
             {
+                employee["Status"] = string.Empty;
+                employee["StatusMessage"] = string.Empty;
+
+                Employee _Employee = EmployeeAddBuildRequest(employee);
+                Employee newEmployee = _DataService.Add<Employee>(_Employee);
+                employee["Status"] = "Imported";
+                employee["ListID"] = newEmployee.Id;
+                employee["EditSequence"] = newEmployee.SyncToken;
                 log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
             }
             catch (Exception ex)
             {
                 log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                throw ex;
+                employee["Status"] = "Error";
+                employee["StatusMessage"] = ex.Message;
             }
         }
 
-        private void EmployeeAddBuildRequest(DataRow employee)
+        private Employee EmployeeAddBuildRequest(DataRow employee)
         {
-            
+            Employee _Employee = new Employee();
+            SetNameFields(_Employee, employee);
+            return _Employee;
         }
+
+        /// <summary>Sparse update of the employee the screen matched, as VendorMod.</summary>
         public override void EmployeeMod(ref DataRow employee)
         {
 
             try
             {
+                employee["StatusMessage"] = string.Empty;
+                Employee updated = _DataService.Update<Employee>(ModRequest(EmployeeAddBuildRequest(employee), employee));
+                employee["Status"] = "Updated";
+                employee["EditSequence"] = updated.SyncToken;
                 log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
             }
             catch (Exception ex)
@@ -2236,26 +2356,130 @@ namespace eZImport
             
         }
 
+        /// <summary>
+        /// Exact DocNumber match, as HasInvoice. A query failure is logged and reported as not
+        /// found.
+        /// </summary>
         public override bool HasSalesReceipt(string refno)
         {
             bool returnValue = false;
-
+            try
+            {
+                QueryService<SalesReceipt> salesReceipt = new QueryService<SalesReceipt>(_ServiceContext);
+                ReadOnlyCollection<SalesReceipt> coll = salesReceipt.ExecuteIdsQuery(string.Format("SELECT * FROM salesreceipt WHERE DocNumber='{0}'", EscapeQueryValue(refno)));
+                returnValue = (coll.Count > 0);
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasSalesReceipt threw exception for " + refno, ex);
+            }
 
             Program.Logger.Info("Qb Has Sales Receipt.  Status: " + returnValue.ToString());
             return returnValue;
         }
 
+        /// <summary>
+        /// Builds the sales receipt as InvoiceAdd builds an invoice, with the payment method and
+        /// deposit account in place of the A/R account and due date. It is posted only if no lookup
+        /// or line reported an error.
+        /// </summary>
         public override void SalesReceiptAdd(ref DataRow salesReceipt, ref DataView lineitems)
         {
             try
             {
-                log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
+                SalesReceipt _SalesReceipt = new SalesReceipt();
+                List<Line> _Lines = new List<Line>();
+
+                salesReceipt["Status"] = string.Empty;
+                salesReceipt["StatusMessage"] = string.Empty;
+
+                _SalesReceipt.CustomerRef = SalesReference(salesReceipt, "CustomerRef.FullName", GetCustomerReference);
+                // The payment method and deposit account lists are read on first use.
+                if (RowText(salesReceipt, "PaymentMethodRef.FullName") != null && PaymentMethods != null)
+                    _SalesReceipt.PaymentMethodRef = SalesReference(salesReceipt, "PaymentMethodRef.FullName", GetPaymentMethodReference);
+                if (RowText(salesReceipt, "DepositToAccountRef.FullName") != null && Accounts != null)
+                    _SalesReceipt.DepositToAccountRef = SalesReference(salesReceipt, "DepositToAccountRef.FullName", GetAccountReference);
+                _SalesReceipt.DepartmentRef = SalesReference(salesReceipt, "Location", GetLocationReference);
+                _SalesReceipt.ClassRef = SalesReference(salesReceipt, "ClassRef.FullName", GetClassReference);
+                _SalesReceipt.BillAddr = SalesAddress(salesReceipt, "BillAddress");
+                _SalesReceipt.ShipAddr = SalesAddress(salesReceipt, "ShipAddress");
+                if (RowText(salesReceipt, "BillEmail") != null)
+                    _SalesReceipt.BillEmail = new EmailAddress() { Address = RowText(salesReceipt, "BillEmail") };
+                if (RowText(salesReceipt, "TxnDate") != null)
+                {
+                    _SalesReceipt.TxnDate = DateTime.Parse(RowText(salesReceipt, "TxnDate"));
+                    _SalesReceipt.TxnDateSpecified = true;
+                }
+                if (RowText(salesReceipt, "ShipDate") != null)
+                {
+                    _SalesReceipt.ShipDate = DateTime.Parse(RowText(salesReceipt, "ShipDate"));
+                    _SalesReceipt.ShipDateSpecified = true;
+                }
+                _SalesReceipt.DocNumber = RowText(salesReceipt, "RefNumber");
+                _SalesReceipt.PONumber = RowText(salesReceipt, "PONumber");
+                _SalesReceipt.TrackingNum = RowText(salesReceipt, "TrackingNum");
+                if (RowText(salesReceipt, "CustomerMsgRef.FullName") != null)
+                    _SalesReceipt.CustomerMemo = new MemoRef() { Value = RowText(salesReceipt, "CustomerMsgRef.FullName") };
+
+                string message = string.Empty;
+                foreach (DataRowView row in lineitems)
+                {
+                    _Lines.Add(GetSalesItemLine(row.Row, ref message));
+                    if (message.Length > 0)
+                    {
+                        salesReceipt["Status"] = "Error";
+                        salesReceipt["StatusMessage"] = string.Format("{0}Sales receipt line has errors: {1}", salesReceipt["StatusMessage"], message);
+                    }
+                }
+                _SalesReceipt.Line = _Lines.ToArray<Line>();
+
+                if (string.IsNullOrEmpty(salesReceipt["Status"].ToString()))
+                {
+                    SalesReceipt newSalesReceipt = _DataService.Add<SalesReceipt>(_SalesReceipt);
+                    if (salesReceipt.Table.Columns.Contains("RefNumber")) salesReceipt["RefNumber"] = newSalesReceipt.DocNumber;
+                    salesReceipt["Status"] = "Imported";
+                    salesReceipt["StatusMessage"] = string.Empty;
+                }
             }
             catch (Exception ex)
             {
                 log.Error(MethodBase.GetCurrentMethod().Name, ex);
+                salesReceipt["Status"] = "Error";
                 salesReceipt["StatusMessage"] = ex.Message;
             }
+        }
+
+        /// <summary>
+        /// Looks up the name in the column, when given; a name not found sets the row to Error with
+        /// the "not found in QBO" message the other adds use.
+        /// </summary>
+        private static ReferenceType SalesReference(DataRow row, string column, Func<string, ReferenceType> lookup)
+        {
+            string name = RowText(row, column);
+            if (name == null) return null;
+            ReferenceType reference = lookup(name);
+            if (reference == null)
+            {
+                row["Status"] = "Error";
+                row["StatusMessage"] = string.Format("{0}{1} not found in QBO.{2}", row["StatusMessage"], name, System.Environment.NewLine);
+            }
+            return reference;
+        }
+
+        /// <summary>The address whose parts the prefix.Addr1 ... prefix.Country columns hold; null when none is given.</summary>
+        private static PhysicalAddress SalesAddress(DataRow row, string prefix)
+        {
+            var address = new PhysicalAddress
+            {
+                Line1 = RowText(row, prefix + ".Addr1"),
+                Line2 = RowText(row, prefix + ".Addr2"),
+                Line3 = RowText(row, prefix + ".Addr3"),
+                City = RowText(row, prefix + ".City"),
+                CountrySubDivisionCode = RowText(row, prefix + ".State"),
+                PostalCode = RowText(row, prefix + ".PostalCode"),
+                Country = RowText(row, prefix + ".Country"),
+            };
+            return new[] { address.Line1, address.Line2, address.Line3, address.City, address.CountrySubDivisionCode, address.PostalCode, address.Country }.Any(v => v != null) ? address : null;
         }
 
         private void SalesReceiptAddBuildRequest(DataRow salesReceipt, DataView lineitems)
@@ -2729,6 +2953,15 @@ namespace eZImport
             return (ComboDisplayDataTable)_PayrollItems;
         }
 
+        /// <summary>
+        /// The online service keeps no other names: the list is empty, as 009's provider answers
+        /// it.
+        /// </summary>
+        public override OtherNamesDataTable GetOtherNames()
+        {
+            return new OtherNamesDataTable();
+        }
+
         public override ComboDisplayDataTable GetPaymentMethods()
         {
             log.Debug("Enter Get Items");
@@ -2857,7 +3090,7 @@ namespace eZImport
             {
                 DataRow dr = _Vendors.NewRow();
                 dr["ID"] = item.Id;
-                dr["Name"] = item.Id;
+                dr["Name"] = item.DisplayName;
                 // FullName carries DisplayName, and GetVendorReference matches against it first.
                 dr["FullName"] = item.DisplayName;
                 dr["DisplayName"] = item.DisplayName;
@@ -2865,6 +3098,8 @@ namespace eZImport
                 // match exactly one vendor.
                 dr["AccountNumber"] = item.AcctNum;
                 dr["ListId"] = item.Id;
+                // The SyncToken a sparse update (VendorMod) must name.
+                dr["EditSequence"] = item.SyncToken;
                 _Vendors.Rows.Add(dr);
             }
 
@@ -2911,6 +3146,7 @@ namespace eZImport
                 // filter on.
                 dr["AccountNumber"] = item.EmployeeNumber;
                 dr["ListId"] = item.Id;
+                dr["EditSequence"] = item.SyncToken;
                 _Employees.Rows.Add(dr);
             }
 
@@ -3028,26 +3264,27 @@ namespace eZImport
 
         /// <summary>
         /// Same three-step order as GetAccountReference: full name, account number, then last path
-        /// segment. _dvCustomers must exist before this is called.
+        /// segment. The Id comes from ListID, where the customer list and the screens that add a
+        /// customer put it. _dvCustomers must exist before this is called.
         /// </summary>
         private ReferenceType GetCustomerReference(string customerName)
         {
             ReferenceType returnValue = null;
             _dvCustomers.RowFilter = "FullName like '" + CommonFunctions.FilterSafeString(customerName) + "'";
             if (_dvCustomers.Count == 1)
-                returnValue = new ReferenceType { name = _dvCustomers[0]["FullName"].ToString(), Value = _dvCustomers[0]["ID"].ToString() };
+                returnValue = new ReferenceType { name = _dvCustomers[0]["FullName"].ToString(), Value = _dvCustomers[0]["ListID"].ToString() };
             else
             {
                 _dvCustomers.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(customerName) + "'";
                 if (_dvCustomers.Count == 1)
-                    returnValue = new ReferenceType { name = _dvCustomers[0]["FullName"].ToString(), Value = _dvCustomers[0]["ID"].ToString() };
+                    returnValue = new ReferenceType { name = _dvCustomers[0]["FullName"].ToString(), Value = _dvCustomers[0]["ListID"].ToString() };
                 else
                 {
                     // "Kitchen" finds "Smith:Kitchen" only when no other customer has a job named
                     // Kitchen.
                     _dvCustomers.RowFilter = "FullName like '%:" + CommonFunctions.FilterSafeString(customerName) + "'";
                     if (_dvCustomers.Count == 1)
-                        returnValue = new ReferenceType { name = _dvCustomers[0]["FullName"].ToString(), Value = _dvCustomers[0]["ID"].ToString() };
+                        returnValue = new ReferenceType { name = _dvCustomers[0]["FullName"].ToString(), Value = _dvCustomers[0]["ListID"].ToString() };
                     else
                         log.Info((string.Format("CustomerRef not found {0} or multiple {1}", CommonFunctions.FilterSafeString(customerName), _dvCustomers.Count)));
                 }

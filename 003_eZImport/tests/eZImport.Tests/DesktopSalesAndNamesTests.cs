@@ -18,14 +18,14 @@ namespace eZImport.Tests
         static readonly string Source = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "Data");
 
         /// <summary>Copies the sample files into the test's folder (screens write beside their mappings); returns the first.</summary>
-        static string Data(params string[] names)
+        internal static string Data(params string[] names)
         {
             foreach (string name in names) File.Copy(Path.Combine(Source, name), Path.Combine(Setup.Folder, name), true);
             return Path.Combine(Setup.Folder, names[0]);
         }
 
         /// <summary>Chooses the import type, the file and its mapping in the main window and presses OK.</summary>
-        static ReviewForm OpenFromHub(string importType, string file, string mapping)
+        internal static ReviewForm OpenFromHub(string importType, string file, string mapping)
         {
             var hub = new dlgSelectImportType();
             hub.Show();
@@ -37,12 +37,12 @@ namespace eZImport.Tests
             return (ReviewForm)hub.OwnedForms.Single();
         }
 
-        static void Click(Form form, string button) => ((Button)form.Controls.Find(button, true)[0]).PerformClick();
+        internal static void Click(Form form, string button) => ((Button)form.Controls.Find(button, true)[0]).PerformClick();
 
-        static string[] Cells(ReviewForm screen, string column) =>
+        internal static string[] Cells(ReviewForm screen, string column) =>
             screen.GetGrid().Rows.Select(r => Convert.ToString(r.Cells[column].Value)).ToArray();
 
-        static XElement Company() => XDocument.Load(Environment.GetEnvironmentVariable("QBFC_COMPANY")).Root;
+        internal static XElement Company() => XDocument.Load(Environment.GetEnvironmentVariable("QBFC_COMPANY")).Root;
 
         static XElement Named(string kind, string name) =>
             Company().Elements(kind + "Ret").SingleOrDefault(e => (string)e.Element("Name") == name);
