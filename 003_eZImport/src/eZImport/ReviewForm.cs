@@ -82,8 +82,9 @@ namespace eZImport
         protected override void OnFormClosing(FormClosingEventArgs e)
         {
             // Both OnFormClosing and OnClosed call Program.CloseApplication when CloseApp is set,
-            // so that method runs twice on one close.
-            if (CloseApp) Program.CloseApplication();
+            // so that method runs twice on one close. The closing that Application.Exit itself
+            // raises is not answered with another exit.
+            if (CloseApp && e.CloseReason != CloseReason.ApplicationExitCall) Program.CloseApplication();
         }
 
         protected override void OnClosed(EventArgs e)
