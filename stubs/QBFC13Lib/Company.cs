@@ -81,6 +81,7 @@ namespace QBFC13Lib
         void Do(string name, XElement rq, XElement rs)
         {
             if (Handlers.TryGetValue(name, out var handle)) { handle(this, rq, rs); return; }
+            if (name == "JournalEntryAdd") Balanced(rq);
             var m = Regex.Match(name, "^(.+)(Add|Mod|Query)$");
             var kind = m.Groups[1].Value;
             var answer = m.Groups[2].Value != "Query" ? kind + "Ret" : Face(kind + "RetList") != null ? kind + "RetList" : "OR" + kind + "RetList";
@@ -88,6 +89,14 @@ namespace QBFC13Lib
             if (m.Groups[2].Value == "Add") Done(rs, answer, Add(kind, rq));
             else if (m.Groups[2].Value == "Mod") Done(rs, answer, Mod(kind, rq));
             else Found(rs, answer, Query(kind, rq), rq);
+        }
+
+        /// <summary>Refuses a journal entry whose debit lines and credit lines do not add up to the same amount.</summary>
+        static void Balanced(XElement rq)
+        {
+            decimal debits = rq.Descendants("JournalDebitLine").Sum(l => Number(l, "Amount")), credits = rq.Descendants("JournalCreditLine").Sum(l => Number(l, "Amount"));
+            if (debits != credits)
+                throw new Refused(3035, string.Format(CultureInfo.InvariantCulture, "The journal entry is not in balance: its debits total {0:0.00} and its credits {1:0.00}.", debits, credits));
         }
 
         /// <summary>Requests that are not a plain add, mod or query of one kind of object.</summary>

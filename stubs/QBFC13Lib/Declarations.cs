@@ -179,7 +179,7 @@ namespace QBFC13Lib
         void Add(ENAssignToObject val);
         void AddAsString(string val);
     }
-    public interface IBillAdd : IQBBase
+    public partial interface IBillAdd : IQBBase
     {
         IQBBaseRef VendorRef { get; }
         IQBDateType DueDate { get; }
@@ -262,7 +262,7 @@ namespace QBFC13Lib
         IORBillQuery ORBillQuery { get; }
         IQBBoolType IncludeLineItems { get; }
     }
-    public interface IBillRet : IQBBase
+    public partial interface IBillRet : IQBBase
     {
         IQBIDType TxnID { get; }
         IQBBaseRef VendorRef { get; }
@@ -555,7 +555,7 @@ namespace QBFC13Lib
         IQBStringType Memo { get; }
         IDepositLineAddList DepositLineAddList { get; }
     }
-    public interface IDepositFilter : IQBBase {  }
+    public partial interface IDepositFilter : IQBBase {  }
     public interface IDepositInfo : IQBBase
     {
         IQBBaseRef AccountRef { get; }
@@ -567,7 +567,7 @@ namespace QBFC13Lib
     }
     public interface IDepositLineAdd : IQBBase { IORDepositLineAdd ORDepositLineAdd { get; } }
     public interface IDepositLineAddList : IQBBase { IDepositLineAdd Append(); }
-    public interface IDepositRet : IQBBase { IQBIDType TxnID { get; } }
+    public partial interface IDepositRet : IQBBase { IQBIDType TxnID { get; } }
     public interface IENAccountTypeList : IQBBase
     {
         int Count { get; }
@@ -785,7 +785,7 @@ namespace QBFC13Lib
         IQBDateTimeType TimeModified { get; }
         IQBStringType FullName { get; }
     }
-    public interface IItemLineAdd : IQBBase
+    public partial interface IItemLineAdd : IQBBase
     {
         IQBBaseRef ItemRef { get; }
         IQBBaseRef CustomerRef { get; }
@@ -1102,7 +1102,7 @@ namespace QBFC13Lib
     public interface IPayrollItemWageRetList : IQBBase { IPayrollItemWageRet GetAt(int index); int Count { get; } }
     public interface IPrefillAccountRef : IQBBase { IQBStringType FullName { get; } }
     public interface IPrefillAccountRefList : IQBBase { IPrefillAccountRef GetAt(int index); }
-    public interface IPurchaseOrderLineAdd : IQBBase {  }
+    public partial interface IPurchaseOrderLineAdd : IQBBase {  }
     public interface IPurchaseOrderLineGroupAdd : IQBBase {  }
     public interface IQBENAccountTypeType : IQBBase
     {
@@ -1458,7 +1458,7 @@ namespace QBFC13Lib
         IQBStringType Contact { get; }
         IQBStringType VendorTaxIdent { get; }
     }
-    public interface IVendorCreditAdd : IQBBase
+    public partial interface IVendorCreditAdd : IQBBase
     {
         IQBBaseRef VendorRef { get; }
         IQBBaseRef APAccountRef { get; }

@@ -39,9 +39,13 @@ namespace QBFC13Lib
 
         public object QBGet(string name, Type type)
         {
-            if (name == "Count") return Node.Elements().Count();
+            if (name == "Count") return Items().Count();
             if (name == "ortype") return EnumValue(type, Node.Elements().Select(e => e.Name.LocalName).FirstOrDefault());
             if (Face == typeof(IMsgSetResponse)) return Wrap(type, Node, true);
+            // A message set's request list is the set itself; a request's Detail is the request object.
+            if (Face == typeof(IMsgSetRequest) && name == "RequestList") return Wrap(type, Node, false);
+            if (Face == typeof(IRequest) && name == "Detail")
+                return Wrap(typeof(QBObject).Assembly.GetType("QBFC13Lib.I" + Regex.Replace(Node.Name.LocalName, "Rq$", "")), Node, false);
             if (Face == typeof(IResponse))
                 switch (name)
                 {
@@ -63,6 +67,9 @@ namespace QBFC13Lib
             }
             return Wrap(type, child, IsAnswer);
         }
+
+        /// <summary>The elements a list holds: a request list holds only the requests of its message set.</summary>
+        IEnumerable<XElement> Items() => Face == typeof(IRequestList) ? Node.Elements().Where(e => e.Name.LocalName.EndsWith("Rq")) : Node.Elements();
 
         public void QBSet(string name, object value) => Node.SetElementValue(name, Text(value));
 
@@ -102,7 +109,7 @@ namespace QBFC13Lib
                     Node.Add(item);
                     return Wrap(type, item, IsAnswer);
                 case "GetAt":
-                    var at = Node.Elements().ElementAt((int)args[0]);
+                    var at = Items().ElementAt((int)args[0]);
                     return type.IsInterface ? Wrap(type, at, IsAnswer) : Value(at.Value, type);
             }
             if (name.StartsWith("Append") && name.EndsWith("Rq"))

@@ -229,11 +229,11 @@ namespace eZImport
                     transactionRow["AccountRef.FullName"] = dvAccounts[0]["FullName"];
                 }
 
-                if (this._transactions.Columns.Contains("EntityRef.FullName"))
+                if (this._transactions.Columns.Contains("EntityRef.FullName") && !string.IsNullOrEmpty(transactionRow["EntityRef.FullName"].ToString()))
                 {
                     // Payees and classes match on text after a ":" in the full name, so only
                     // sub-entries can be resolved. The value is replaced only when exactly one
-                    // name matches.
+                    // name matches; an empty cell is left empty.
                     dvPayees.RowFilter = String.Format("FullName like '%:{0}%'",
                         CommonFunctions.FilterSafeString(transactionRow["EntityRef.FullName"].ToString()));
                     
@@ -243,7 +243,7 @@ namespace eZImport
                     }
                 }
 
-                if (this._transactions.Columns.Contains("ClassRef.FullName"))
+                if (this._transactions.Columns.Contains("ClassRef.FullName") && !string.IsNullOrEmpty(transactionRow["ClassRef.FullName"].ToString()))
                 {
                     dvClasses.RowFilter = String.Format("FullName like '%:{0}%'",
                         CommonFunctions.FilterSafeString(transactionRow["ClassRef.FullName"].ToString()));

@@ -140,23 +140,23 @@ namespace eZImport
 					{
 						_PORefNos.Add(_transactions.Rows[i][refNumberOrTxnID].ToString(), 0.0M);
 
-						if (_transactions.Columns.Contains("Vendor"))
+						if (_transactions.Columns.Contains("VendorRef.FullName"))
 						{
 							// The pattern only matches list names ending in a colon followed by
 							// the file value. The file value is replaced only when exactly one
 							// entry matches; otherwise AccountNumber is tried, and with no single
 							// match the value stays as read.
-							_dvVendors.RowFilter = "FullName like '%:" + CommonFunctions.FilterSafeString(_transactions.Rows[i]["Vendor"].ToString()) + "'";
+							_dvVendors.RowFilter = "FullName like '%:" + CommonFunctions.FilterSafeString(_transactions.Rows[i]["VendorRef.FullName"].ToString()) + "'";
 							if (_dvVendors.Count == 1)
 							{
-								_transactions.Rows[i]["Vendor"] = _dvVendors[0]["FullName"];
+								_transactions.Rows[i]["VendorRef.FullName"] = _dvVendors[0]["FullName"];
 							}
 							else
 							{
-								_dvVendors.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(_transactions.Rows[i]["Vendor"].ToString()) + "'";
+								_dvVendors.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(_transactions.Rows[i]["VendorRef.FullName"].ToString()) + "'";
 								if (_dvVendors.Count == 1)
 								{
-									_transactions.Rows[i]["Vendor"] = _dvVendors[0]["FullName"];
+									_transactions.Rows[i]["VendorRef.FullName"] = _dvVendors[0]["FullName"];
 								}
 							}
 						}
@@ -218,8 +218,7 @@ namespace eZImport
 					{
 						totalAmount += decimal.Parse(iRow["Amount"].ToString());
 						// Every line's key must already be in _PORefNos, or the dictionary indexer
-						// throws. This branch keys by TxnID, while the Quantity/Cost branch below
-						// keys by TransactionRefNumber.
+						// throws. Both branches key by the line's TxnID.
 						_PORefNos[iRow["TxnID"].ToString()] += decimal.Parse(iRow["Amount"].ToString());
 					}
 					else if (isCalculationColumns)
@@ -228,7 +227,7 @@ namespace eZImport
 						// columns exist. For example, 3 × 12.50 adds 37.50 to the grand total and
 						// to that order. decimal.Parse throws on a blank or non-numeric value.
 						totalAmount += decimal.Parse(iRow["Quantity"].ToString()) * decimal.Parse(iRow["Cost"].ToString());
-						_PORefNos[iRow["TransactionRefNumber"].ToString()] += decimal.Parse(iRow["Quantity"].ToString()) * decimal.Parse(iRow["Cost"].ToString());
+						_PORefNos[iRow["TxnID"].ToString()] += decimal.Parse(iRow["Quantity"].ToString()) * decimal.Parse(iRow["Cost"].ToString());
 					}
 
 					if (hasCustomer)

@@ -139,6 +139,10 @@ namespace eZImport
                 hasCustomerAdd = _payeeFileMapping.FileMappings.Rows.Count > 1;
             }
 
+            if (!string.IsNullOrEmpty(dataMappingFileName))
+            {
+                _dataMappings = new DataMappings(dataMappingFileName);
+            }
 
             _fileSelected = filename;
 
@@ -168,7 +172,7 @@ namespace eZImport
             _depositLines = new DataTable();
             if (hasExLines) FileReaderBase.ReadDataFile(filename, ref _expenseLines, _expenseLineFileMapping.FileMappings);
             if (hasLines) FileReaderBase.ReadDataFile(filename, ref _lineItems, _lineItemFileMapping.FileMappings);
-            if (hasSoLines) FileReaderBase.ReadDataFile(filename, ref _depositLines, _lineItemFileMapping.FileMappings);
+            if (hasSoLines) FileReaderBase.ReadDataFile(filename, ref _depositLines, _depositLineFileMapping.FileMappings);
             if ((hasVendorAdd)||(hasCustomerAdd))
             {
                 if (!_payeesToAdd.Columns.Contains("Status")) _payeesToAdd.Columns.Add("Status");
@@ -628,26 +632,26 @@ namespace eZImport
 
                 #region cross cache the payee from bank data to
 
-                // Before the payee list is built, each non-empty Vendor cell is replaced by the
+                // Before the payee list is built, each non-empty payee cell is replaced by the
                 // matching vendor's full name when exactly one vendor matches by the ":name"
                 // suffix or by account number.
                 for (int i = 0; i < x; i++)
                 {
-                    if (_transactions.Columns.Contains("Vendor") && !string.IsNullOrEmpty(_transactions.Rows[j]["Vendor"].ToString())) 
+                    if (_transactions.Columns.Contains("PayeeEntityRef.FullName") && !string.IsNullOrEmpty(_transactions.Rows[j]["PayeeEntityRef.FullName"].ToString())) 
                     {
                         _dvPayees.RowFilter = $"FullName like '%:{
-                                CommonFunctions.FilterSafeString(_transactions.Rows[j]["Vendor"].ToString())}'";
+                                CommonFunctions.FilterSafeString(_transactions.Rows[j]["PayeeEntityRef.FullName"].ToString())}'";
                         if (_dvPayees.Count == 1)
                         {
-                            _transactions.Rows[j]["Vendor"] = _dvPayees[0]["FullName"];
+                            _transactions.Rows[j]["PayeeEntityRef.FullName"] = _dvPayees[0]["FullName"];
                         }
                         else
                         {
                             _dvPayees.RowFilter = $"AccountNumber like '%:{
-                                    CommonFunctions.FilterSafeString(_transactions.Rows[j]["Vendor"].ToString())}'";
+                                    CommonFunctions.FilterSafeString(_transactions.Rows[j]["PayeeEntityRef.FullName"].ToString())}'";
                             if (_dvPayees.Count == 1)
                             {
-                                _transactions.Rows[j]["Vendor"] = _dvPayees[0]["FullName"];
+                                _transactions.Rows[j]["PayeeEntityRef.FullName"] = _dvPayees[0]["FullName"];
                             }
                         }
                     }
