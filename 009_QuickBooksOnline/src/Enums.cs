@@ -124,6 +124,15 @@ namespace QuickBooksOnline
 
         /// <remarks/>
         SalesItemLineDetail,
+
+        /// <remarks/>
+        ItemBasedExpenseLineDetail,
+
+        /// <remarks/>
+        DepositLineDetail,
+
+        /// <remarks/>
+        JournalEntryLineDetail,
     }
 
     /// <remarks/>

@@ -2,12 +2,14 @@
 //   GET  /v3/company/{realm}/query?query=select ...     (Query.cs)
 //   POST /v3/company/{realm}/{entity}                   entity XML; adds it (new Id, SyncToken 0),
 //                                                       or updates it when it carries Id/SyncToken
+//                                                       (a JournalEntry must balance)
 //   GET  /v3/company/{realm}/{entity}/{id}, companyinfo/{realm}
 // Every call needs "Authorization: Bearer <access token>" issued for that realm. Answers are XML
 // in the namespace http://schema.intuit.com/finance/v3; refusals are Faults with HTTP 400.
 // Entities are kept as plain XML elements, one company file per realm (Companies).
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Xml;
@@ -177,6 +179,21 @@ namespace QboServer
                     .Any(x => string.Equals((string)x.Element(Ns + key), value, StringComparison.OrdinalIgnoreCase)))
                     throw new FaultException("6240", "Duplicate Name Exists Error",
                         "The name supplied already exists. : " + value);
+            }
+            if (entity == "JournalEntry")
+            {
+                // Its debit lines and its credit lines must total the same.
+                decimal debits = 0, credits = 0;
+                foreach (XElement line in e.Elements(Ns + "Line"))
+                {
+                    string posting = (string)line.Element(Ns + "JournalEntryLineDetail")?.Element(Ns + "PostingType");
+                    decimal amount = (decimal?)line.Element(Ns + "Amount") ?? 0;
+                    if (posting == "Debit") debits += amount;
+                    else if (posting == "Credit") credits += amount;
+                }
+                if (debits != credits)
+                    throw new FaultException("6000", "Business Validation Error", string.Format(CultureInfo.InvariantCulture,
+                        "The journal entry is not in balance: its debits total {0:0.00} and its credits {1:0.00}.", debits, credits));
             }
             foreach (XElement reference in e.Descendants().Where(x => x.Name.LocalName.EndsWith("Ref")))
             {

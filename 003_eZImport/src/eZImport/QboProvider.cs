@@ -743,36 +743,162 @@ namespace eZImport
             }
         }
 
+        /// <summary>
+        /// Adds the one journal entry whose lines the view holds (the screen filters it to one
+        /// RefNumber); its number and date come from the first line. A line with a debit amount
+        /// posts as a debit, any other as a credit. False, with the names not found or the
+        /// service's message, when the entry is not added.
+        /// </summary>
         public override bool AddJournalEntry(ref DataView journalEntries, ref string message)
         {
             bool returnValue = false;
+            message = string.Empty;
+            try
+            {
+                DataRow first = journalEntries[0].Row;
+                JournalEntry _JournalEntry = new JournalEntry();
+                _JournalEntry.DocNumber = RowText(first, "RefNumber");
+                SetTxnDate(_JournalEntry, first);
+                // Always sent, as false: the file's entries are not adjusting entries.
+                _JournalEntry.Adjustment = false;
+                _JournalEntry.AdjustmentSpecified = true;
 
+                List<Line> _Lines = new List<Line>();
+                foreach (DataRowView row in journalEntries)
+                    _Lines.Add(GetJournalLine(row.Row, ref message));
+                _JournalEntry.Line = _Lines.ToArray();
+
+                if (message.Length == 0)
+                {
+                    _DataService.Add<JournalEntry>(_JournalEntry);
+                    returnValue = true;
+                }
+            }
+            catch (Exception ex)
+            {
+                log.Error(MethodBase.GetCurrentMethod().Name, ex);
+                message = ex.Message;
+            }
 
             Program.Logger.Info("Qb Import Journal Entry.  Status: " + returnValue.ToString());
             return returnValue;
         }
 
+        /// <summary>
+        /// One journal line: the debit (or else the credit) amount, the memo, the account and, when
+        /// given, the name (vendor, customer or employee), class, location and billable flag. Names
+        /// not found are added to message.
+        /// </summary>
+        private Line GetJournalLine(DataRow lineItem, ref string message)
+        {
+            decimal debit = RowDecimal(lineItem, "DebitAmount") ?? 0;
+            decimal credit = RowDecimal(lineItem, "CreditAmount") ?? 0;
+            var detail = new JournalEntryLineDetail { PostingType = debit != 0 ? PostingTypeEnum.Debit : PostingTypeEnum.Credit, PostingTypeSpecified = true };
+            if (Accounts != null) detail.AccountRef = LineReference(lineItem, "AccountRef.FullName", GetAccountReference, ref message);
+            ReferenceType entity = LineReference(lineItem, "EntityRef.FullName", GetPayeeReference, ref message);
+            if (entity != null)
+                detail.Entity = new EntityTypeRef { Type = (EntityTypeEnum)Enum.Parse(typeof(EntityTypeEnum), entity.type), TypeSpecified = true, EntityRef = entity };
+            if (RowText(lineItem, "ClassRef.FullName") != null && Classes != null)
+                detail.ClassRef = LineReference(lineItem, "ClassRef.FullName", GetClassReference, ref message);
+            if (RowText(lineItem, "Location") != null && Locations != null)
+                detail.DepartmentRef = LineReference(lineItem, "Location", GetLocationReference, ref message);
+            if (RowText(lineItem, "IsBillable") != null && Convert.ToBoolean(lineItem["IsBillable"]))
+            {
+                detail.BillableStatus = BillableStatusEnum.Billable;
+                detail.BillableStatusSpecified = true;
+            }
+            return new Line
+            {
+                Amount = Math.Round(debit != 0 ? debit : credit, 2), AmountSpecified = true, Description = RowText(lineItem, "Memo"),
+                DetailType = LineDetailTypeEnum.JournalEntryLineDetail, DetailTypeSpecified = true, Item = detail,
+            };
+        }
+
+        /// <summary>Exact DocNumber match. A query failure is logged and reported as not found.</summary>
         public override bool HasJournalEntry(DataRow row)
         {
-            
             bool returnValue = false;
             string JeProperty = row["RefNumber"].ToString();
+            try
+            {
+                returnValue = QueryByDocNumber<JournalEntry>(JeProperty).Count > 0;
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasJournalEntry threw exception for " + JeProperty, ex);
+            }
             Program.Logger.Info("Qb Import Journal Entry.  Status: " + returnValue.ToString());
             return returnValue;
         }
+
+        /// <summary>
+        /// True when a bill or a vendor credit has the number (the screen imports both from one
+        /// file); txnId and editSequence are then the Id and SyncToken of the one found.
+        /// </summary>
         public override bool HasBill(string refno, ref string txnId, ref string editSequence)
         {
-
             bool returnValue = false;
-            
+            try
+            {
+                IntuitEntity found = QueryByDocNumber<Bill>(refno).Cast<IntuitEntity>().Concat(QueryByDocNumber<VendorCredit>(refno)).FirstOrDefault();
+                if (found != null)
+                {
+                    txnId = found.Id;
+                    editSequence = found.SyncToken;
+                    returnValue = true;
+                }
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasBill threw exception for " + refno, ex);
+            }
 
             return returnValue;
         }
+
+        /// <summary>The transactions of type T whose DocNumber is refno, and that meet the condition ("Field='value' AND ") given.</summary>
+        private ReadOnlyCollection<T> QueryByDocNumber<T>(string refno, string condition = "") where T : IntuitEntity
+        {
+            return new QueryService<T>(_ServiceContext).ExecuteIdsQuery(string.Format("SELECT * FROM {0} WHERE {1}DocNumber='{2}'", typeof(T).Name, condition, EscapeQueryValue(refno)));
+        }
+
+        /// <summary>
+        /// The checks or card transactions (paymentType) of the account whose number is refno, as
+        /// the adds store it; a number may recur in other accounts. None when the account is
+        /// unknown.
+        /// </summary>
+        private IEnumerable<Purchase> AccountPurchases(string refno, string account, PaymentTypeEnum paymentType)
+        {
+            ReferenceType accountRef = Accounts != null ? GetAccountReference(account) : null;
+            if (accountRef == null) return Enumerable.Empty<Purchase>();
+            return QueryByDocNumber<Purchase>(PurchaseDocNumber(refno, paymentType == PaymentTypeEnum.Check), string.Format("PaymentType='{0}' AND ", paymentType))
+                .Where(p => p.AccountRef != null && p.AccountRef.Value == accountRef.Value);
+        }
+
+        /// <summary>
+        /// The number a check or card transaction is stored under: the service keeps at most 11
+        /// characters, so a longer number keeps its rightmost 11, the part that varies between
+        /// documents; a check's number first loses its spaces and leading zeros.
+        /// </summary>
+        private static string PurchaseDocNumber(string refno, bool check)
+        {
+            if (refno == null) return null;
+            if (check) refno = refno.Trim().TrimStart('0');
+            return refno.Length > 11 ? refno.Substring(refno.Length - 11, 11) : refno;
+        }
+
         public override bool HasCheck(string refno, string bankAccount)
         {
 
             bool returnValue = false;
-            
+            try
+            {
+                returnValue = AccountPurchases(refno, bankAccount, PaymentTypeEnum.Check).Any();
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasCheck threw exception for " + refno, ex);
+            }
 
             Program.Logger.Info("Qb Has Check.  Status: " + returnValue.ToString());
             
@@ -780,29 +906,33 @@ namespace eZImport
         }
         public override void CheckAdd(ref DataRow check)
         {
-            
-            try
-            {
-                log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
-            }
-            catch (Exception ex)
-            {
-                log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                check["Status"] = "Error";
-                check["StatusMessage"] = ex.Message;
-            }
+            TransactionAdd(check, CheckAddBuildRequest);
         }
 
-        public void CheckAddBuildRequest(DataRow check)
+        public Purchase CheckAddBuildRequest(DataRow check)
         {
-            
+            return PurchaseBuildRequest(check, PaymentTypeEnum.Check, false);
         }
 
+        /// <summary>
+        /// A deposit has no number to find it by: it is matched by its date, account and total
+        /// (amount).
+        /// </summary>
         public override bool HasDeposit(double amount, string bankAccount, DateTime txnDate)
         {
 
             bool returnValue = false;
-
+            try
+            {
+                ReferenceType accountRef = Accounts != null ? GetAccountReference(bankAccount) : null;
+                if (accountRef != null)
+                    returnValue = new QueryService<Deposit>(_ServiceContext).ExecuteIdsQuery(string.Format("SELECT * FROM Deposit WHERE TxnDate='{0:yyyy-MM-dd}'", txnDate))
+                        .Any(d => d.DepositToAccountRef != null && d.DepositToAccountRef.Value == accountRef.Value && Math.Round(d.TotalAmt, 2) == Math.Round((decimal)amount, 2));
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasDeposit threw exception for " + bankAccount, ex);
+            }
 
             Program.Logger.Info("Qb Has Deposit.  Status: " + returnValue.ToString());
 
@@ -810,21 +940,121 @@ namespace eZImport
         }
         public override void DepositAdd(ref DataRow deposit)
         {
-            
+            TransactionAdd(deposit, DepositAddBuildRequest);
+        }
+
+        /// <summary>
+        /// The deposit of a statement row: into the bank account, its number, date, memo and total,
+        /// and one line of the total on the row's account from the payee.
+        /// </summary>
+        private Deposit DepositAddBuildRequest(DataRow deposit)
+        {
+            decimal amount = Math.Abs(decimal.Parse(deposit["TotalAmount"].ToString()));
+            Deposit _Deposit = new Deposit { TotalAmt = amount, TotalAmtSpecified = true, DocNumber = RowText(deposit, "RefNumber"), PrivateNote = RowText(deposit, "Memo") };
+            if (Accounts != null) _Deposit.DepositToAccountRef = SalesReference(deposit, "BankAccountRef.FullName", GetAccountReference);
+            if (RowText(deposit, "Location") != null && Locations != null) _Deposit.DepartmentRef = SalesReference(deposit, "Location", GetLocationReference);
+            SetTxnDate(_Deposit, deposit);
+            _Deposit.Line = new[] { StatementLine(deposit, amount, true) };
+            return _Deposit;
+        }
+
+        /// <summary>
+        /// The Purchase of a statement row, as checks and card transactions are posted: the bank or
+        /// card account, the payee (vendor, customer or employee), location, number, date, memo and
+        /// total (a card credit flagged Credit), and one line of the total.
+        /// </summary>
+        private Purchase PurchaseBuildRequest(DataRow row, PaymentTypeEnum paymentType, bool credit)
+        {
+            decimal amount = Math.Abs(decimal.Parse(row["TotalAmount"].ToString()));
+            Purchase _Purchase = new Purchase { PaymentType = paymentType, PaymentTypeSpecified = true, TotalAmt = amount, TotalAmtSpecified = true, Credit = credit, CreditSpecified = credit };
+            if (Accounts != null) _Purchase.AccountRef = SalesReference(row, "BankAccountRef.FullName", GetAccountReference);
+            _Purchase.EntityRef = SalesReference(row, "PayeeEntityRef.FullName", GetPayeeReference);
+            if (RowText(row, "Location") != null && Locations != null) _Purchase.DepartmentRef = SalesReference(row, "Location", GetLocationReference);
+            _Purchase.DocNumber = PurchaseDocNumber(RowText(row, "RefNumber"), paymentType == PaymentTypeEnum.Check);
+            SetTxnDate(_Purchase, row);
+            // A check carries the memo as its Memo, a card transaction as its PrivateNote.
+            if (paymentType == PaymentTypeEnum.Check) _Purchase.Memo = RowText(row, "Memo");
+            else _Purchase.PrivateNote = RowText(row, "Memo");
+            _Purchase.Line = new[] { StatementLine(row, amount, false) };
+            return _Purchase;
+        }
+
+        /// <summary>
+        /// The one line of a statement row's total: for a deposit, on the row's account from the
+        /// payee; otherwise item based when the row names an item (quantity 1 at the total as its
+        /// price), else on the row's account, with the customer and billable flag. Both carry the
+        /// memo and class. Names not found set the row to Error.
+        /// </summary>
+        private Line StatementLine(DataRow row, decimal amount, bool deposit)
+        {
+            var line = new Line { Amount = amount, AmountSpecified = true, Description = RowText(row, "Memo"), DetailTypeSpecified = true };
+            ReferenceType classRef = RowText(row, "ClassRef.FullName") != null && Classes != null ? SalesReference(row, "ClassRef.FullName", GetClassReference) : null;
+            ReferenceType customerRef = RowText(row, "CustomerRef.FullName") != null && Customers != null ? SalesReference(row, "CustomerRef.FullName", GetCustomerReference) : null;
+            bool billable = RowText(row, "Billable") != null && Convert.ToBoolean(row["Billable"]);
+            if (deposit)
+            {
+                line.DetailType = LineDetailTypeEnum.DepositLineDetail;
+                line.Item = new DepositLineDetail
+                {
+                    AccountRef = Accounts != null ? SalesReference(row, "AccountRef.FullName", GetAccountReference) : null,
+                    Entity = SalesReference(row, "PayeeEntityRef.FullName", GetPayeeReference),
+                    ClassRef = classRef,
+                };
+            }
+            else if (RowText(row, "ItemRef.FullName") != null && Items != null)
+            {
+                line.DetailType = LineDetailTypeEnum.ItemBasedExpenseLineDetail;
+                line.Item = new ItemBasedExpenseLineDetail
+                {
+                    ItemRef = SalesReference(row, "ItemRef.FullName", GetItemReference), Qty = 1, QtySpecified = true,
+                    Item = amount, ItemElementName = ItemChoiceType1.UnitPrice,
+                    CustomerRef = customerRef, ClassRef = classRef, BillableStatus = BillableStatusEnum.Billable, BillableStatusSpecified = billable,
+                };
+            }
+            else
+            {
+                line.DetailType = LineDetailTypeEnum.AccountBasedExpenseLineDetail;
+                line.Item = new AccountBasedExpenseLineDetail
+                {
+                    AccountRef = Accounts != null ? SalesReference(row, "AccountRef.FullName", GetAccountReference) : null,
+                    CustomerRef = customerRef, ClassRef = classRef, BillableStatus = BillableStatusEnum.Billable, BillableStatusSpecified = billable,
+                };
+            }
+            return line;
+        }
+
+        /// <summary>
+        /// Builds the transaction from the row and sends it when no name was missing (Status still
+        /// empty). The row ends Imported, or Error with the names not found or the service's
+        /// message.
+        /// </summary>
+        private void TransactionAdd<T>(DataRow row, Func<DataRow, T> build) where T : IntuitEntity
+        {
             try
             {
+                row["Status"] = string.Empty;
+                row["StatusMessage"] = string.Empty;
+                T transaction = build(row);
+                if (string.IsNullOrEmpty(row["Status"].ToString()))
+                {
+                    _DataService.Add<T>(transaction);
+                    row["Status"] = "Imported";
+                }
             }
             catch (Exception ex)
             {
-                log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                deposit["Status"] = "Error";
-                deposit["StatusMessage"] = ex.Message;
+                log.Error(typeof(T).Name + " Add", ex);
+                row["Status"] = "Error";
+                row["StatusMessage"] = ex.Message;
             }
         }
 
-        private void DepositAddBuildRequest(DataRow deposit)
+        /// <summary>The transaction date from the row's TxnDate, when given.</summary>
+        private static void SetTxnDate(Transaction transaction, DataRow row)
         {
-            
+            if (RowText(row, "TxnDate") == null) return;
+            transaction.TxnDate = DateTime.Parse(RowText(row, "TxnDate"));
+            transaction.TxnDateSpecified = true;
         }
 
 
@@ -832,7 +1062,14 @@ namespace eZImport
         {
 
             bool returnValue = false;
-
+            try
+            {
+                returnValue = AccountPurchases(refno, ccAccount, PaymentTypeEnum.CreditCard).Any(p => !p.Credit);
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasCreditCardCharge threw exception for " + refno, ex);
+            }
 
             
             Program.Logger.Info("Qb Has CreditCardCharge.  Status: " + returnValue.ToString());
@@ -840,12 +1077,19 @@ namespace eZImport
         }
 
 
+        /// <summary>A payment to the card account is a card credit.</summary>
         public override bool HasCreditCardPayment(string refno, string ccAccount)
         {
 
             bool returnValue = false;
-
-            
+            try
+            {
+                returnValue = AccountPurchases(refno, ccAccount, PaymentTypeEnum.CreditCard).Any(p => p.Credit);
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasCreditCardPayment threw exception for " + refno, ex);
+            }
 
             Program.Logger.Info("Qb Has CreditCardPayment.  Status: " + returnValue.ToString());
             return returnValue;
@@ -853,44 +1097,22 @@ namespace eZImport
 
         public override void CreditCardChargeAdd(ref DataRow charge)
         {
-            
-            try
-            {
-                log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
-            }
-            catch (Exception ex)
-            {
-                log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                charge["Status"] = "Error";
-                charge["StatusMessage"] = ex.Message;
-            }
+            TransactionAdd(charge, CreditCardChargeBuild);
         }
 
-        private void CreditCardChargeBuild(DataRow charge)
+        private Purchase CreditCardChargeBuild(DataRow charge)
         {
-
-
+            return PurchaseBuildRequest(charge, PaymentTypeEnum.CreditCard, false);
         }
-        private void CreditCardCreditBuild(DataRow charge)
+        private Purchase CreditCardCreditBuild(DataRow charge)
         {
-
-
+            return PurchaseBuildRequest(charge, PaymentTypeEnum.CreditCard, true);
         }
 
         public override void CreditCardCreditAdd(ref DataRow payment)
         {
-            try
-            {
-                log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
-            }
-            catch (Exception ex)
-            {
-                log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                payment["Status"] = "Error";
-                payment["StatusMessage"] = ex.Message;
-            }
+            TransactionAdd(payment, CreditCardCreditBuild);
         }
-
         public override bool HasBillPaymentCheck(string refno)
         {
             bool returnValue = false;
@@ -1521,6 +1743,9 @@ namespace eZImport
                 // own errors, and a clean line after a failing one adds nothing.
                 foreach (DataRowView row in expenseLines)
                 {
+                    // A file row gives an expense line and an item line; the part it leaves empty
+                    // is not sent.
+                    if (RowText(row.Row, "AccountRef.FullName") == null && RowText(row.Row, "Amount") == null) continue;
                     _Lines.Add(GetExpenseLine(row.Row, ref message));
                     if (message.Length > 0)
                     {
@@ -1528,6 +1753,7 @@ namespace eZImport
                         bill["StatusMessage"] = string.Format("{0}Expense line has errors: {1}", bill["StatusMessage"], message);
                     }
                 }
+                AddItemLines(bill, itemLines, 1, _Lines);
                 _Bill.Line = _Lines.ToArray<Line>();
 
                 if (string.IsNullOrEmpty(bill["Status"].ToString()))
@@ -1595,10 +1821,13 @@ namespace eZImport
                     _VendorCredit.TxnDate = DateTime.Parse(credit["TxnDate"].ToString());
                     _VendorCredit.TxnDateSpecified = true;
                 }
+                // The number HasBill finds the credit by on the next import.
+                _VendorCredit.DocNumber = RowText(credit, "RefNumber");
 
                 string message = string.Empty;
                 foreach (DataRowView row in expenselines)
                 {
+                    if (RowText(row.Row, "AccountRef.FullName") == null && RowText(row.Row, "Amount") == null) continue;
                     // The negated amount is written through the DataRowView into the caller's
                     // expense-line row, so the row keeps the negative value after this method
                     // returns. A second call over the same view negates it again: 125.50 becomes
@@ -1611,6 +1840,7 @@ namespace eZImport
                         credit["StatusMessage"] = string.Format("{0}Expense line has errors: {1}", credit["StatusMessage"], message);
                     }
                 }
+                AddItemLines(credit, lineitems, -1, _Lines);
                 _VendorCredit.Line = _Lines.ToArray<Line>();
 
                 if (string.IsNullOrEmpty(credit["Status"].ToString()))
@@ -1632,10 +1862,18 @@ namespace eZImport
             }
         }
 
+        /// <summary>Exact DocNumber match. A query failure is logged and reported as not found.</summary>
         public override bool HasPurchaseOrder(string refno)
         {
             bool returnValue = false;
-
+            try
+            {
+                returnValue = QueryByDocNumber<PurchaseOrder>(refno).Count > 0;
+            }
+            catch (Exception ex)
+            {
+                Program.Logger.Info("HasPurchaseOrder threw exception for " + refno, ex);
+            }
 
             Program.Logger.Info("Qb Has PO.  Status: " + returnValue.ToString());
             return returnValue;
@@ -1643,15 +1881,106 @@ namespace eZImport
 
         public override void PurchaseOrderAdd(ref DataRow purchaseOrder, ref DataView lineitems)
         {
-            try
+            DataView lines = lineitems;
+            TransactionAdd(purchaseOrder, order => PurchaseOrderAddBuildRequest(order, lines));
+        }
+
+        /// <summary>
+        /// The purchase order of the header row: vendor, number, dates, memo and class, and an item
+        /// line for each of its line rows. Names not found set the row to Error.
+        /// </summary>
+        private PurchaseOrder PurchaseOrderAddBuildRequest(DataRow purchaseOrder, DataView lineitems)
+        {
+            PurchaseOrder _PurchaseOrder = new PurchaseOrder();
+            List<Line> _Lines = new List<Line>();
+            if (Vendors != null) _PurchaseOrder.VendorRef = SalesReference(purchaseOrder, "VendorRef.FullName", GetVendorReference);
+            if (RowText(purchaseOrder, "ClassRef.FullName") != null && Classes != null)
+                _PurchaseOrder.ClassRef = SalesReference(purchaseOrder, "ClassRef.FullName", GetClassReference);
+            _PurchaseOrder.DocNumber = RowText(purchaseOrder, "RefNumber");
+            _PurchaseOrder.Memo = RowText(purchaseOrder, "Memo");
+            SetTxnDate(_PurchaseOrder, purchaseOrder);
+            if (RowText(purchaseOrder, "DueDate") != null)
             {
-                log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name);
+                _PurchaseOrder.DueDate = DateTime.Parse(RowText(purchaseOrder, "DueDate"));
+                _PurchaseOrder.DueDateSpecified = true;
             }
-            catch (Exception ex)
+            if (RowText(purchaseOrder, "ExpectedDate") != null)
             {
-                log.Error(MethodBase.GetCurrentMethod().Name, ex);
-                purchaseOrder["StatusMessage"] = ex.Message;
+                _PurchaseOrder.ExpectedDate = DateTime.Parse(RowText(purchaseOrder, "ExpectedDate"));
+                _PurchaseOrder.ExpectedDateSpecified = true;
             }
+            AddItemLines(purchaseOrder, lineitems, 1, _Lines);
+            _PurchaseOrder.Line = _Lines.ToArray();
+            return _PurchaseOrder;
+        }
+
+        /// <summary>
+        /// Adds an item line for each line row that names an item (bills, vendor credits, purchase
+        /// orders); each line's names not found set the row to Error and go into its StatusMessage.
+        /// </summary>
+        private void AddItemLines(DataRow row, DataView lineitems, decimal sign, List<Line> lines)
+        {
+            string message = string.Empty;
+            foreach (DataRowView line in lineitems)
+            {
+                if (RowText(line.Row, "ItemRef.FullName") == null) continue;
+                lines.Add(GetItemExpenseLine(line.Row, sign, ref message));
+                if (message.Length > 0)
+                {
+                    row["Status"] = "Error";
+                    row["StatusMessage"] = string.Format("{0}Item line has errors: {1}", row["StatusMessage"], message);
+                }
+            }
+        }
+
+        /// <summary>
+        /// One item-based expense line: item, description, quantity, unit price (the Cost column),
+        /// amount (Amount, else quantity times cost), customer and class. A vendor credit (sign -1)
+        /// sends its negative amounts as positive ones. errorMessage is cleared on entry and holds
+        /// this line's names not found.
+        /// </summary>
+        private Line GetItemExpenseLine(DataRow lineItem, decimal sign, ref string errorMessage)
+        {
+            errorMessage = string.Empty;
+            var detail = new ItemBasedExpenseLineDetail();
+            if (Items != null) detail.ItemRef = LineReference(lineItem, "ItemRef.FullName", GetItemReference, ref errorMessage);
+            decimal? quantity = RowDecimal(lineItem, "Quantity"), cost = RowDecimal(lineItem, "Cost");
+            decimal? amount = RowDecimal(lineItem, "Amount") ?? quantity * cost;
+            if (quantity != null)
+            {
+                detail.Qty = sign < 0 ? Math.Abs(quantity.Value) : quantity.Value;
+                detail.QtySpecified = true;
+            }
+            if (cost != null)
+            {
+                detail.Item = sign < 0 ? Math.Abs(cost.Value) : cost.Value;
+                detail.ItemElementName = ItemChoiceType1.UnitPrice;
+            }
+            if (RowText(lineItem, "CustomerRef.FullName") != null && Customers != null)
+                detail.CustomerRef = LineReference(lineItem, "CustomerRef.FullName", GetCustomerReference, ref errorMessage);
+            if (RowText(lineItem, "ClassRef.FullName") != null && Classes != null)
+                detail.ClassRef = LineReference(lineItem, "ClassRef.FullName", GetClassReference, ref errorMessage);
+            return new Line
+            {
+                Amount = Math.Round(sign * (amount ?? 0), 2), AmountSpecified = amount != null, Description = RowText(lineItem, "Desc"),
+                DetailType = LineDetailTypeEnum.ItemBasedExpenseLineDetail, DetailTypeSpecified = true, Item = detail,
+            };
+        }
+
+        /// <summary>The reference of the name in the column, when given; a name not found is added to message.</summary>
+        private static ReferenceType LineReference(DataRow row, string column, Func<string, ReferenceType> lookup, ref string message)
+        {
+            string name = RowText(row, column);
+            ReferenceType reference = name == null ? null : lookup(name);
+            if (name != null && reference == null)
+                message = string.Format("{0}{1} not found in QBO.{2}", message, name, System.Environment.NewLine);
+            return reference;
+        }
+
+        /// <summary>The column's number, or null when the row has no such column or it is empty.</summary>
+        private static decimal? RowDecimal(DataRow row, string column)
+        {
+            return RowText(row, column) == null ? (decimal?)null : decimal.Parse(RowText(row, column));
         }
         public override void BillPaymentCheckAdd(ref DataRow billpayment)
         {
@@ -3180,7 +3509,8 @@ namespace eZImport
     
         /// <summary>
         /// Matches the vendor by full name, then by account number. Each step needs exactly one
-        /// row; zero or several end in null, which callers report as not found.
+        /// row; zero or several end in null, which callers report as not found. The Id comes from
+        /// ListID, where the vendor list and the screens that add a vendor put it.
         /// </summary>
         private ReferenceType GetVendorReference(string vendorName)
         {
@@ -3189,12 +3519,12 @@ namespace eZImport
             // it. _dvVendors must exist, so Vendors or GetVendors must have run first.
             _dvVendors.RowFilter = "FullName like '" + CommonFunctions.FilterSafeString(vendorName) + "'";
             if (_dvVendors.Count == 1)
-                returnValue = new ReferenceType { name = _dvVendors[0]["FullName"].ToString(), Value = _dvVendors[0]["ID"].ToString() };
+                returnValue = new ReferenceType { name = _dvVendors[0]["FullName"].ToString(), Value = _dvVendors[0]["ListID"].ToString() };
             else
             {
                 _dvVendors.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(vendorName) + "'";
                 if (_dvVendors.Count == 1)
-                    returnValue = new ReferenceType { name = _dvVendors[0]["FullName"].ToString(), Value = _dvVendors[0]["ID"].ToString() };
+                    returnValue = new ReferenceType { name = _dvVendors[0]["FullName"].ToString(), Value = _dvVendors[0]["ListID"].ToString() };
                 else
                     log.Info((string.Format("VendorRef not found {0} or multiple {1}", CommonFunctions.FilterSafeString(vendorName), _dvVendors.Count)));
             }
@@ -3290,6 +3620,32 @@ namespace eZImport
                 }
             }
             return returnValue;
+        }
+
+        /// <summary>
+        /// The vendor, customer or employee of that name, in the order the check payee list holds
+        /// them, with type naming its list; null when none has it. The lists are read on first use.
+        /// </summary>
+        private ReferenceType GetPayeeReference(string payeeName)
+        {
+            ReferenceType returnValue = Vendors != null ? GetVendorReference(payeeName) : null;
+            if (returnValue != null)
+            {
+                returnValue.type = "Vendor";
+                return returnValue;
+            }
+            returnValue = Customers != null ? GetCustomerReference(payeeName) : null;
+            if (returnValue != null)
+            {
+                returnValue.type = "Customer";
+                return returnValue;
+            }
+            if (Employees == null) return null;
+            _dvEmployees.RowFilter = "FullName like '" + CommonFunctions.FilterSafeString(payeeName) + "'";
+            if (_dvEmployees.Count == 1)
+                return new ReferenceType { name = _dvEmployees[0]["FullName"].ToString(), Value = _dvEmployees[0]["ListID"].ToString(), type = "Employee" };
+            log.Info(string.Format("Payee not found {0} or multiple {1}", CommonFunctions.FilterSafeString(payeeName), _dvEmployees.Count));
+            return null;
         }
 
         /// <summary>

@@ -470,6 +470,7 @@ namespace eZImport
 						{
 							DataRow newVendorRow = QBData.Vendors.NewRow();
 							newVendorRow["FullName"] = dr["VendorRef.FullName"];
+							newVendorRow["ListID"] = vendorRow["ListID"];
 							QBData.Vendors.Rows.Add(newVendorRow);
 							QBData.QbProvider.PurchaseOrderAdd(ref dr, ref dvLines);
 						}

@@ -573,6 +573,7 @@ namespace eZImport
                             // for the same vendor find it and do not try to add it again.
                             DataRow drNewRow = QBData.Vendors.NewRow();
                             drNewRow["FullName"] = drRow["VendorRef.FullName"];
+                            drNewRow["ListID"] = drVendor["ListID"];
                             QBData.Vendors.Rows.Add(drNewRow);
 
                             // A negative total is sent as a vendor credit; zero or positive is

@@ -1096,6 +1096,7 @@ namespace eZImport
                                 // again.
                                 DataRow vend1 = QBData.Vendors.NewRow();
                                 vend1["FullName"] = tran["PayeeEntityRef.FullName"];
+                                vend1["ListID"] = row1["ListID"];
                                 QBData.Vendors.Rows.Add(vend1);
 
                             }
@@ -1103,6 +1104,7 @@ namespace eZImport
                             {
                                 DataRow vend1 = QBData.CustomersJobs.NewRow();
                                 vend1["FullName"] = tran["PayeeEntityRef.FullName"];
+                                vend1["ListID"] = row1["ListID"];
                                 QBData.CustomersJobs.Rows.Add(vend1);
                             }
 

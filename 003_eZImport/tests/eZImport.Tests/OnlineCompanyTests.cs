@@ -25,7 +25,7 @@ namespace eZImport.Tests
         }
 
         /// <summary>Chooses the import type, the file and its mapping for the chosen online company and presses OK.</summary>
-        static ReviewForm Open(dlgSelectImportType hub, string importType, string file, string mapping)
+        internal static ReviewForm Open(dlgSelectImportType hub, string importType, string file, string mapping)
         {
             var types = (ComboBox)hub.Controls.Find("cboImportType", true)[0];
             types.SelectedIndex = types.FindStringExact(importType);
