@@ -15,7 +15,7 @@ namespace eZImport.Tests
     /// </summary>
     public class DesktopSalesAndNamesTests
     {
-        static readonly string Source = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "Data");
+        internal static readonly string Source = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "Data");
 
         /// <summary>Copies the sample files into the test's folder (screens write beside their mappings); returns the first.</summary>
         internal static string Data(params string[] names)

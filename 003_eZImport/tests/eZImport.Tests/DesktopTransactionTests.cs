@@ -5,6 +5,7 @@ using System.Linq;
 using System.Windows.Forms;
 using System.Xml.Linq;
 using Xunit;
+using static eZImport.Tests.DesktopSalesAndNamesTests;
 
 namespace eZImport.Tests
 {
@@ -16,15 +17,6 @@ namespace eZImport.Tests
     /// </summary>
     public class DesktopTransactionTests
     {
-        static readonly string Source = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "Data");
-
-        /// <summary>Copies the sample files into the test's folder (screens write beside their mappings); returns the first.</summary>
-        static string Data(params string[] names)
-        {
-            foreach (string name in names) File.Copy(Path.Combine(Source, name), Path.Combine(Setup.Folder, name), true);
-            return Path.Combine(Setup.Folder, names[0]);
-        }
-
         /// <summary>
         /// Chooses the import type, the file, its mapping and a saved value mapping in the main window
         /// and presses OK; no message box may come up.
@@ -43,13 +35,6 @@ namespace eZImport.Tests
         }
 
         static void Import(ReviewForm screen) => Assert.Empty(QboServerFixture.Messages(() => Click(screen, "btnImport")));
-
-        static void Click(Form form, string button) => ((Button)form.Controls.Find(button, true)[0]).PerformClick();
-
-        static string[] Cells(ReviewForm screen, string column) =>
-            screen.GetGrid().Rows.Select(r => Convert.ToString(r.Cells[column].Value)).ToArray();
-
-        static XElement Company() => XDocument.Load(Environment.GetEnvironmentVariable("QBFC_COMPANY")).Root;
 
         static Dictionary<string, XElement> ByRef(string kind) => Company().Elements(kind + "Ret").ToDictionary(t => (string)t.Element("RefNumber"));
 
@@ -138,7 +123,7 @@ namespace eZImport.Tests
             Setup.DesktopCompany();
             Directory.CreateDirectory(Path.Combine(Setup.Folder, "DataMappings"));
             string values = Path.Combine(Setup.Folder, "DataMappings", "bank.evretix_d_bk");
-            File.Copy(Path.Combine(Source, "bank.evretix_d_bk"), values, true);
+            File.Copy(Path.Combine(DesktopSalesAndNamesTests.Source, "bank.evretix_d_bk"), values, true);
             ReviewForm screen = OpenFromHub(importType, Data(file, mapping), mapping, values);
             Import(screen);
 
