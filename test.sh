@@ -3,7 +3,7 @@
 # Writes the totals to .ci/totals ("passed failed") and exits non-zero on any failure.
 cd "$(dirname "$0")"
 missing=""
-for p in mono-complete xvfb xauth make gcc libssl-dev; do dpkg -s $p >/dev/null 2>&1 || missing="$missing $p"; done
+for p in mono-complete xvfb xauth make gcc libssl-dev openssl; do dpkg -s $p >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
   apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing || exit 1
 fi
