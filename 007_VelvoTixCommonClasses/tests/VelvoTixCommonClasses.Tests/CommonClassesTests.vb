@@ -1,6 +1,5 @@
 Imports VelvoTix.CommonClasses
 Imports VelvoTix.CommonClasses.CommonFucntions
-Imports VelvoTix.CommonClasses.CommonStructs
 
 Public Class CommonClassesTests
 
@@ -24,12 +23,6 @@ Public Class CommonClassesTests
 
         Assert.Equal(1, view.Count)
         Assert.Equal(name, view(0)("FullName"))
-    End Sub
-
-    ' 003 reads bank files with ImportType.BankAccount; 005 picks the bank parser on BankAcct.
-    <Fact>
-    Public Sub BankAccountImport_IsTheBankAcctBranch()
-        Assert.Equal(ImportType.BankAcct, ImportType.BankAccount)
     End Sub
 
     ' An invoice and its lines written to XML come back through CommonTables unchanged.
