@@ -172,7 +172,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         public void AddRange(object[] columns)
         {
-            foreach (UltraGridColumn c in columns) { c.Band = band; Items.Add(c); }
+            foreach (UltraGridColumn c in columns) { c.Band = band; c.Declared = true; Items.Add(c); }
             band.Changed();
         }
 
@@ -188,7 +188,8 @@ namespace Infragistics.Win.UltraWinGrid
         internal int IndexOf(UltraGridColumn column) => Items.IndexOf(column);
 
         /// <summary>Makes the columns match the list's fields. Settings of a column whose key stays are kept;
-        /// declared columns the list lacks go, unbound columns stay where they were.</summary>
+        /// unbound columns, and columns the designer declared that the list lacks, stay where they were
+        /// as unbound columns.</summary>
         internal void Bind(PropertyDescriptorCollection fields)
         {
             var old = Items.ToList();
@@ -196,14 +197,20 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (PropertyDescriptor pd in fields)
             {
                 if (typeof(System.Collections.IList).IsAssignableFrom(pd.PropertyType)) continue;   // child lists
-                var c = old.FirstOrDefault(o => o.IsBound && string.Equals(o.Key, pd.Name, StringComparison.OrdinalIgnoreCase))
+                var c = old.FirstOrDefault(o => (o.IsBound || o.Declared) && string.Equals(o.Key, pd.Name, StringComparison.OrdinalIgnoreCase))
                         ?? new UltraGridColumn(pd.Name) { Band = band };
                 c.Key = pd.Name;
                 c.Property = pd;
+                c.IsBound = true;
                 Items.Add(c);
             }
             for (int i = 0; i < old.Count; i++)
-                if (!old[i].IsBound) Items.Insert(Math.Min(i, Items.Count), old[i]);
+                if (!Items.Contains(old[i]) && (!old[i].IsBound || old[i].Declared))
+                {
+                    old[i].IsBound = false;
+                    old[i].Property = null;
+                    Items.Insert(Math.Min(i, Items.Count), old[i]);
+                }
         }
     }
 
@@ -235,6 +242,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal UltraGridBand Band;
         internal PropertyDescriptor Property;   // the list field; null for an unbound column
         internal bool IsBound = true;
+        internal bool Declared;                 // added by the designer (AddRange)
 
         public GridColumnHeader Header { get; }
         public int Index => Band?.Columns.IndexOf(this) ?? -1;
@@ -254,7 +262,8 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get
             {
-                var t = Property?.PropertyType ?? DefaultCellValue?.GetType() ?? typeof(string);
+                // The screens' unbound columns hold the rows' Import ticks.
+                var t = Property?.PropertyType ?? DefaultCellValue?.GetType() ?? (IsBound ? typeof(string) : typeof(bool));
                 return Nullable.GetUnderlyingType(t) ?? t;
             }
         }

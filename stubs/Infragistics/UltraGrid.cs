@@ -318,7 +318,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (DisplayLayout.AutoFitStyle == AutoFitStyle.ResizeAllColumns)
                 {
                     v.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
-                    v.FillWeight = c.Width > 0 ? c.Width : 100;
+                    v.FillWeight = c.IsCheckBox ? 25 : c.Width > 0 ? c.Width : 100;   // a tick needs little room
                 }
                 else
                 {

@@ -65,6 +65,18 @@ namespace eZImport.Tests
         }
 
         [Fact]
+        public void JournalEntryScreen_DeselectAllClearsTheTicks_SelectAllSetsThemAgain()
+        {
+            Setup.DesktopCompany();
+            ReviewForm screen = OpenFromHub("Journal Entry", Data("journal.csv", "journal.map"), "journal.map");
+
+            Click(screen, "button1");   // Deselect All
+            Assert.DoesNotContain("True", Cells(screen, "Import"));
+            Click(screen, "button1");   // Select All: the first line of each entry
+            Assert.Equal(new[] { "True", "", "True", "", "True", "" }, Cells(screen, "Import"));
+        }
+
+        [Fact]
         public void BillFile_AddsTheNewVendor_BillsWithItemAndExpenseLines_AndTheNegativeTotalAsVendorCredit_ThenShowsThemAsExisting()
         {
             Setup.DesktopCompany();
