@@ -85,7 +85,7 @@ namespace QBFC13Lib
             var m = Regex.Match(name, "^(.+)(Add|Mod|Query)$");
             var kind = m.Groups[1].Value;
             var answer = m.Groups[2].Value != "Query" ? kind + "Ret" : Face(kind + "RetList") != null ? kind + "RetList" : "OR" + kind + "RetList";
-            if (!m.Success || Face(answer) == null) throw new Refused(3250, "The company does not answer " + name + " requests.");
+            if (!m.Success || Face(answer) == null) throw new Refused(Refuses, "This stand-in company takes no " + name + " request.");
             if (m.Groups[2].Value == "Add") Done(rs, answer, Add(kind, rq));
             else if (m.Groups[2].Value == "Mod") Done(rs, answer, Mod(kind, rq));
             else Found(rs, answer, Query(kind, rq), rq);
@@ -96,7 +96,7 @@ namespace QBFC13Lib
         {
             decimal debits = rq.Descendants("JournalDebitLine").Sum(l => Number(l, "Amount")), credits = rq.Descendants("JournalCreditLine").Sum(l => Number(l, "Amount"));
             if (debits != credits)
-                throw new Refused(3035, string.Format(CultureInfo.InvariantCulture, "The journal entry is not in balance: its debits total {0:0.00} and its credits {1:0.00}.", debits, credits));
+                throw new Refused(Refuses, string.Format(CultureInfo.InvariantCulture, "The journal entry is not in balance: its debits total {0:0.00} and its credits {1:0.00}.", debits, credits));
         }
 
         /// <summary>Requests that are not a plain add, mod or query of one kind of object.</summary>
@@ -134,7 +134,7 @@ namespace QBFC13Lib
             },
             ["DataExtDefMod"] = (c, rq, rs) =>
             {
-                var def = c.Def(rq) ?? throw new Refused(3120, "Object \"" + Field(rq, "DataExtName") + "\" specified in the request cannot be found.");
+                var def = c.Def(rq) ?? throw new Refused(Refuses, "No custom field \"" + Field(rq, "DataExtName") + "\" is defined in the company.");
                 Merge(def, Convert(rq, "DataExtDefRet", null));
                 c.changed = true;
                 Done(rs, "DataExtDefRet", def);
@@ -177,9 +177,9 @@ namespace QBFC13Lib
         {
             var id = IsList(kind) ? "ListID" : "TxnID";
             var stored = root.Elements(kind + "Ret").FirstOrDefault(e => Field(e, id) == Field(rq, id))
-                ?? throw new Refused(3120, "Object \"" + Field(rq, id) + "\" specified in the request cannot be found.");
+                ?? throw new Refused(Refuses, "No " + kind + " with the ID \"" + Field(rq, id) + "\" is stored in the company.");
             if (Field(stored, "EditSequence") != Field(rq, "EditSequence"))
-                throw new Refused(3200, "The provided edit sequence \"" + Field(rq, "EditSequence") + "\" is out-of-date.");
+                throw new Refused(Refuses, "The " + kind + " has changed since edit sequence \"" + Field(rq, "EditSequence") + "\" was read.");
             var face = Face(kind + "Ret");
             var o = new XElement(stored);
             Merge(o, Convert(rq, kind + "Ret", face));
@@ -290,7 +290,7 @@ namespace QBFC13Lib
 
         /// <summary>
         /// Sets a list object's FullName and Sublevel (an employee's Name from its first, middle and
-        /// last names) and refuses a name already in use.
+        /// last names) and refuses an empty name or one already in use.
         /// </summary>
         void Name(XElement o, string kind)
         {
@@ -300,6 +300,7 @@ namespace QBFC13Lib
                 if (person != "") o.SetElementValue("Name", person);
             }
             var parent = o.Element("ParentRef");
+            if (Field(o, "Name") == "") throw new Refused(Refuses, "The " + kind + " has an empty name; a list element needs one.");
             var full = (parent == null ? "" : Field(parent, "FullName") + ":") + Field(o, "Name");
             var kinds = Kinds(kind == "Customer" || kind == "Vendor" || kind == "Employee" || kind == "OtherName" ? "EntityRef" : kind.StartsWith("Item") ? "ItemRef" : kind + "Ref") ?? new[] { kind };
             if (root.Elements().Any(e => Field(e, "ListID") != Field(o, "ListID") && kinds.Contains(e.Name.LocalName.Replace("Ret", "")) && Field(e, "FullName") == full))
@@ -346,7 +347,7 @@ namespace QBFC13Lib
             var target = root.Elements().FirstOrDefault(e => kinds.Contains(e.Name.LocalName.Replace("Ret", ""))
                 && (id != "" ? Field(e, "ListID") == id : string.Equals(Field(e, "FullName"), name, StringComparison.OrdinalIgnoreCase)));
             if (target == null)
-                throw new Refused(3140, "There is an invalid reference to QuickBooks " + kinds[0] + " \"" + (id != "" ? id : name) + "\" in the " + o.Name.LocalName.Replace("Ret", "") + ".");
+                throw new Refused(Refuses, "The " + o.Name.LocalName.Replace("Ret", "") + " names " + kinds[0] + " \"" + (id != "" ? id : name) + "\", which the company does not have.");
             r.RemoveNodes();
             r.Add(target.Element("ListID"), target.Element("FullName"));
         }
@@ -381,24 +382,24 @@ namespace QBFC13Lib
         }
 
         XElement Txn(string id) => root.Elements().FirstOrDefault(e => Field(e, "TxnID") == id)
-            ?? throw new Refused(3120, "Object \"" + id + "\" specified in the request cannot be found.");
+            ?? throw new Refused(Refuses, "No transaction with the ID \"" + id + "\" is stored in the company.");
 
         XElement Def(XElement rq) => root.Elements("DataExtDefRet").FirstOrDefault(d => Field(d, "OwnerID") == Field(rq, "OwnerID") && Field(d, "DataExtName") == Field(rq, "DataExtName"));
 
         /// <summary>Adds, changes or removes a custom field value of a list object.</summary>
         void DataExt(XElement rq, XElement rs, string how)
         {
-            var def = Def(rq) ?? throw new Refused(3120, "Object \"" + Field(rq, "DataExtName") + "\" specified in the request cannot be found.");
+            var def = Def(rq) ?? throw new Refused(Refuses, "No custom field \"" + Field(rq, "DataExtName") + "\" is defined in the company.");
             var ext = rq.Descendants("ListDataExt").First();
             var objRef = ext.Element("ListObjRef");
             var kind = Field(ext, "ListDataExtType");
             var obj = root.Elements(kind + "Ret").FirstOrDefault(e => Names(e).Intersect(Names(objRef)).Any())
-                ?? throw new Refused(3140, "There is an invalid reference to QuickBooks " + kind + " \"" + Names(objRef).FirstOrDefault() + "\" in the DataExt.");
+                ?? throw new Refused(Refuses, "The custom field value names " + kind + " \"" + Names(objRef).FirstOrDefault() + "\", which the company does not have.");
             var values = obj.Element("DataExtRetList") ?? new XElement("DataExtRetList");
             if (values.Parent == null) obj.Add(values);
             var value = values.Elements().FirstOrDefault(v => Field(v, "OwnerID") == Field(def, "OwnerID") && Field(v, "DataExtName") == Field(def, "DataExtName"));
-            if (how == "Add" && value != null) throw new Refused(3180, "The custom field \"" + Field(def, "DataExtName") + "\" already has a value.");
-            if (how != "Add" && value == null) throw new Refused(3120, "Object \"" + Field(def, "DataExtName") + "\" specified in the request cannot be found.");
+            if (how == "Add" && value != null) throw new Refused(Refuses, "Custom field \"" + Field(def, "DataExtName") + "\" is set on this " + kind + " already.");
+            if (how != "Add" && value == null) throw new Refused(Refuses, "Custom field \"" + Field(def, "DataExtName") + "\" is not set on this " + kind + ".");
             if (value == null) values.Add(value = new XElement("DataExtRet", def.Element("OwnerID"), def.Element("DataExtName"), def.Element("DataExtType")));
             if (how == "Del") value.Remove();
             else value.SetElementValue("DataExtValue", Field(rq, "DataExtValue"));
@@ -495,6 +496,9 @@ namespace QBFC13Lib
             if (reference != null) return e.Elements(reference).SelectMany(r => Names(r));
             return new[] { Field(e, "ListID"), Field(e, "FullName") }.Where(n => n != "");
         }
+
+        /// <summary>Status of a refused request; 008 tells apart only 3100 (name in use) and 3121.</summary>
+        const int Refuses = 500;
 
         class Refused : Exception
         {

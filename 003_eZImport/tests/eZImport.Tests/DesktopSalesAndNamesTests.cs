@@ -97,16 +97,18 @@ namespace eZImport.Tests
         }
 
         [Fact]
-        public void CustomerFile_AddsTheNewOne_AndWithUpdateMatchedModifiesTheMatchedOne()
+        public void CustomerFile_AddsTheNewOne_AndWithUpdateMatchedModifiesTheMatchedOne_RefusesTheNamelessOne()
         {
             Setup.DesktopCompany();
             ReviewForm screen = OpenFromHub("Customer", Data("customers.csv", "customers.map"), Path.Combine(Setup.Folder, "customers.map"));
-            Assert.Equal(new[] { "Existing Customers", "New Customers" }, Cells(screen, "Status"));
+            Assert.Equal(new[] { "Existing Customers", "New Customers", "New Customers" }, Cells(screen, "Status"));
 
             ((RadioButton)screen.Controls.Find("rbUpdateYes", true)[0]).Checked = true;
             Click(screen, "btnImport");
 
-            Assert.Equal(new[] { "Updated", "Imported" }, Cells(screen, "Status"));
+            Assert.Equal(new[] { "Updated", "Imported", "Error" }, Cells(screen, "Status"));
+            Assert.Equal("The Customer has an empty name; a list element needs one.", Cells(screen, "StatusMessage")[2]);
+            Assert.Empty(Company().Elements("CustomerRet").Where(c => (string)c.Element("CompanyName") == "Nameless Trading Co"));
             XElement matched = Named("Customer", "Cole Consulting");
             Assert.Equal("555-0301", (string)matched.Element("Phone"));
             Assert.Equal("Cole Consulting LLC", (string)matched.Element("CompanyName"));

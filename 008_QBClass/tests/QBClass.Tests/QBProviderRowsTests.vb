@@ -47,7 +47,7 @@ Public Class QBProviderRowsTests
         row("EditSequence") = firstSequence
         provider.EmployeeMod(row)
         Assert.Equal("Error", row("Status"))
-        Assert.Contains("out-of-date", row("StatusMessage").ToString())
+        Assert.Contains("has changed since edit sequence", row("StatusMessage").ToString())
     End Sub
 
     <Fact>
