@@ -74,8 +74,6 @@ namespace eZImport
         public dlgSelectImportType()
         {
             InitializeComponent();
-            cboImportType.Items.AddRange(Choices);
-            cboImportType.SelectedIndex = 0;
             _companies = QboCompanies.GetQboCompanies(Settings.Default.DataLocation);
             LoadCompanies(null);
             rbDesktop.Checked = true;
@@ -274,7 +272,21 @@ namespace eZImport
         {
             cboCompany.Enabled = rbOnline.Checked;
             btnAddCompany.Enabled = rbOnline.Checked;
+            LoadImportTypes();
             LoadDataMappings();
+        }
+
+        /// <summary>
+        /// Lists the import types the chosen kind of company takes: the online one keeps no sales
+        /// orders and no other names. The chosen type stays chosen where it is still listed.
+        /// </summary>
+        private void LoadImportTypes()
+        {
+            object chosen = cboImportType.SelectedItem;
+            cboImportType.Items.Clear();
+            cboImportType.Items.AddRange(Choices.Where(c => !rbOnline.Checked ||
+                (c.ScreenType != AccountingDataTypes.SalesOrder && c.ScreenType != AccountingDataTypes.OtherNames)).ToArray());
+            cboImportType.SelectedItem = chosen != null && cboImportType.Items.Contains(chosen) ? chosen : cboImportType.Items[0];
         }
 
         private void dlgSelectImportType_Shown(object sender, EventArgs e)

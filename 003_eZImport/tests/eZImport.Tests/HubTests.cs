@@ -11,6 +11,28 @@ namespace eZImport.Tests
     public class HubTests
     {
         [Fact]
+        public void ImportTypes_AnOnlineCompanyIsOfferedNoSalesOrderOrOtherName_TheDesktopOneIs()
+        {
+            Setup.Program();
+            var hub = new dlgSelectImportType();
+            hub.Show();
+            var types = (ComboBox)hub.Controls.Find("cboImportType", true)[0];
+            Func<string[]> offered = () => types.Items.Cast<object>().Select(t => t.ToString()).ToArray();
+
+            types.SelectedIndex = types.FindStringExact("Other Name");
+            ((RadioButton)hub.Controls.Find("rbOnline", true)[0]).Checked = true;
+            Assert.DoesNotContain("Sales Order", offered());
+            Assert.DoesNotContain("Other Name", offered());
+            Assert.Equal("Invoice", types.Text);
+
+            types.SelectedIndex = types.FindStringExact("Vendor");
+            ((RadioButton)hub.Controls.Find("rbDesktop", true)[0]).Checked = true;
+            Assert.Contains("Sales Order", offered());
+            Assert.Contains("Other Name", offered());
+            Assert.Equal("Vendor", types.Text);
+        }
+
+        [Fact]
         public void InDemoMode_TheLimitDialogStopsTheSixthImport()
         {
             Setup.DesktopCompany(demo: true);
