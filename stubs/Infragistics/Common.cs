@@ -16,7 +16,6 @@ namespace Infragistics.Shared
     public abstract class KeyedObject
     {
         public string Key { get; set; }
-        public object Tag { get; set; }
     }
 }
 
@@ -58,9 +57,9 @@ namespace Infragistics.Win
     public enum GradientStyle { Default, None, Vertical, Horizontal }
     public enum GradientAlignment { Default, Element }
     public enum UIElementBorderStyle { Default, None, Solid, Dotted }
-    public enum HAlign { Default, Left, Center, Right }
-    public enum TextTrimming { Default, None, EllipsisCharacter }
-    public enum HeaderStyle { Default, Standard, WindowsXPCommand }
+    public enum HAlign { Default, Left, Right }
+    public enum TextTrimming { Default, EllipsisCharacter }
+    public enum HeaderStyle { Default, WindowsXPCommand }
     public enum AutoCompleteMode { Default, None, Append, Suggest, SuggestAppend }
 
     /// <summary>Colours and alignment of a grid part. A gradient shows as its second colour.</summary>
@@ -98,15 +97,13 @@ namespace Infragistics.Win
     public class ValueListItem
     {
         public ValueListItem(object dataValue, string displayText) { DataValue = dataValue; DisplayText = displayText; }
-        public object DataValue { get; set; }
-        public string DisplayText { get; set; }
+        internal readonly object DataValue;
+        internal readonly string DisplayText;
     }
 
     public class ValueListItemsCollection : IEnumerable<ValueListItem>
     {
         private readonly List<ValueListItem> items = new List<ValueListItem>();
-        public int Count => items.Count;
-        public ValueListItem this[int index] => items[index];
 
         public ValueListItem Add(object dataValue, string displayText)
         {

@@ -11,22 +11,22 @@ using Infragistics.Shared;
 namespace Infragistics.Win.UltraWinGrid
 {
     public enum Activation { AllowEdit, ActivateOnly, NoEdit, Disabled }
-    public enum ColumnStyle { Default, Edit, CheckBox, DropDown, DropDownList, DropDownValidate }
-    public enum SelectType { Default, None, Single, Extended }
+    public enum ColumnStyle { Default, CheckBox, DropDownList, DropDownValidate }
+    public enum SelectType { Default, None, Extended }
     public enum AllowAddNew { Default, No, Yes, TemplateOnBottom }
     public enum AutoFitStyle { None, ResizeAllColumns }
-    public enum ViewStyle { Default, SingleBand, MultiBand }
+    public enum ViewStyle { Default, SingleBand }
     public enum HeaderClickAction { Default, Select, SortSingle, SortMulti }
-    public enum ColumnAutoSizeMode { Default, None, VisibleRows, AllRowsInBand }
-    public enum SummaryDisplayAreas { Default, None, Bottom }
-    public enum AllowRowSummaries { Default, False, True }
-    public enum RowSelectorHeaderStyle { Default, None }
+    public enum ColumnAutoSizeMode { Default, VisibleRows }
+    public enum SummaryDisplayAreas { Default, None }
+    public enum AllowRowSummaries { Default, True }
+    public enum RowSelectorHeaderStyle { Default }
     public enum ScrollStyle { Default, Immediate }
     public enum ScrollBounds { Default, ScrollToFill }
-    public enum CellClickAction { Default, Edit, EditAndSelectText, RowSelect }
-    public enum AllowGroupMoving { Default, Allowed, NotAllowed }
+    public enum CellClickAction { Default, EditAndSelectText }
+    public enum AllowGroupMoving { Default, NotAllowed }
     public enum SummaryType { Sum }
-    public enum MultiCellOperation { Copy, Cut, Delete, Paste }
+    public enum MultiCellOperation { Copy, Paste }
     public enum UltraGridAction { CommitRowChanges, Paste, AboveCell, ApplyAndUpdate }
     public enum GridEventIds { BeforeCellActivate, BeforeRowActivate }
 
@@ -245,7 +245,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal bool Declared;                 // added by the designer (AddRange)
 
         public GridColumnHeader Header { get; }
-        public int Index => Band?.Columns.IndexOf(this) ?? -1;
+        internal int Index => Band?.Columns.IndexOf(this) ?? -1;
         public bool Hidden { get => hidden; set { hidden = value; Changed(); } }
         public int Width { get => width; set { width = value; Changed(); } }
         public string Format { get => format; set { format = value; Changed(); } }
@@ -303,7 +303,7 @@ namespace Infragistics.Win.UltraWinGrid
     public class SummarySettings : KeyedObject
     {
         public SummaryType SummaryType { get; set; }
-        public UltraGridColumn SourceColumn { get; set; }
+        internal UltraGridColumn SourceColumn;
         public string DisplayFormat { get; set; }
         public Appearance Appearance { get; } = new Appearance();
     }
@@ -339,7 +339,7 @@ namespace Infragistics.Win.UltraWinGrid
     {
         private readonly HashSet<GridEventIds> disabled = new HashSet<GridEventIds>();
         public void SetEnabled(GridEventIds id, bool enabled) { if (enabled) disabled.Remove(id); else disabled.Add(id); }
-        public bool IsEnabled(GridEventIds id) => !disabled.Contains(id);
+        internal bool IsEnabled(GridEventIds id) => !disabled.Contains(id);
     }
 
     public delegate void InitializeLayoutEventHandler(object sender, InitializeLayoutEventArgs e);

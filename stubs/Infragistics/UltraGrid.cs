@@ -223,12 +223,6 @@ namespace Infragistics.Win.UltraWinGrid
             return row;
         }
 
-        internal int PositionOf(UltraGridRow row)
-        {
-            for (int i = 0; i < Count; i++) if (RowAt(i) == row) return i;
-            return -1;
-        }
-
         internal void SortBy(UltraGridColumn column, bool descending)
         {
             SortColumn = column;
@@ -529,8 +523,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>The bound list's item, e.g. a DataRowView.</summary>
         public object ListObject { get; }
-        public UltraGridBand Band => Grid.DisplayLayout.Bands[0];
-        public int Index => Grid.PositionOf(this);
+        internal UltraGridBand Band => Grid.DisplayLayout.Bands[0];
         public CellsCollection Cells { get; }
         public Appearance Appearance => appearance ?? (appearance = new Appearance { Changed = Grid.MarkDirty });
         internal Appearance AppearanceOrNull => appearance;

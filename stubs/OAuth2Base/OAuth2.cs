@@ -1,7 +1,7 @@
 // Stand-in for the OAuth2Base sign-in helper library (class OAuth2Base.OAuth2) that the online
-// provider uses to refresh and revoke its OAuth 2.0 tokens. Written from its callers (003
-// QboProvider, 009 QBOProviderOAuth2): it reads the OpenID discovery document named by the
-// discovery URI and talks to the token and revocation endpoints listed there.
+// provider uses to refresh its OAuth 2.0 tokens. Written from its caller (003 QboProvider): it
+// reads the OpenID discovery document named by the discovery URI and talks to the token endpoint
+// listed there.
 using System;
 using System.IO;
 using System.Net;
@@ -16,17 +16,11 @@ namespace OAuth2Base
         private readonly ILog _log;
         private readonly string _discoveryUri;
         private string _tokenEndpoint;
-        private string _revocationEndpoint;
-
-        public string ClientId { get; }
-        public string ClientSecret { get; }
 
         public OAuth2(ILog log, string discoveryUri, string clientId, string clientSecret)
         {
             _log = log ?? LogManager.GetLogger(typeof(OAuth2));
             _discoveryUri = discoveryUri;
-            ClientId = clientId;
-            ClientSecret = clientSecret;
         }
 
         /// <summary>
@@ -55,26 +49,6 @@ namespace OAuth2Base
             }
         }
 
-        /// <summary>
-        /// Revokes the grant behind the refresh token (or, without one, the access token).
-        /// </summary>
-        public bool PerformRevokeToken(string clientId, string clientSecret, string accessToken, string refreshToken)
-        {
-            try
-            {
-                Discover();
-                string token = string.IsNullOrEmpty(refreshToken) ? accessToken : refreshToken;
-                Post(_revocationEndpoint, clientId, clientSecret, "token=" + Uri.EscapeDataString(token ?? ""));
-                _log.Debug("OAuth2 token revoked.");
-                return true;
-            }
-            catch (Exception ex)
-            {
-                _log.Error("OAuth2 revoke failed: " + Describe(ex), ex);
-                return false;
-            }
-        }
-
         private void Discover()
         {
             if (_tokenEndpoint != null) return;
@@ -83,7 +57,6 @@ namespace OAuth2Base
             request.Accept = "application/json";
             JObject doc = Read(request);
             _tokenEndpoint = (string)doc["token_endpoint"];
-            _revocationEndpoint = (string)doc["revocation_endpoint"];
             if (string.IsNullOrEmpty(_tokenEndpoint))
                 throw new InvalidOperationException("The discovery document names no token_endpoint.");
         }

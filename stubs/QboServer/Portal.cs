@@ -1,5 +1,5 @@
 // Part of the QboServer stand-in: the sign-in side of the online accounting service (discovery
-// document, token and revocation endpoints, and the portal page that the sign-in dialog opens).
+// document, token endpoint, and the portal page that the sign-in dialog opens).
 // The portal does not ask who signs in: it creates a new company seeded from the sample company,
 // issues a token pair for the client id and secret it was given, and ends at OAuth2Complete.
 using System;
@@ -22,7 +22,6 @@ namespace QboServer
                 ["issuer"] = r.BaseUrl,
                 ["authorization_endpoint"] = r.BaseUrl + "/OAuth2/OAuth2Init",
                 ["token_endpoint"] = r.BaseUrl + "/oauth2/v1/tokens/bearer",
-                ["revocation_endpoint"] = r.BaseUrl + "/oauth2/v1/tokens/revoke",
                 ["response_types_supported"] = new JArray("code"),
                 ["grant_types_supported"] = new JArray("refresh_token"),
             };
@@ -75,33 +74,11 @@ namespace QboServer
                 return Json(401, new JObject { ["error"] = "invalid_client" });
             var answer = new JObject
             {
-                ["token_type"] = "bearer",
                 ["access_token"] = Tokens.NewAccess(grant),
-                ["expires_in"] = Program.TokenLifetime,
                 ["refresh_token"] = Tokens.NewRefresh(grant),
-                ["x_refresh_token_expires_in"] = 8726400,
             };
             Tokens.Save();
             return Json(200, answer);
-        }
-
-        /// <summary>POST token=.. (form) or {"token":".."} with HTTP Basic: ends the whole grant.</summary>
-        public static Response Revoke(Request r)
-        {
-            string token;
-            if (r.Body.TrimStart().StartsWith("{"))
-                token = (string)JObject.Parse(r.Body)["token"];
-            else
-                Request.ParseForm(r.Body, new System.Collections.Generic.Dictionary<string, string>()).TryGetValue("token", out token);
-            XElement grant = Tokens.GrantOf(token, "Refresh") ?? Tokens.GrantOf(token, "Access");
-            if (grant != null)
-            {
-                if (!ClientMatches(r, grant))
-                    return Json(401, new JObject { ["error"] = "invalid_client" });
-                grant.Remove();
-                Tokens.Save();
-            }
-            return new Response(200, "text/plain", "");
         }
 
         private static bool ClientMatches(Request r, XElement grant)
@@ -126,7 +103,7 @@ namespace QboServer
     /// <summary>
     /// Token grants, kept in Tokens.xml in the data folder:
     /// &lt;Grant realm client secret&gt;&lt;Access token expires/&gt;&lt;Refresh token/&gt;&lt;/Grant&gt;.
-    /// A refresh adds a new access and refresh token to the grant; revoking removes the grant.
+    /// A refresh adds a new access and refresh token to the grant.
     /// </summary>
     public static class Tokens
     {

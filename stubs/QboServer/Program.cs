@@ -135,8 +135,6 @@ namespace QboServer
                 return Portal.Discovery(r);
             if (path.EndsWith("/tokens/bearer", StringComparison.OrdinalIgnoreCase) && r.Method == "POST")
                 return Portal.Token(r);
-            if (path.EndsWith("/tokens/revoke", StringComparison.OrdinalIgnoreCase) && r.Method == "POST")
-                return Portal.Revoke(r);
             if (path.EndsWith("/OAuth2Init", StringComparison.OrdinalIgnoreCase))
                 return Portal.SignIn(r);
             if (path.EndsWith("/OAuth2Complete", StringComparison.OrdinalIgnoreCase))

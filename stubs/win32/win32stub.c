@@ -1,7 +1,7 @@
 /*
  * Stand-in for the Windows DLLs that the program calls through P/Invoke when it runs under
  * Mono on Linux: crypt32.dll CryptProtectData / CryptUnprotectData (DPAPI, used by 006
- * SoftwareKey.DPAPI) and kernel32.dll SetErrorMode / GetErrorMode (used by 003 Program).
+ * SoftwareKey.DPAPI) and kernel32.dll SetErrorMode (used by 003 Program).
  * The assemblies map those DLL names to libwin32stub.so with <dllmap> entries in their .config.
  *
  * Protection is real: AES-256-GCM (OpenSSL libcrypto). The key is per user (a random 32-byte
@@ -200,9 +200,4 @@ uint32_t SetErrorMode(uint32_t uMode)
     uint32_t old = error_mode;
     error_mode = uMode;
     return old;
-}
-
-uint32_t GetErrorMode(void)
-{
-    return error_mode;
 }

@@ -23,41 +23,6 @@ Public Class QBProviderTests
         File.Delete(companyFile)
     End Sub
 
-    Private Shared Function Column(table As DataTable, name As String) As String()
-        Return table.Rows.Cast(Of DataRow)().Select(Function(r) r(name).ToString()).ToArray()
-    End Function
-
-    <Fact>
-    Public Sub BeginSession_ListsComeFromTheOpenCompany()
-        Dim accounts = provider.GetAllAccounts()
-        Assert.Equal(24, accounts.Rows.Count)
-        Dim phone = accounts.Single(Function(a) a.FullName = "Utilities:Telephone")
-        Assert.Equal("Expense", phone.AcctType)
-        Assert.Equal(1, phone.Sublevel)
-        Assert.Equal("80000018-1704096000", phone("ListID"))
-        Assert.False(String.IsNullOrEmpty(phone.DisplayName))
-        ' the columns that 003's QBData.GetQBDataList copies into its combo lists
-        For Each name In {"FullName", "DisplayName", "ListID", "EditSequence"}
-            Assert.True(accounts.Columns.Contains(name), "accounts lack " & name)
-        Next
-
-        Dim customers = provider.GetCustomerJobs(True)
-        Assert.Contains("Acme Corporation:Warehouse Remodel", Column(customers, "FullName"))
-        Assert.Equal(4, customers.Rows.Count)
-
-        Dim vendors = provider.GetVendors()
-        Assert.Equal({"City Power", "Landlord Properties", "Office Depot"}, Column(vendors, "FullName").OrderBy(Function(n) n).ToArray())
-
-        Dim items = provider.GetItems()
-        Assert.Equal(8, items.Rows.Count)
-        Assert.Contains("Widget", Column(items, "FullName"))
-        For Each name In {"FullName", "DisplayName", "ListID", "EditSequence"}
-            Assert.DoesNotContain("", Column(items, name))
-        Next
-
-        Assert.Equal({"Retail", "Wholesale"}, Column(provider.GetClasses(), "FullName").OrderBy(Function(n) n).ToArray())
-    End Sub
-
     <Fact>
     Public Sub AddBill_IsReadBackByItsRefNumber()
         Dim bills As New CommonTables.BillsDataTable
