@@ -211,9 +211,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         New,
-
-        /// <remarks/>
-        Used,
     }
 
     /// <remarks/>
@@ -224,9 +221,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Check,
-
-        /// <remarks/>
-        CreditCard,
     }
 
     /// <remarks/>
@@ -237,12 +231,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Pass,
-
-        /// <remarks/>
-        Fail,
-
-        /// <remarks/>
-        NotAvailable,
     }
 
     /// <remarks/>
@@ -253,9 +241,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Completed,
-
-        /// <remarks/>
-        Unknown,
     }
 
     /// <remarks/>
@@ -266,12 +251,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Pass,
-
-        /// <remarks/>
-        Fail,
-
-        /// <remarks/>
-        NotAvailable,
     }
 
     /// <remarks/>
@@ -282,9 +261,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         CardNotPresent,
-
-        /// <remarks/>
-        CardPresent,
     }
 
     /// <remarks/>
@@ -295,18 +271,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Authorization,
-
-        /// <remarks/>
-        Capture,
-
-        /// <remarks/>
-        Charge,
-
-        /// <remarks/>
-        Refund,
-
-        /// <remarks/>
-        VoiceAuthorization,
     }
 
     /// <remarks/>
@@ -317,15 +281,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         BooleanType,
-
-        /// <remarks/>
-        DateType,
-
-        /// <remarks/>
-        NumberType,
-
-        /// <remarks/>
-        StringType,
     }
 
     /// <remarks/>
@@ -356,9 +311,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Enabled,
-
-        /// <remarks/>
-        Disabled,
     }
 
     /// <remarks/>
@@ -369,12 +321,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Sent,
-
-        /// <remarks/>
-        Viewed,
-
-        /// <remarks/>
-        Paid,
     }
 
     /// <remarks/>
@@ -385,12 +331,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         NotSet,
-
-        /// <remarks/>
-        NeedToSend,
-
-        /// <remarks/>
-        EmailSent,
     }
 
     /// <remarks/>
@@ -406,12 +346,6 @@ namespace QuickBooksOnline
         Employee,
 
         /// <remarks/>
-        Job,
-
-        /// <remarks/>
-        Other,
-
-        /// <remarks/>
         Vendor,
     }
 
@@ -422,13 +356,7 @@ namespace QuickBooksOnline
     public enum GlobalTaxCalculationEnum
     {
         /// <remarks/>
-        TaxExcluded,
-
-        /// <remarks/>
         TaxInclusive,
-
-        /// <remarks/>
-        NotApplicable,
     }
 
     /// <remarks/>
@@ -439,12 +367,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Monthly,
-
-        /// <remarks/>
-        Quarterly,
-
-        /// <remarks/>
-        Annually,
     }
 
     /// <remarks/>
@@ -454,16 +376,10 @@ namespace QuickBooksOnline
     public enum PaymentTypeEnum
     {
         /// <remarks/>
-        Cash,
-
-        /// <remarks/>
         Check,
 
         /// <remarks/>
         CreditCard,
-
-        /// <remarks/>
-        Other,
     }
 
     /// <remarks/>
@@ -486,13 +402,7 @@ namespace QuickBooksOnline
     public enum PrintStatusEnum
     {
         /// <remarks/>
-        NotSet,
-
-        /// <remarks/>
         NeedToPrint,
-
-        /// <remarks/>
-        PrintComplete,
     }
 
     /// <remarks/>
@@ -503,9 +413,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Open,
-
-        /// <remarks/>
-        Closed,
     }
 
     /// <remarks/>
@@ -516,9 +423,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Accrual,
-
-        /// <remarks/>
-        Cash,
     }
 
     /// <remarks/>
@@ -529,9 +433,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Purchase,
-
-        /// <remarks/>
-        Sales,
     }
 
     /// <remarks/>
@@ -542,12 +443,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         TaxOnAmount,
-
-        /// <remarks/>
-        TaxOnAmountPlusTax,
-
-        /// <remarks/>
-        TaxOnTax,
     }
 
     /// <remarks/>
@@ -558,63 +453,6 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Bill,
-
-        /// <remarks/>
-        BillPayment,
-
-        /// <remarks/>
-        Charge,
-
-        /// <remarks/>
-        Check,
-
-        /// <remarks/>
-        CreditCardCharge,
-
-        /// <remarks/>
-        CreditCardCredit,
-
-        /// <remarks/>
-        CreditMemo,
-
-        /// <remarks/>
-        Deposit,
-
-        /// <remarks/>
-        Estimate,
-
-        /// <remarks/>
-        Expense,
-
-        /// <remarks/>
-        Invoice,
-
-        /// <remarks/>
-        JournalEntry,
-
-        /// <remarks/>
-        Payment,
-
-        /// <remarks/>
-        PurchaseOrder,
-
-        /// <remarks/>
-        RefundReceipt,
-
-        /// <remarks/>
-        SalesOrder,
-
-        /// <remarks/>
-        SalesReceipt,
-
-        /// <remarks/>
-        TimeActivity,
-
-        /// <remarks/>
-        Transfer,
-
-        /// <remarks/>
-        VendorCredit,
     }
 
     /// <remarks/>
@@ -635,23 +473,5 @@ namespace QuickBooksOnline
     {
         /// <remarks/>
         Monday,
-
-        /// <remarks/>
-        Tuesday,
-
-        /// <remarks/>
-        Wednesday,
-
-        /// <remarks/>
-        Thursday,
-
-        /// <remarks/>
-        Friday,
-
-        /// <remarks/>
-        Saturday,
-
-        /// <remarks/>
-        Sunday,
     }
 }
