@@ -585,7 +585,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if (Row.ListObject == null) return DBNull.Value;
                 if (Column.Property != null) return Column.Property.GetValue(Row.ListObject) ?? DBNull.Value;
-                return hasStored ? stored : Column.DefaultCellValue ?? DBNull.Value;
+                return hasStored ? stored : Column.DefaultCellValue ?? (Column.IsCheckBox ? (object)false : DBNull.Value);   // an unset tick reads as shown
             }
             set
             {

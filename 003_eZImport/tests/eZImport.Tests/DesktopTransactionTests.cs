@@ -73,7 +73,7 @@ namespace eZImport.Tests
             Click(screen, "button1");   // Deselect All
             Assert.DoesNotContain("True", Cells(screen, "Import"));
             Click(screen, "button1");   // Select All: the first line of each entry
-            Assert.Equal(new[] { "True", "", "True", "", "True", "" }, Cells(screen, "Import"));
+            Assert.Equal(new[] { "True", "False", "True", "False", "True", "False" }, Cells(screen, "Import"));
         }
 
         [Fact]
