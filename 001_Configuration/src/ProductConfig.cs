@@ -155,10 +155,9 @@ namespace Configuration
         /// </summary>
         public void Write()
         {
-            // Write saves beside the executable, not in the shared folder that Read loads from, so
-            // a later Read does not pick up what was written here. ProductName must be set, or
-            // Replace throws.
-            string configFileName = AppDomain.CurrentDomain.BaseDirectory + "\\" + ProductName.Replace(" ", "") + "Config.xml";
+            // Write saves to the same shared folder and file name that Read loads from, so a later
+            // Read picks up what was written here. ProductName must be set, or Replace throws.
+            string configFileName = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) + "\\Selbemex Systems Inc\\" + ProductName + "\\" + ProductName.Replace(" ", "") + "Config.xml";
         
             XmlSerializer ser = new XmlSerializer(typeof(BaseAppConfiguration));
         
