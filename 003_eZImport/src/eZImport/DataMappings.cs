@@ -88,12 +88,14 @@ namespace eZImport
                     view.RowFilter = row.OutPutColumn + " like '" + CommonFunctions.FilterSafeString(row.InputValue) + "'";
                     int oldRowCount = view.Count;
                     int newRowCount = 0;
-                    // Rows drop out of the filtered view once rewritten, so the loop always takes
-                    // view[0]. The oldRowCount cap stops the loop when OutPutValue itself still
-                    // matches the filter, for example a "%" pattern.
-                    while (view.Count > 0 && newRowCount < oldRowCount)
+                    // Matches are copied out first because rewritten rows can drop out of the
+                    // filtered view, or stay in it when OutPutValue itself still matches the
+                    // filter, for example a "%" pattern.
+                    DataRowView[] matchedRows = new DataRowView[oldRowCount];
+                    view.CopyTo(matchedRows, 0);
+                    while (newRowCount < oldRowCount)
                     {
-                        view[0][row.OutPutColumn] = row.OutPutValue;
+                        matchedRows[newRowCount].Row[row.OutPutColumn] = row.OutPutValue;
                         newRowCount++;
                         Program.Logger.Debug("Converted: " + row.InputValue + " to:" + row.OutPutColumn);
                     }
@@ -115,7 +117,7 @@ namespace eZImport
             {
                 if (!string.IsNullOrEmpty(row.InputValue))
                 {
-                    if (view.Table.Columns.Contains("Memo"))
+                    if (view.Table.Columns.Contains("Memo") && view.Table.Columns.Contains(row.OutPutColumn))
                     {
                         view.RowFilter = "Memo like '%" + CommonFunctions.FilterSafeString(row.InputValue) + "%'";
 
@@ -128,8 +130,7 @@ namespace eZImport
 
                         while (newRowCount < oldRowCount)
                         {
-                            // OutPutColumn is not checked for existence here, so a rule naming a
-                            // missing column throws.
+                            // Rules naming a missing OutPutColumn are skipped by the check above.
                             matchedRows[newRowCount].Row[row.OutPutColumn] = row.OutPutValue;
                             newRowCount++;
                             Program.Logger.Debug("Converted: " + row.InputValue + " to:" + row.OutPutColumn);
