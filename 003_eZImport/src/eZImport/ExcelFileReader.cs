@@ -45,7 +45,10 @@ namespace eZImport
                             if (firstRow)
                             {
                                 foreach (IXLCell cell in row.Cells())
+                                {
+                                    while (dtData.Columns.Count < cell.Address.ColumnNumber - 1) dtData.Columns.Add();
                                     dtData.Columns.Add(cell.Value.ToString());
+                                }
                                 firstRow = false;                            
                             }
                             // The header row is also added as a data row; it is removed again
@@ -54,10 +57,10 @@ namespace eZImport
                             int i = 0;
                             foreach (IXLCell cell in row.Cells())
                             {
-                                // The first cell each row returns is skipped, so the leftmost used
-                                // cell never reaches the table. Cells are placed by their sheet
+                                // Cells are placed by their sheet
                                 // column number, so blank cells do not shift the data.
-                                if (i > 0) dtData.Rows[dtData.Rows.Count - 1][cell.Address.ColumnNumber - 1] = cell.Value.ToString();
+                                while (dtData.Columns.Count < cell.Address.ColumnNumber) dtData.Columns.Add();
+                                dtData.Rows[dtData.Rows.Count - 1][cell.Address.ColumnNumber - 1] = cell.Value.ToString();
                                 i++;
                             }
                         }
@@ -91,9 +94,9 @@ namespace eZImport
                     dtData = objDataset1.Tables[0];
                 }
 
-                // Drops the first row. For xlsx this is the repeated header. For xls with HDR=Yes,
-                // the header is already consumed, so this drops the first data row.
-                dtData.Rows.RemoveAt(0);
+                // Drops the first row for xlsx, where it is the repeated header. For xls with HDR=Yes,
+                // the header is already consumed.
+                if (Path.GetExtension(tempFile).ToUpper().Equals(".XLSX")) dtData.Rows.RemoveAt(0);
                 SetData(dtData, ref transactions, fileMappings);
             }
             catch (Exception ex)
@@ -141,8 +144,8 @@ namespace eZImport
                             if (firstRow)
                             {
                                 int i = 0;
-                                // The column count comes from the cells in the first row, so later
-                                // rows with cells to the right of it throw and are not read.
+                                // The first row's cells give the first columns; a cell to the right of
+                                // them in any row adds columns up to its own.
                                 foreach (IXLCell cell in row.Cells())
                                 {
                                     dtData.Columns.Add(i.ToString());
@@ -154,6 +157,7 @@ namespace eZImport
                             int j = 0;
                             foreach (IXLCell cell in row.Cells())
                             {
+                                while (dtData.Columns.Count < cell.Address.ColumnNumber) dtData.Columns.Add(dtData.Columns.Count.ToString());
                                 dtData.Rows[dtData.Rows.Count - 1][cell.Address.ColumnNumber - 1] = cell.Value.ToString();
                                 j++;
                             }

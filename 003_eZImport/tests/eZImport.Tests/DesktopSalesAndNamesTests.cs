@@ -42,19 +42,40 @@ namespace eZImport.Tests
         internal static string[] Cells(ReviewForm screen, string column) =>
             screen.GetGrid().Rows.Select(r => Convert.ToString(r.Cells[column].Value)).ToArray();
 
+        /// <summary>The CSV file's cells as text in the first sheet of an .xlsx workbook beside it, blank cells left unused.</summary>
+        static string Workbook(string csv)
+        {
+            string xlsx = Path.ChangeExtension(csv, ".xlsx");
+            using (var book = new ClosedXML.Excel.XLWorkbook())
+            {
+                var sheet = book.AddWorksheet("Sheet1");
+                string[] lines = File.ReadAllLines(csv);
+                for (int r = 0; r < lines.Length; r++)
+                {
+                    string[] cells = lines[r].Split(',');
+                    for (int c = 0; c < cells.Length; c++)
+                        if (cells[c].Length > 0) sheet.Cell(r + 1, c + 1).Value = cells[c];
+                }
+                book.SaveAs(xlsx);
+            }
+            return xlsx;
+        }
+
         internal static XElement Company() => XDocument.Load(Environment.GetEnvironmentVariable("QBFC_COMPANY")).Root;
 
         static XElement Named(string kind, string name) =>
             Company().Elements(kind + "Ret").SingleOrDefault(e => (string)e.Element("Name") == name);
 
         [Theory]
-        [InlineData("Invoice", "Invoice")]
-        [InlineData("Sales Order", "SalesOrder")]
-        [InlineData("Sales Receipt", "SalesReceipt")]
-        public void SalesFile_AddsTheNewCustomerAndTheSalesWithTheirLines_ThenShowsThemAsExisting(string importType, string kind)
+        [InlineData("Invoice", "Invoice", false)]
+        [InlineData("Sales Order", "SalesOrder", false)]
+        [InlineData("Sales Receipt", "SalesReceipt", false)]
+        [InlineData("Invoice", "Invoice", true)]
+        public void SalesFile_AddsTheNewCustomerAndTheSalesWithTheirLines_ThenShowsThemAsExisting(string importType, string kind, bool asWorkbook)
         {
             Setup.DesktopCompany();
             string file = Data("sales.csv", "sales.map", "sales.map_il", "sales.map_cu");
+            if (asWorkbook) file = Workbook(file);
             string mapping = Path.Combine(Setup.Folder, "sales.map");
 
             ReviewForm screen = OpenFromHub(importType, file, mapping);
