@@ -87,9 +87,9 @@ namespace eZImport
             foreach (TranMappings.ExcelCSVMappingRow mappingRow in _fileMappings)
             {
                 // An indexer on a typed row returns DBNull rather than null for a missing value.
-                // This test therefore always passes, and the MappingName branch below is not
-                // reached for stored rows.
-                if (mappingRow["DataType"] != null)
+                // This test therefore uses IsNull, so rows without a DataType reach the
+                // MappingName branch below.
+                if (!mappingRow.IsNull("DataType"))
                 {
                     switch (mappingRow["DataType"].ToString())
                     {                       
