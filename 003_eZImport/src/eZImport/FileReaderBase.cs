@@ -59,7 +59,7 @@ namespace eZImport
                     // A mapping row creates its output column only when its data item is not
                     // already there, so the first mapping (by OrderNumber) for a name fixes the
                     // column type.
-                    if (dr["DataType"] != null && !transactions.Columns.Contains(dr["DataItemName"].ToString()))
+                    if (!dr.IsNull("DataType") && !transactions.Columns.Contains(dr["DataItemName"].ToString()))
                     {
                         switch (dr["DataType"].ToString().ToLower())
                         {
@@ -320,7 +320,7 @@ namespace eZImport
                                                     len1Str = len1Str + inRow[int.Parse(colIDX)].ToString().Trim() + sep;
                                                 } //eg "2+3+4"
                                                     //remove the last sep sign
-                                                    len1Str = len1Str.Substring(0, len1Str.Length - 1);
+                                                    len1Str = len1Str.Substring(0, len1Str.Length - sep.Length);
                                                     newRow[dr["DataItemName"].ToString()] = len1Str;
                                         
                                         }
@@ -501,9 +501,9 @@ namespace eZImport
                                     transactions.Rows.Add(newRow1);
                                 }
                             }
-                            // Adds one tax line per row, copying TxnID. The ID list is never
-                            // filled, so this runs for every row, and rows sharing a TxnID each
-                            // get a line. The mappings must define TxnID, ItemRef.FullName and
+                            // Adds one tax line per TxnID, copying TxnID. Each TxnID is recorded
+                            // in the ID list, so rows sharing a TxnID get only the first line. The
+                            // mappings must define TxnID, ItemRef.FullName and
                             // Amount, or the row fails here after its main row was already added.
                             if (singleTaxLine && !singleTaxLineTxnIDs.Contains(newRow["TxnID"].ToString()))
                             {
@@ -516,6 +516,7 @@ namespace eZImport
                                     newRow1["Amount"] = decimal.Parse(sValue1);
                                 }
                                 transactions.Rows.Add(newRow1);
+                                singleTaxLineTxnIDs.Add(newRow["TxnID"].ToString());
                             }
                             if (singleShippingLine && !singleShippingLineTxnIDs.Contains(newRow["TxnID"].ToString()))
                             {
@@ -528,11 +529,14 @@ namespace eZImport
                                     newRow1["Amount"] = decimal.Parse(sValue1);
                                 }
                                 transactions.Rows.Add(newRow1);
+                                singleShippingLineTxnIDs.Add(newRow["TxnID"].ToString());
                             }
                         }
                     }
                     catch (Exception ex)
                     {
+                        HasErrors = true;
+                        ErrorMessage += string.Format("Error parsing transaction-(Row:{0})\n\n", i + 1);
                         Program.Logger.Error("Error parsing transaction",ex);
                     }
                 }

@@ -283,10 +283,7 @@ namespace TelleRex
                                             {
                                                 multipleStrings = multipleStrings + excelRow[int.Parse(colNbr)].ToString().Trim() + separator;
                                             }
-                                            // Removing one character assumes a single-character
-                                            // separator; a longer separator leaves part of itself
-                                            // on the end.
-                                            multipleStrings = multipleStrings.Substring(0, multipleStrings.Length - 1);
+                                            multipleStrings = multipleStrings.Substring(0, multipleStrings.Length - separator.Length);
                                             tranRow[mapping["DataItemName"].ToString()] = multipleStrings;
                                         }
                                         break;
