@@ -139,6 +139,8 @@ namespace eZImport
                 case "ItemRef":
                 case "ItemService":
                 case "ItemInventory":
+                case "ItemNonInventory":
+                case "ItemPayroll":
                     if (!e.Layout.ValueLists.Exists(dataItemName))
                     {
                         Infragistics.Win.ValueList myList = grid.DisplayLayout.ValueLists.Add(dataItemName);
@@ -505,6 +507,7 @@ namespace eZImport
                             myList.ValueListItems.Add(item, EnumHelper<AccountTypes>.GetListDescription(item.ToString()));
                             filteredAcctTypes.Rows.Add(EnumHelper<AccountTypes>.GetListDescription(item.ToString()));
                         }
+                        if (!formLists.ContainsKey(listName)) formLists.Add(listName, filteredAcctTypes);
                     }
                     if (!formLists.ContainsKey(listName)) formLists.Add(listName, QBData.Accounts);
                     e.Layout.Bands[0].Columns[dataItemName].ValueList = grid.DisplayLayout.ValueLists[dataItemName];
