@@ -406,21 +406,21 @@ namespace eZImport {
                     dt.Columns.Add("FullName", typeof (string));
 
                     foreach (DataRow row in QBData.Accounts.Rows) {
-                        switch (row["AcctType"].ToString()) {
+                        switch (listName) {
                             case "AccountIncome":
                                 if (row["AcctType"].ToString().Equals("Income")) {
                                 dt.Rows.Add(new object[] {row["AccountNumber"], row["FullName"]});
                             }
 
                                 break;
-                            case "Expense":
+                            case "AccountExpense":
                                 if (row["AcctType"].ToString().Equals("Expense")) {
                                     dt.Rows.Add(new object[] { row["AccountNumber"], row["FullName"] });
                                 }
 
                                 break;
                             case "AccountCOGS":
-                                if (row["AcctType"].ToString().Equals("CostOfGoldsSold")) {
+                                if (row["AcctType"].ToString().Equals("CostOfGoodsSold")) {
                                     dt.Rows.Add(new object[] { row["AccountNumber"], row["FullName"] });
                                 }
 
@@ -437,19 +437,19 @@ namespace eZImport {
                                 }
 
                                 break;
-                            case "Bank":
+                            case "AccountBank":
                                 if (row["AcctType"].ToString().Equals("Bank")) {
                                 dt.Rows.Add(new object[] {row["AccountNumber"], row["FullName"]});
                             }
 
                                 break;
-                            case "CreditCard":
+                            case "AccountCreditCard":
                                 if (row["AcctType"].ToString().Equals("CreditCard")) {
                                 dt.Rows.Add(new object[] {row["AccountNumber"], row["FullName"]});
                             }
 
                                 break;
-                            case "AccountsPayable":
+                            case "AccountAP":
                                 if (row["AcctType"].ToString().Equals("AccountsPayable")) {
                                     dt.Rows.Add(new object[] { row["AccountNumber"], row["FullName"] });
                                 }
