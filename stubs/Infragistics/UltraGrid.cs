@@ -497,6 +497,9 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+
+        /// <summary>The data rows; this grid shows no group-by rows, so that is every row.</summary>
+        public UltraGridRow[] GetAllNonGroupByRows() => this.ToArray();
     }
 
     /// <summary>The rows (picked by their row selectors) and cells the user has selected.</summary>
@@ -523,6 +526,8 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>The bound list's item, e.g. a DataRowView.</summary>
         public object ListObject { get; }
+        /// <summary>The position of the row's item in the bound list, whatever the sort.</summary>
+        public int ListIndex => Grid.List?.IndexOf(ListObject) ?? -1;
         internal UltraGridBand Band => Grid.DisplayLayout.Bands[0];
         public CellsCollection Cells { get; }
         public Appearance Appearance => appearance ?? (appearance = new Appearance { Changed = Grid.MarkDirty });

@@ -524,7 +524,7 @@ namespace eZImport
             DataView view = null;
             if (!string.IsNullOrEmpty(mapping.ListName))
                 view = new DataView(formLists[mapping.ListName]);
-            foreach (UltraGridRow row in grid.Rows)
+            foreach (UltraGridRow row in grid.Rows.GetAllNonGroupByRows())
             {
                 // The required check colours the cell first. The list lookup below can then
                 // overwrite that colour, but only for a non-empty cell, so a required cell that is

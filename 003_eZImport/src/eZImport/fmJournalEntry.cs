@@ -59,6 +59,16 @@ namespace eZImport
             return ugReport;
         }
 
+        private UltraGridRow GetGridRow(int listIndex)
+        {
+            foreach (UltraGridRow row in ugReport.Rows.GetAllNonGroupByRows())
+            {
+                if (row.ListIndex == listIndex)
+                    return row;
+            }
+            return null;
+        }
+
         /// <summary>
         /// An account is valid only when exactly one account has that number or full name. With no
         /// wildcards in the value, LIKE acts as an equality test, so two hits count as invalid. The
@@ -438,7 +448,7 @@ namespace eZImport
 
         private void button1_Click(object sender, EventArgs e)
         {
-            foreach (UltraGridRow d1 in ugReport.Rows)
+            foreach (UltraGridRow d1 in ugReport.Rows.GetAllNonGroupByRows())
             {
 
                 // Only rows whose status is new are ticked or unticked. The button text then flips
@@ -514,6 +524,7 @@ namespace eZImport
                 foreach (string journalEntry in this._journalNbrs.Keys)
                 {
                     dv.RowFilter = string.Format("RefNumber like '{0}'", CommonFunctions.FilterSafeString(journalEntry));
+                    UltraGridRow jeRow = this.GetGridRow(this._journalNbrs[journalEntry]);
                     if (dv.Count > 0 && dv[0]["Status"].ToString() != @"Imported")
                     {
                         // Entries already found in QuickBooks are imported only after the user
@@ -532,10 +543,10 @@ namespace eZImport
                             if (bStatus)
                             {
                                 imported++;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].Activation = Activation.ActivateOnly;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].Appearance.BackColor2 = System.Drawing.Color.White;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].Appearance.BackGradientStyle = GradientStyle.None;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].ResetToolTipText();
+                                jeRow.Activation = Activation.ActivateOnly;
+                                jeRow.Appearance.BackColor2 = System.Drawing.Color.White;
+                                jeRow.Appearance.BackGradientStyle = GradientStyle.None;
+                                jeRow.ResetToolTipText();
                                 dv[0]["Status"] = @"Imported";
                                 dv[0]["StatusMessage"] = "";
                                 Program.Logger.Info(string.Format("Imported journal entry - {0}", journalEntry));
@@ -543,9 +554,9 @@ namespace eZImport
                             else
                             {
                                 error++;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].Appearance.BackColor2 = Color.Salmon;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].Appearance.BackGradientStyle = GradientStyle.Vertical;
-                                ugReport.Rows[this._journalNbrs[journalEntry]].ToolTipText = "Click 'Status' Cell to See Details.";
+                                jeRow.Appearance.BackColor2 = Color.Salmon;
+                                jeRow.Appearance.BackGradientStyle = GradientStyle.Vertical;
+                                jeRow.ToolTipText = "Click 'Status' Cell to See Details.";
                                 // A failed entry is marked Error, so pressing Import again retries
                                 // it. Imported entries are skipped from then on.
                                 dv[0]["Status"] = @"Error";
@@ -633,7 +644,7 @@ namespace eZImport
 
         private void SetImportStatus()
         {
-            foreach (UltraGridRow d1 in ugReport.Rows)
+            foreach (UltraGridRow d1 in ugReport.Rows.GetAllNonGroupByRows())
             {
                 // New rows are ticked. Every other status, including Existing, Imported and Error,
                 // is unticked.
@@ -653,7 +664,7 @@ namespace eZImport
             bool debitCreditError = false;
             bool invalidDataError;
 
-            foreach (UltraGridRow row in ugReport.Rows) 
+            foreach (UltraGridRow row in ugReport.Rows.GetAllNonGroupByRows()) 
             {
                 row.Appearance.BackColor2 = System.Drawing.Color.White;
                 row.Appearance.BackGradientStyle = GradientStyle.None;
@@ -682,9 +693,10 @@ namespace eZImport
             // invalidDataError stays true only while every list or required column passes
             // ValidateDataInColumn. Columns are taken from the first grid row.
             invalidDataError = true;
-            for (int col = 0; col < this.ugReport.Rows[0].Cells.Count; col++)
+            UltraGridRow firstRow = this.ugReport.Rows.GetAllNonGroupByRows()[0];
+            for (int col = 0; col < firstRow.Cells.Count; col++)
             {
-                cell = ugReport.Rows[0].Cells[col];
+                cell = firstRow.Cells[col];
                 string dataItemName = cell.Column.Key;
                 string header = cell.Column.Header.Caption;
 

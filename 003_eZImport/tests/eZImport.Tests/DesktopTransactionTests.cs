@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
@@ -62,6 +63,22 @@ namespace eZImport.Tests
 
             ReviewForm again = OpenFromHub("Journal Entry", Path.Combine(Setup.Folder, "journal.csv"), "journal.map");
             Assert.Equal(new[] { "Existing Journal Entry", "Existing Journal Entry", "New Journal Entry" }, Cells(again, "Status").Where(s => s != "").ToArray());
+        }
+
+        /// <summary>The grid shows the entries by number; each entry's outcome marks its own first line.</summary>
+        [Fact]
+        public void JournalEntryFile_OutOfNumberOrder_MarksTheFirstLineOfEachEntry()
+        {
+            Setup.DesktopCompany();
+            string[] lines = File.ReadAllLines(Path.Combine(DesktopSalesAndNamesTests.Source, "journal.csv"));
+            File.WriteAllLines(Path.Combine(Setup.Folder, "journal.csv"), new[] { lines[0], lines[5], lines[6], lines[1], lines[2], lines[3], lines[4] });
+            ReviewForm screen = OpenFromHub("Journal Entry", Path.Combine(Setup.Folder, "journal.csv"), Data("journal.map"));
+            Import(screen);
+
+            var firstLines = screen.GetGrid().Rows.Where(r => Convert.ToString(r.Cells["Status"].Value) != "").ToList();
+            Assert.Equal(new[] { "JE-1", "JE-2", "JE-3" }, firstLines.Select(r => Convert.ToString(r.Cells["RefNumber"].Value)));
+            Assert.Equal(new[] { "Imported", "Imported", "Error" }, firstLines.Select(r => Convert.ToString(r.Cells["Status"].Value)));
+            Assert.Equal(new[] { Color.White, Color.White, Color.Salmon }, firstLines.Select(r => r.Appearance.BackColor2));
         }
 
         [Fact]
