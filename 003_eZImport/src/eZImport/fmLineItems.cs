@@ -188,6 +188,12 @@ namespace eZImport
             // RejectChanges acts on the whole table behind the view, including rows the view
             // filters out. Every row returns to its last accepted values.
             this._lineItems.Table.RejectChanges();
+            if (this._expenseLines != null)
+                this._expenseLines.Table.RejectChanges();
+            if (this._vendors != null)
+                this._vendors.Table.RejectChanges();
+            if (this._customers != null)
+                this._customers.Table.RejectChanges();
             Hide();
         }
 
@@ -196,6 +202,12 @@ namespace eZImport
             // AcceptChanges makes the current values the new originals and marks the rows
             // Unchanged. A later Discard can no longer undo these edits.
             this._lineItems.Table.AcceptChanges();
+            if (this._expenseLines != null)
+                this._expenseLines.Table.AcceptChanges();
+            if (this._vendors != null)
+                this._vendors.Table.AcceptChanges();
+            if (this._customers != null)
+                this._customers.Table.AcceptChanges();
             Hide();
         }
 
@@ -484,7 +496,8 @@ namespace eZImport
             // carried over.
             _HasInvalidData = false;
 
-            if (this._lineItems != null && this._lineItems.Count > 0)
+            if (this._lineItems != null && this._lineItems.Count > 0 &&
+                this._lineItemFileMapping != null && this._lineItemFileMapping.FileMappings.Rows.Count > 1)
             {
 
                 DataView viewMappings = new DataView(this._lineItemFileMapping.FileMappings);
@@ -533,7 +546,8 @@ namespace eZImport
                 }
             }
 
-            if (this._vendors != null && this._vendors.Count > 0)
+            if (this._vendors != null && this._vendors.Count > 0 &&
+                this._vendorsFileMapping != null && this._vendorsFileMapping.FileMappings.Rows.Count > 1)
             {
                 DataView viewMappings = new DataView(this._vendorsFileMapping.FileMappings);
                 UltraGridCell cell;
@@ -568,7 +582,8 @@ namespace eZImport
             }
 
 
-            if (this._expenseLines != null && this._expenseLines.Count > 0)
+            if (this._expenseLines != null && this._expenseLines.Count > 0 &&
+                this._expenseLinesFileMapping != null && this._expenseLinesFileMapping.FileMappings.Rows.Count > 1)
             {
                 DataView viewMappings = new DataView(this._expenseLinesFileMapping.FileMappings);
                 UltraGridCell cell;
@@ -601,7 +616,8 @@ namespace eZImport
 
             }
 
-            if (this._customers != null && this._customers.Count > 0)
+            if (this._customers != null && this._customers.Count > 0 &&
+                this._customersFileMapping != null && this._customersFileMapping.FileMappings.Rows.Count > 1)
             {
                 DataView viewMappings = new DataView(this._customersFileMapping.FileMappings);
                 UltraGridCell cell;
