@@ -325,7 +325,7 @@ namespace eZImport
                             }
                             else
                             {
-                                dvLinesTaxAndDiscounts.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString( Line["CustomerRef.FullName"].ToString())  +"'";
+                                dvLinesTaxAndDiscounts.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString( Line["CustomerRef.FullName"].ToString())  +"'";
                                 if (dvLinesTaxAndDiscounts.Count == 1)
                                 {
                                     Line["CustomerRef.FullName"] = dvLinesTaxAndDiscounts[0]["FullName"];

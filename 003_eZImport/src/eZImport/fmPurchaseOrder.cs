@@ -153,7 +153,7 @@ namespace eZImport
 							}
 							else
 							{
-								_dvVendors.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(_transactions.Rows[i]["VendorRef.FullName"].ToString()) + "'";
+								_dvVendors.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(_transactions.Rows[i]["VendorRef.FullName"].ToString()) + "'";
 								if (_dvVendors.Count == 1)
 								{
 									_transactions.Rows[i]["VendorRef.FullName"] = _dvVendors[0]["FullName"];
@@ -239,7 +239,7 @@ namespace eZImport
 						}
 						else
 						{
-							dvCustomer.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(iRow["CustomerRef.FullName"].ToString()) + "'";
+							dvCustomer.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(iRow["CustomerRef.FullName"].ToString()) + "'";
 							if (dvCustomer.Count == 1)
 							{
 								iRow["CustomerRef.FullName"] = dvCustomer[0]["FullName"];

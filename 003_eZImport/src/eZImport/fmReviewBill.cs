@@ -289,7 +289,7 @@ namespace eZImport
                         }
                         else
                         {
-                            dvCustomers.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(dr["CustomerRef.FullName"].ToString()) + "'";
+                            dvCustomers.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(dr["CustomerRef.FullName"].ToString()) + "'";
                             if (dvCustomers.Count == 1)
                             {
                                 dr["CustomerRef.FullName"] = dvCustomers[0]["FullName"];
@@ -330,7 +330,7 @@ namespace eZImport
                         }
                         else
                         {
-                            dvCustomers.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(dr["CustomerRef.FullName"].ToString()) + "'";
+                            dvCustomers.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(dr["CustomerRef.FullName"].ToString()) + "'";
                             if (dvCustomers.Count == 1)
                             {
                                 dr["CustomerRef.FullName"] = dvCustomers[0]["FullName"];
@@ -346,7 +346,7 @@ namespace eZImport
                         }
                         else
                         {
-                            dvAccount.RowFilter = "AccountNumber like '%:" + CommonFunctions.FilterSafeString(dr["AccountRef.FullName"].ToString()) + "'";
+                            dvAccount.RowFilter = "AccountNumber like '" + CommonFunctions.FilterSafeString(dr["AccountRef.FullName"].ToString()) + "'";
                             if (dvAccount.Count == 1)
                             {
                                 dr["AccountRef.FullName"] = dvAccount[0]["FullName"];
@@ -552,9 +552,9 @@ namespace eZImport
 
                     // The line views are narrowed to this transaction's TxnID before they are
                     // handed to the add call.
-                    if (dvLines.Count > 0)
+                    if (dvLines.Table.Rows.Count > 0)
                         dvLines.RowFilter = "TxnID like '" + CommonFunctions.FilterSafeString(dr.Cells["TxnID"].Value.ToString()) + "'";
-                    if (dvExpenseLines.Count > 0)
+                    if (dvExpenseLines.Table.Rows.Count > 0)
                         dvExpenseLines.RowFilter = "TxnID like '" + CommonFunctions.FilterSafeString(dr.Cells["TxnID"].Value.ToString()) + "'";
 
                     _dvVendors.RowFilter = string.Format("FullName like '{0}'", CommonFunctions.FilterSafeString(drRow["VendorRef.FullName"].ToString()));

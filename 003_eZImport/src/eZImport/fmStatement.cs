@@ -301,7 +301,7 @@ namespace eZImport
                             {
                                 // Falls back to matching the value against AccountNumber, with the
                                 // same single-match rule.
-                                companies.RowFilter = $"AccountNumber like '%:{
+                                companies.RowFilter = $"AccountNumber like '{
                                         CommonFunctions.FilterSafeString(item["CustomerRef.FullName"].ToString())}'";
                                 if (companies.Count == 1)
                                 {
@@ -386,7 +386,7 @@ namespace eZImport
                         }
                         else
                         {
-                            _dvPayees.RowFilter = $"AccountNumber like '%:{
+                            _dvPayees.RowFilter = $"AccountNumber like '{
                                     CommonFunctions.FilterSafeString(row["PayeeEntityRef.FullName"].ToString())}'";
                             if (_dvPayees.Count == 1)
                             {
@@ -647,7 +647,7 @@ namespace eZImport
                         }
                         else
                         {
-                            _dvPayees.RowFilter = $"AccountNumber like '%:{
+                            _dvPayees.RowFilter = $"AccountNumber like '{
                                     CommonFunctions.FilterSafeString(_transactions.Rows[j]["PayeeEntityRef.FullName"].ToString())}'";
                             if (_dvPayees.Count == 1)
                             {
@@ -739,7 +739,7 @@ namespace eZImport
                             }
                             else
                             {
-                                companies.RowFilter = $"AccountNumber like '%:{
+                                companies.RowFilter = $"AccountNumber like '{
                                         CommonFunctions.FilterSafeString(item["CustomerRef.FullName"].ToString())}'";
                                 if (companies.Count == 1)
                                 {
@@ -817,7 +817,7 @@ namespace eZImport
                         }
                         else
                         {
-                            _dvPayees.RowFilter = $"AccountNumber like '%:{
+                            _dvPayees.RowFilter = $"AccountNumber like '{
                                     CommonFunctions.FilterSafeString(row["PayeeEntityRef.FullName"].ToString())}'";
                             if (_dvPayees.Count == 1)
                             {
