@@ -552,9 +552,9 @@ namespace QuickBooksOnline
         {
             Logger.log.Debug("Getting Purhcases");
 
-            // Both bounds are strict, so transactions dated exactly on the start or the end day
-            // are not returned. Dates are sent as yyyy-MM-dd, and any time part is dropped.
-            String whereClause = String.Format(" TxnDate > '{0}' and TxnDate < '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
+            // Both bounds are inclusive, so transactions dated exactly on the start or the end day
+            // are returned. Dates are sent as yyyy-MM-dd, and any time part is dropped.
+            String whereClause = String.Format(" TxnDate >= '{0}' and TxnDate <= '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
 
             BankTransactionsDataTable dataTable = new BankTransactionsDataTable();
 
@@ -637,7 +637,7 @@ namespace QuickBooksOnline
         {
             Logger.log.Debug("Getting Bill Payments");
 
-            String whereClause = String.Format(" TxnDate > '{0}' and TxnDate < '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
+            String whereClause = String.Format(" TxnDate >= '{0}' and TxnDate <= '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
 
             BankTransactionsDataTable dataTable = new BankTransactionsDataTable();
 

@@ -71,9 +71,9 @@ namespace QuickBooksOnline
                     strXML = strXML + string.Format("<DepartmentRef name=\"{0}\">{1}</DepartmentRef>", HttpUtility.HtmlEncode(location), locationid) + Environment.NewLine;
 
                 }
-                // RefNo is written without HTML encoding here, unlike Memo and the name
-                // attributes; the check path encodes it.
-                strXML = strXML + string.Format("<DocNumber>{0}</DocNumber>", transaction.RefNo) + Environment.NewLine;
+                // RefNo is HTML encoded here, like Memo and the name attributes and as in the
+                // check path.
+                strXML = strXML + string.Format("<DocNumber>{0}</DocNumber>", HttpUtility.HtmlEncode(transaction.RefNo)) + Environment.NewLine;
                 strXML = strXML + string.Format("<TotalAmt>{0}</TotalAmt>", Amount.ToString("F2")) + Environment.NewLine;
                 strXML = strXML + string.Format("<TxnDate>{0}</TxnDate>", transaction.TranDate.ToString("yyyy-MM-dd")) + Environment.NewLine;
 
@@ -199,12 +199,12 @@ namespace QuickBooksOnline
                 switch (filters[filtercounter].ToLower())
                 {
                     case "startdate":
-                        // Both date bounds are strict: "TxnDate > start" and "TxnDate < end".
-                        // Entries dated exactly on either boundary day are left out.
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        // Both date bounds are inclusive: "TxnDate >= start" and "TxnDate <= end".
+                        // Entries dated exactly on either boundary day are included.
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         // Single quotes are backslash-escaped so a reference number cannot end the
@@ -227,8 +227,7 @@ namespace QuickBooksOnline
             int start = 1;
             // Paging continues until the row count reaches the count query's result. Each page
             // starts one past the rows already parsed. If a page adds no rows, for example because
-            // records changed between the count and the fetch, start never advances and the loop
-            // does not end.
+            // records changed between the count and the fetch, paging stops.
             while (journalEntries.Count < EntryCount)
             {
                 start = journalEntries.Count + 1;
@@ -241,6 +240,8 @@ namespace QuickBooksOnline
                 string txt1 = new string(RequestURL.ToString().ToCharArray().Where(ch => XmlConvert.IsXmlChar(ch)).ToArray());
                 Logger.log.Debug("Getting JournalEntry-Response:" + Environment.NewLine + txt1);
                 ParseJournalEntryResponse(txt1, journalEntries, journalEntryLines);
+                if (journalEntries.Count < start)
+                    break;
             }
             Logger.log.Info("Getting JournalEntries-Returned:" + journalEntries.Count.ToString());
 
@@ -256,10 +257,10 @@ namespace QuickBooksOnline
                 switch (filters[filtercounter].ToLower())
                 {
                     case "startdate":
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         whereclause += string.Format(" DocNumber like '{0}' and ", (filtervalues[filtercounter] ?? string.Empty).Replace("'", "\\'"));
@@ -276,8 +277,7 @@ namespace QuickBooksOnline
             int EntryCount = GetReturnCount(response);
             Logger.log.Info("Getting Deposits-Retrieving:" + EntryCount.ToString());
             int start = 1;
-            // The loop stops only when the parsed rows reach the count. A page that adds nothing
-            // repeats the same start forever.
+            // The loop stops when the parsed rows reach the count or a page adds nothing.
             while (deposits.Count < EntryCount)
             {
                 start = deposits.Count + 1;
@@ -288,6 +288,8 @@ namespace QuickBooksOnline
                 string txt1 = new string(RequestURL.ToString().ToCharArray().Where(ch => XmlConvert.IsXmlChar(ch)).ToArray());
                 Logger.log.Debug("Getting Deposit-Response:" + Environment.NewLine + txt1);
                 ParseDepositResponse(txt1, deposits);
+                if (deposits.Count < start)
+                    break;
             }
             Logger.log.Info("Getting GetDeposits-Returned:" + deposits.Count.ToString());
 
@@ -373,8 +375,8 @@ namespace QuickBooksOnline
                 strXML = "<JournalEntry xmlns=\"http://schema.intuit.com/finance/v3\" Domain=\"QBO\" sparse=\"false\">" + Environment.NewLine;
                 strXML = strXML + string.Format("<TxnDate>{0}</TxnDate>", journalentry.TxnDate.ToString("yyyy-MM-dd")) + Environment.NewLine;
                 strXML = journalentry.IsAdjustment ? strXML + " <Adjustment>true</Adjustment>" + Environment.NewLine : strXML + " <Adjustment>false</Adjustment>" + Environment.NewLine;
-                // RefNumber is inserted without HTML encoding.
-                strXML = string.IsNullOrEmpty(journalentry.RefNumber) ? strXML : strXML + string.Format("<DocNumber>{0}</DocNumber>" + Environment.NewLine, journalentry.RefNumber);
+                // RefNumber is HTML encoded.
+                strXML = string.IsNullOrEmpty(journalentry.RefNumber) ? strXML : strXML + string.Format("<DocNumber>{0}</DocNumber>" + Environment.NewLine, HttpUtility.HtmlEncode(journalentry.RefNumber));
                 strXML = strXML + BuildJournalLines(journallines) + Environment.NewLine;
                 strXML = strXML + "</JournalEntry>" + Environment.NewLine;
                 string requestAppURI = string.Format(ADDJOURNAL, QBOSession.AccessToken.Realm, CurrentRequestId.ToString(), isProduction ? productionUrlBase : sandboxUrlBase);
@@ -460,10 +462,10 @@ namespace QuickBooksOnline
                 switch (filters[filtercounter].ToLower())
                 {
                     case "startdate":
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         whereclause += string.Format(" DocNumber like '{0}' and ", (filtervalues[filtercounter] ?? string.Empty).Replace("'", "\\'"));
@@ -521,10 +523,10 @@ namespace QuickBooksOnline
                 switch (filters[filtercounter].ToLower())
                 {
                     case "startdate":
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[filtercounter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         whereclause += string.Format(" DocNumber like '{0}' and ", (filtervalues[filtercounter] ?? string.Empty).Replace("'", "\\'"));
@@ -569,7 +571,7 @@ namespace QuickBooksOnline
 
 
         /// <summary>
-        /// The date bounds are exclusive, as in the shared filter builder.
+        /// The date bounds are inclusive, as in the shared filter builder.
         /// </summary>
         private InvoiceDataTable GetInvoices(DateTime iStartDate, DateTime iEndDate)
         {

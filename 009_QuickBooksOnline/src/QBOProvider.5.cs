@@ -200,7 +200,7 @@ namespace QuickBooksOnline
 
         /// <summary>
         /// Builds a query filter from name/value pairs. Unknown names are ignored. Dates are
-        /// exclusive bounds, and text values have single quotes escaped with a backslash.
+        /// inclusive bounds, and text values have single quotes escaped with a backslash.
         /// </summary>
         public override InvoiceDataTable GetCustomerCredits(string[] filters, string[] filtervalues)
         {
@@ -215,10 +215,10 @@ namespace QuickBooksOnline
                     case "startdate":
                         // Only the date part is sent, so "startdate" 2020-03-05 14:00 keeps
                         // transactions dated after 2020-03-05.
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         whereclause += string.Format(" DocNumber like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));
@@ -520,10 +520,10 @@ namespace QuickBooksOnline
                 switch (filters[ifilter].ToLower())
                 {
                     case "startdate":
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         whereclause += string.Format(" DocNumber like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));
@@ -651,10 +651,10 @@ namespace QuickBooksOnline
                 switch (filters[ifilter].ToLower())
                 {
                     case "startdate":
-                        whereclause += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        whereclause += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
+                        whereclause += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[ifilter]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         whereclause += string.Format(" DocNumber like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));

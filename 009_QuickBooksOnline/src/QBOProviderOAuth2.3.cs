@@ -106,13 +106,12 @@ namespace QuickBooksOnline
                 switch (filters[i].ToLower())
                 {
                     case "startdate":
-                        // Both date bounds are strict. A start of day D gives TxnDate > D, so
-                        // transactions dated on D itself are excluded, and the end date behaves
-                        // the same way.
-                        lFilter += string.Format(" TxnDate > '{0}' and ",DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        // Both date bounds are inclusive, so transactions dated on the start or
+                        // end day itself are included.
+                        lFilter += string.Format(" TxnDate >= '{0}' and ",DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        lFilter += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         // Single quotes are escaped with a backslash so the value cannot end the
@@ -190,16 +189,16 @@ namespace QuickBooksOnline
                 switch (filters[i].ToLower())
                 {
                     case "startdate":
-                        lFilter += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        lFilter += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                      case "startduedate":
-                        lFilter += string.Format(" DueDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" DueDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "endduedate":
-                        lFilter += string.Format(" DueDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" DueDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         lFilter += string.Format(" DocNumber like '{0}' and ", filtervalues[i].Replace("'", "\\'"));
@@ -483,10 +482,10 @@ namespace QuickBooksOnline
                 switch (filters[i].ToLower())
                 {
                     case "startdate":
-                        lFilter += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        lFilter += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         lFilter += string.Format(" DocNumber like '{0}' and ", filtervalues[i].Replace("'", "\\'"));
@@ -829,10 +828,10 @@ namespace QuickBooksOnline
                 switch (filters[i].ToLower())
                 {
                     case "startdate":
-                        lFilter += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        lFilter += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        lFilter += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         lFilter += string.Format(" DocNumber like '{0}' and ", filtervalues[i].Replace("'", "\\'"));

@@ -104,14 +104,14 @@ namespace QuickBooksOnline
                 {
                     case "startdate":
                         // The date is reparsed and written as yyyy-MM-dd for the query. The
-                        // comparison is strictly greater than, so transactions on the start date
-                        // itself are excluded.
-                        FilterString += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        // comparison is greater than or equal, so transactions on the start date
+                        // itself are included.
+                        FilterString += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "enddate":
-                        // The comparison is strictly less than, so transactions on the end date
-                        // itself are excluded.
-                        FilterString += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                        // The comparison is less than or equal, so transactions on the end date
+                        // itself are included.
+                        FilterString += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
                     case "refnumber":
                         // Single quotes in the value are backslash-escaped so they cannot end the

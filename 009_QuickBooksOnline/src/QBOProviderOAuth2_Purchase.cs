@@ -525,9 +525,9 @@ namespace QuickBooksOnline
             {
                 switch (filters[i].ToLower())
                 {
-                    case "startdate": filterString += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                    case "startdate": filterString += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;                    
-                    case "enddate": filterString += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                    case "enddate": filterString += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
 					// Single quotes are backslash-escaped so that the value cannot end the quoted
 					// literal in the query.
@@ -578,9 +578,9 @@ namespace QuickBooksOnline
             {
                 switch (filters[i].ToLower())
                 {
-                    case "startdate": filterString += string.Format(" TxnDate > '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                    case "startdate": filterString += string.Format(" TxnDate >= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;                    
-                    case "enddate": filterString += string.Format(" TxnDate < '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
+                    case "enddate": filterString += string.Format(" TxnDate <= '{0}' and ", DateTime.Parse(filtervalues[i]).ToString("yyyy-MM-dd"));
                         break;
 					case "refnumber": filterString += string.Format(" DocNumber like '{0}' and ", (filtervalues[i] ?? string.Empty).Replace("'", "\\'"));
 						break;
