@@ -226,7 +226,7 @@ namespace QuickBooksOnline
                     case "balance":
                         whereclause += string.Format(" Balance > '0' and ");
                         break;
-                    case "CustomerRef":
+                    case "customerref":
                         whereclause += string.Format(" CustomerRef like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));
                         break;
                 }
@@ -268,6 +268,8 @@ namespace QuickBooksOnline
                 string cleanxmlstring = new string(xmlresult.Where(ch => XmlConvert.IsXmlChar(ch)).ToArray());
                 Logger.log.Debug("Getting Invoices-Response:" + Environment.NewLine + cleanxmlstring);
                 ParseInvoiceResponse(cleanxmlstring, Credits, "CreditMemo");
+                if (Credits.Count < startline)
+                    break;
             }
 
             Logger.log.Info("Getting CustomerCredits-Returned:" + Credits.Count.ToString());
@@ -536,7 +538,7 @@ namespace QuickBooksOnline
                     case "balance":
                         whereclause += string.Format(" Balance > '0' and ");
                         break;
-                    case "CustomerRef":
+                    case "customerref":
                         whereclause += string.Format(" CustomerRef like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));
                         break;
                 }
@@ -563,7 +565,8 @@ namespace QuickBooksOnline
                 string currentquery = string.Format(BILLQUERY
                     , QBOSession.AccessToken.Realm
                     , whereclause
-                    , isProduction ? productionUrlBase : sandboxUrlBase);
+                    , isProduction ? productionUrlBase : sandboxUrlBase
+                    , startline);
                 Logger.log.Debug("Getting GetBills-URL:" + currentquery);
 
                 var xmlresult = QBOSession.Request().Get().ForUrl(currentquery).ToString();
@@ -665,7 +668,7 @@ namespace QuickBooksOnline
                     case "balance":
                         whereclause += string.Format(" Balance > '0' and ");
                         break;
-                    case "VendorRef":
+                    case "vendorref":
                         whereclause += string.Format(" VendorRef like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));
                         break;
                     default:
@@ -698,7 +701,8 @@ namespace QuickBooksOnline
                     string currentquery = string.Format(VENDORCREDITQUERY
                         , QBOSession.AccessToken.Realm
                         , whereclause
-                        , isProduction ? productionUrlBase : sandboxUrlBase);
+                        , isProduction ? productionUrlBase : sandboxUrlBase
+                        , startline);
                     Logger.log.Debug("Getting GetVendorCredit-URL:" + currentquery);
 
                     var xmlresult = QBOSession.Request().Get().ForUrl(currentquery).ToString();
@@ -706,6 +710,8 @@ namespace QuickBooksOnline
                     Logger.log.Debug("Getting VendorCredits-Response:" + Environment.NewLine + cleanxmlstring);
                     ParseVendorCreditResponse(cleanxmlstring
                                         , Bills);
+                    if (Bills.Count < startline)
+                        returncount = 0;
                 }
                 catch (Exception)
                 {

@@ -460,10 +460,10 @@ namespace QuickBooksOnline
         /// STARTPOSITION is fixed at 1, so this returns a single page of at most 1000 bills. The
         /// vendor credit query below works the same way.
         /// </summary>
-        private const string BILLQUERY = "{2}/{0}/query?query=select  * from bill where {1} STARTPOSITION 1 MAXRESULTS 1000";
+        private const string BILLQUERY = "{2}/{0}/query?query=select  * from bill where {1} STARTPOSITION {3} MAXRESULTS 1000";
         private const string BILLQUERYCOUNT = "{2}/{0}/query?query=select  count(*) from bill where {1}";
 
-        private const string VENDORCREDITQUERY = "{2}/{0}/query?query=select  * from vendorcredit where {1} STARTPOSITION 1 MAXRESULTS 1000";
+        private const string VENDORCREDITQUERY = "{2}/{0}/query?query=select  * from vendorcredit where {1} STARTPOSITION {3} MAXRESULTS 1000";
         private const string VENDORCREDITQUERYCOUNT = "{2}/{0}/query?query=select  count(*) from vendorcredit where {1}";
 
         public int GConfigId;
