@@ -155,10 +155,9 @@ namespace QuickBooksOnline
 
                         row.TxnID = dr["Id"].ToString();
                         row.DateAdd = dr["TxnDate"].ToString();
-                        // decimal.Parse uses the current culture, so a reply amount such as
-                        // "12.50" will not parse under a culture that uses a comma as its decimal
-                        // separator.
-                        row.Amount = decimal.Parse(dr["TotalAmt"].ToString());
+                        // decimal.Parse uses the invariant culture, so a reply amount such as
+                        // "12.50" parses the same under any current culture.
+                        row.Amount = decimal.Parse(dr["TotalAmt"].ToString(), System.Globalization.CultureInfo.InvariantCulture);
 
                         Logger.log.Info("VendorCredit-Parsed Amount");
 
@@ -174,23 +173,22 @@ namespace QuickBooksOnline
                             Logger.log.Info("VendorCredit-Parsed PrivateNote");
                         }
 
-                        // Vendor and AP account are looked up through the "Bill_…" relations. A
-                        // reply made only of VendorCredit elements produces "VendorCredit_…"
-                        // relations instead, so in that case these fields stay unset.
-                        if (workspace.Relations.Contains("Bill_VendorRef"))
+                        // Vendor and AP account are looked up through the "VendorCredit_…"
+                        // relations that ReadXml infers for VendorCredit elements.
+                        if (workspace.Relations.Contains("VendorCredit_VendorRef"))
                         {
-                            if (dr.GetChildRows(workspace.Relations["Bill_VendorRef"]).Length != 0)
+                            if (dr.GetChildRows(workspace.Relations["VendorCredit_VendorRef"]).Length != 0)
                             {
-                                row.Vendor = dr.GetChildRows(workspace.Relations["Bill_VendorRef"])[0]["Name"].ToString();
+                                row.Vendor = dr.GetChildRows(workspace.Relations["VendorCredit_VendorRef"])[0]["Name"].ToString();
                                 Logger.log.Info("VendorCredit-Parsed Bill_VendorRef");
                             }
                         }
 
-                        if (workspace.Relations.Contains("Bill_APAccountRef"))
+                        if (workspace.Relations.Contains("VendorCredit_APAccountRef"))
                         {
-                            if (dr.GetChildRows(workspace.Relations["Bill_APAccountRef"]).Length != 0)
+                            if (dr.GetChildRows(workspace.Relations["VendorCredit_APAccountRef"]).Length != 0)
                             {
-                                row.APAccount = dr.GetChildRows(workspace.Relations["Bill_APAccountRef"])[0]["Name"].ToString();
+                                row.APAccount = dr.GetChildRows(workspace.Relations["VendorCredit_APAccountRef"])[0]["Name"].ToString();
                                 Logger.log.Info("VendorCredit-Parsed Bill_APAccountRef");
                             }
                         }
@@ -626,12 +624,12 @@ namespace QuickBooksOnline
                                 row["LastName"] = dr["FamilyName"];
                             }
 
-                            // The phone relation is named "PrimaryPhone", without the "Vendor_"
+                            // The phone relation is named "Vendor_PrimaryPhone", with the "Vendor_"
                             // prefix that the other relations use.
-                            if (dr.GetChildRows(workspace.Relations["PrimaryPhone"]).Length != 0)
+                            if (dr.GetChildRows(workspace.Relations["Vendor_PrimaryPhone"]).Length != 0)
                             {
-                                if (dr.GetChildRows(workspace.Relations["PrimaryPhone"])[0]["FreeFormNumber"] != System.DBNull.Value)
-                                    row["Phone"] = dr.GetChildRows(workspace.Relations["PrimaryPhone"])[0]["FreeFormNumber"];
+                                if (dr.GetChildRows(workspace.Relations["Vendor_PrimaryPhone"])[0]["FreeFormNumber"] != System.DBNull.Value)
+                                    row["Phone"] = dr.GetChildRows(workspace.Relations["Vendor_PrimaryPhone"])[0]["FreeFormNumber"];
                             }
                             if (dr.GetChildRows(workspace.Relations["Vendor_Mobile"]).Length != 0)
                             {
