@@ -553,9 +553,8 @@ namespace QuickBooksOnline
             // Set before signing so the OAuth parameters travel in the Authorization header. Each
             // retry sets it again on the shared consumer context.
             QBOSession.ConsumerContext.UseHeaderForOAuthParameters = true;
-            // The body is sent as ASCII bytes, so any character outside ASCII reaches the service
-            // as '?'.
-            conReq = conReq.Post().WithRawContentType("application/xml").WithRawContent(Encoding.ASCII.GetBytes(xmlString));
+            // The body is sent as UTF-8 bytes.
+            conReq = conReq.Post().WithRawContentType("application/xml").WithRawContent(Encoding.UTF8.GetBytes(xmlString));
 
             conReq = conReq.ForUrl(url);
 
@@ -575,7 +574,7 @@ namespace QuickBooksOnline
                 {
                     IConsumerRequest conReq1 = QBOSession.Request();
                     QBOSession.ConsumerContext.UseHeaderForOAuthParameters = true;
-                    conReq1 = conReq1.Post().WithRawContentType("application/xml").WithRawContent(Encoding.ASCII.GetBytes(xmlString));
+                    conReq1 = conReq1.Post().WithRawContentType("application/xml").WithRawContent(Encoding.UTF8.GetBytes(xmlString));
                     // The retry resends the same body but prefixes a 9 to the request id, so
                     // RequestID=123 becomes RequestID=9123 and the service sees an id different
                     // from the failed post. If the url holds no "RequestID=", the retry goes to
@@ -605,7 +604,7 @@ namespace QuickBooksOnline
                 {
                     IConsumerRequest conReq2 = QBOSession.Request();
                     QBOSession.ConsumerContext.UseHeaderForOAuthParameters = true;
-                    conReq2 = conReq2.Post().WithRawContentType("application/xml").WithRawContent(Encoding.ASCII.GetBytes(xmlString));
+                    conReq2 = conReq2.Post().WithRawContentType("application/xml").WithRawContent(Encoding.UTF8.GetBytes(xmlString));
                     // Drops the whole query string and keeps only a fresh request id. For example
                     // "path?RequestID=5&x=1" becomes "path?RequestID=" followed by
                     // CurrentRequestId.
