@@ -412,14 +412,17 @@ namespace QuickBooksOnline
             // accepted.
             vendor.EditSequence = dt3[0].EditSequence;
 
-            // A new row is appended to _AllVendors. The cached row from the earlier load is not
-            // removed or replaced.
-            VendorsRow newVendorRow = _AllVendors.NewVendorsRow();
+            // The cached row with the same ListID is updated in place. A new row is appended to
+            // _AllVendors only when no cached row matches.
+            VendorsRow newVendorRow = _AllVendors.Rows.Cast<VendorsRow>().FirstOrDefault(v => v["ListID"].ToString() == vendor.ListID);
+            bool isNewRow = newVendorRow == null;
+            if (isNewRow) newVendorRow = _AllVendors.NewVendorsRow();
             newVendorRow.Name = vendor.Name;
             newVendorRow.ID = vendor.ID;
+            newVendorRow.ListID = vendor.ListID;
             newVendorRow.FullName = dt3[0].FullName;
             newVendorRow.EditSequence = dt3[0].EditSequence;
-            _AllVendors.AddVendorsRow(newVendorRow);
+            if (isNewRow) _AllVendors.AddVendorsRow(newVendorRow);
             return true;
         }
         public override bool UpdateCustomer(ref VendorsRow vendor)
@@ -473,6 +476,7 @@ namespace QuickBooksOnline
             ItemXml += string.Format("<Name>{0}</Name>", HttpUtility.HtmlEncode(item.ItemRef));
             ItemXml += string.Format("<DisplayName>{0}</DisplayName>", HttpUtility.HtmlEncode(item.ItemRef));
             ItemXml += string.Format("<IncomeAccountRef name=\"{0}\">{1}</IncomeAccountRef>", dvAccounts[0]["Name"],dvAccounts[0]["Id"]);
+            dvAccounts.RowFilter = "";
             ItemXml += "</Item>" + Environment.NewLine;
 
             string JobURL = string.Format(ITEMRADD, _realmId, CurrentRequestId.ToString(), "");
