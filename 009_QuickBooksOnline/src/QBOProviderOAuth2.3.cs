@@ -80,12 +80,11 @@ namespace QuickBooksOnline
 
         #region abstract functions for invoices
         /// <summary>
-        /// The filter argument is ignored. This overload always queries with a single "Balance"
-        /// filter, which yields Balance &gt; '0' no matter what filtervalue holds.
+        /// Wraps a single filter pair into arrays. The filter name passed in is used as given.
         /// </summary>
         public override CommonTables.InvoiceDataTable GetInvoices(string filter, string filtervalue)
         {
-            string[] filters = { "Balance" };
+            string[] filters = { filter };
             string[] filtervalues = { filtervalue };
             return GetInvoices(filters, filtervalues);
         }
@@ -123,8 +122,8 @@ namespace QuickBooksOnline
                         // the text unchanged.
                         lFilter += string.Format(" Balance > '0' and ", new object[0]);
                         break;
-                    case "CustomerRef":
-                        lFilter = string.Format(" CustomerRef like '{0}' and ", filtervalues[i]);
+                    case "customerref":
+                        lFilter += string.Format(" CustomerRef like '{0}' and ", filtervalues[i]);
                         break;
                 }
             }
@@ -206,8 +205,8 @@ namespace QuickBooksOnline
                     case "balance":
                         lFilter += string.Format(" Balance > '0' and ", new object[0]);
                         break;
-                    case "CustomerRef":
-                        lFilter = string.Format(" CustomerRef like '{0}' and ", filtervalues[i]);
+                    case "customerref":
+                        lFilter += string.Format(" CustomerRef like '{0}' and ", filtervalues[i]);
                         break;
                 }
             }
@@ -304,7 +303,7 @@ namespace QuickBooksOnline
                         if (dr.GetChildRows(ds.Relations[tablename + "_CustomerRef"]).Length > 0)
                             lRow.CustomerRef = dr.GetChildRows(ds.Relations[tablename + "_CustomerRef"])[0]["Name"].ToString();
                         // A parse error on one row stops the loop. Rows added before it stay in
-                        // the table, and the error is logged without being rethrown.
+                        // the table, and the error is logged and rethrown.
                         table.Rows.Add(lRow);
                     }
                     // AcceptChanges marks the new rows as Unchanged, so later change tracking does
@@ -314,11 +313,13 @@ namespace QuickBooksOnline
                 else
                 {
                     VelvoTix.CommonClasses.Logger.log.Error("Fault found returned by QBO");
+                    throw new Exception("Fault found returned by QBO");
                 }
             }
             catch (Exception ex)
             {
                 VelvoTix.CommonClasses.Logger.log.Error("Error parsing result.", ex);
+                throw;
             }
         }
 
@@ -437,11 +438,13 @@ namespace QuickBooksOnline
                 else
                 {
                     VelvoTix.CommonClasses.Logger.log.Error("Fault found returned by QBO");
+                    throw new Exception("Fault found returned by QBO");
                 }
             }
             catch (Exception ex)
             {
                 VelvoTix.CommonClasses.Logger.log.Error("Error parsing result.", ex);
+                throw;
             }
            
             
@@ -493,7 +496,7 @@ namespace QuickBooksOnline
                     case "balance":
                         lFilter += string.Format(" Balance > '0' and ", new object[0]);
                         break;
-                    case "CustomerRef":
+                    case "customerref":
                         lFilter += string.Format(" CustomerRef like '{0}' and ", filtervalues[i]);
                         break;
                 }
@@ -842,7 +845,7 @@ namespace QuickBooksOnline
                     case "balance":
                         lFilter += string.Format(" Balance > '0' and ", new object[0]);
                         break;
-                    case "CustomerRef":
+                    case "customerref":
                         lFilter += string.Format(" CustomerRef like '{0}' and ", filtervalues[i]);
                         break;
                 }
