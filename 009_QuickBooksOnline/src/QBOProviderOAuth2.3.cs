@@ -872,9 +872,7 @@ namespace QuickBooksOnline
             while (results.Count < lRetCount)
             {
                 total = results.Count + 1;
-                // BILLQUERY receives no start position. Each loop iteration sends the same
-                // request.
-                string lUrl = string.Format(BILLQUERY, _realmId, lFilter, "");
+                string lUrl = string.Format(BILLQUERY, _realmId, lFilter, "", total);
                 VelvoTix.CommonClasses.Logger.log.Debug("Getting GetBills-URL:" + lUrl);
                 var response = (QboApiCall(lUrl)).ToString();
 

@@ -152,7 +152,8 @@ namespace QuickBooksOnline
             {
                 try
                 {
-                    string VendorCreditUrlString = string.Format(VENDORCREDITQUERY, _realmId, FilterString, "");
+                    int StartPosition = returnBills.Count + 1;
+                    string VendorCreditUrlString = string.Format(VENDORCREDITQUERY, _realmId, FilterString, "", StartPosition);
                     log.Debug("Getting GetVendorCredit-URL:" + VendorCreditUrlString);
 
                     // The service reply is filtered down to characters that XmlConvert.IsXmlChar
@@ -162,6 +163,8 @@ namespace QuickBooksOnline
                     log.Debug("Getting VendorCredits-Response:" + Environment.NewLine + VendorCreditResponse);
 
                     ParseVendorCreditResponse(VendorCreditResponse, returnBills);
+                    if (returnBills.Count < StartPosition)
+                        ReturnCount = 0;
                 }
                 catch (Exception)
                 {
@@ -345,20 +348,20 @@ namespace QuickBooksOnline
 
                         // The relation is checked before use, so a reply without vendor references
                         // leaves Vendor unset instead of throwing.
-                        if (dataSet.Relations.Contains("Bill_VendorRef"))
+                        if (dataSet.Relations.Contains("VendorCredit_VendorRef"))
                         {
-                            if (row.GetChildRows(dataSet.Relations["Bill_VendorRef"]).Length != 0)
+                            if (row.GetChildRows(dataSet.Relations["VendorCredit_VendorRef"]).Length != 0)
                             {
-                                newRow.Vendor = row.GetChildRows(dataSet.Relations["Bill_VendorRef"])[0]["Name"].ToString();
+                                newRow.Vendor = row.GetChildRows(dataSet.Relations["VendorCredit_VendorRef"])[0]["Name"].ToString();
                                 log.Info("VendorCredit-Parsed Bill_VendorRef");
                             }
                         }
 
-                        if (dataSet.Relations.Contains("Bill_APAccountRef"))
+                        if (dataSet.Relations.Contains("VendorCredit_APAccountRef"))
                         {
-                            if (row.GetChildRows(dataSet.Relations["Bill_APAccountRef"]).Length != 0)
+                            if (row.GetChildRows(dataSet.Relations["VendorCredit_APAccountRef"]).Length != 0)
                             {
-                                newRow.APAccount = row.GetChildRows(dataSet.Relations["Bill_APAccountRef"])[0]["Name"].ToString();
+                                newRow.APAccount = row.GetChildRows(dataSet.Relations["VendorCredit_APAccountRef"])[0]["Name"].ToString();
                                 log.Info("VendorCredit-Parsed Bill_APAccountRef");
                             }
                         }

@@ -105,9 +105,9 @@ namespace QuickBooksOnline
         /// Bill and vendor credit queries fix STARTPOSITION at 1. Each call returns at most the
         /// first 1000 matching rows.
         /// </summary>
-        private const string BILLQUERY = "query?query=select  * from bill where {1} STARTPOSITION 1 MAXRESULTS 1000";
+        private const string BILLQUERY = "query?query=select  * from bill where {1} STARTPOSITION {3} MAXRESULTS 1000";
         private const string BILLQUERYCOUNT = "query?query=select  count(*) from bill where {1}";
-        private const string VENDORCREDITQUERY = "query?query=select  * from vendorcredit where {1} STARTPOSITION 1 MAXRESULTS 1000";
+        private const string VENDORCREDITQUERY = "query?query=select  * from vendorcredit where {1} STARTPOSITION {3} MAXRESULTS 1000";
         private const string VENDORCREDITQUERYCOUNT = "query?query=select  count(*) from vendorcredit where {1}";
         #endregion
 
