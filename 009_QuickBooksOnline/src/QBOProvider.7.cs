@@ -554,7 +554,7 @@ namespace QuickBooksOnline
         {
             string xml = string.Format("<Line>" + Environment.NewLine +
                                         " <Id>{0}</Id>"+ Environment.NewLine + 
-                                        "<Amount>{1}</Amount>"+ Environment.NewLine, id.ToString(),amount.ToString());
+                                        "<Amount>{1}</Amount>"+ Environment.NewLine, id.ToString(),amount.ToString(System.Globalization.CultureInfo.InvariantCulture));
             if (!string.IsNullOrEmpty(memo))
                 xml += "<Description>" + SecurityElement.Escape(memo) + "</Description>" + Environment.NewLine;
             xml += "<DetailType>AccountBasedExpenseLineDetail</DetailType>" + Environment.NewLine +
@@ -580,7 +580,7 @@ namespace QuickBooksOnline
                                         " <Id>{0}</Id>"+ Environment.NewLine,id);
             // Amount is written only when it is positive; with zero or a negative value the
             // element is left out.
-            xml = amount > 0 ? xml + string.Format("<Amount>{0}</Amount>"+ Environment.NewLine, amount.ToString()) : xml;
+            xml = amount > 0 ? xml + string.Format("<Amount>{0}</Amount>"+ Environment.NewLine, amount.ToString(System.Globalization.CultureInfo.InvariantCulture)) : xml;
             if (!string.IsNullOrEmpty(memo))
                 xml += "<Description>" + SecurityElement.Escape(memo) + "</Description>" + Environment.NewLine;
             xml += "<DetailType>ItemBasedExpenseLineDetail</DetailType>" + Environment.NewLine +
@@ -591,8 +591,8 @@ namespace QuickBooksOnline
             else
                 xml += "<BillableStatus>NotBillable</BillableStatus>";
             // Qty and UnitPrice follow the same rule and are written only when greater than zero.
-            xml = quantity > 0 ? xml + string.Format("<Qty>{0}</Qty>"+ Environment.NewLine, quantity) : xml;
-            xml = rate > 0 ? xml + string.Format("<UnitPrice>{0}</UnitPrice>" + Environment.NewLine, rate.ToString()) : xml;
+            xml = quantity > 0 ? xml + string.Format("<Qty>{0}</Qty>"+ Environment.NewLine, quantity.ToString(System.Globalization.CultureInfo.InvariantCulture)) : xml;
+            xml = rate > 0 ? xml + string.Format("<UnitPrice>{0}</UnitPrice>" + Environment.NewLine, rate.ToString(System.Globalization.CultureInfo.InvariantCulture)) : xml;
             if (!string.IsNullOrEmpty(customerRefName))
                 xml += string.Format("<CustomerRef name=\"{0}\">{1}</CustomerRef>" + Environment.NewLine, SecurityElement.Escape(customerRefName),customerRefId.ToString());
             if (!string.IsNullOrEmpty(classRefName))

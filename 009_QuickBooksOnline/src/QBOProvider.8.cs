@@ -634,10 +634,10 @@ namespace QuickBooksOnline
             // as a Debit.
             double A = ((amount > 0) ? (double)amount : -amount);
 
-            // Numbers are formatted with the current culture.
+            // Numbers are formatted with the invariant culture.
             string cls = string.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
                 "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(),
-            A.ToString());
+            A.ToString(System.Globalization.CultureInfo.InvariantCulture));
             if (!string.IsNullOrEmpty(memo)) cls += "<Description>" + memo + "</Description>" + Environment.NewLine;
             cls += "<DetailType>JournalEntryLineDetail</DetailType>" + Environment.NewLine + "<JournalEntryLineDetail>" + Environment.NewLine;
             cls += ((amount > 0) ? "<PostingType>Credit</PostingType>" : "<PostingType>Debit</PostingType>") + Environment.NewLine; 
@@ -664,7 +664,7 @@ namespace QuickBooksOnline
 
             string cls = string.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
                 "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(),
-            A.ToString());
+            A.ToString(System.Globalization.CultureInfo.InvariantCulture));
 
             if (!string.IsNullOrEmpty(memo)) cls += "<Description>" + memo + "</Description>" + Environment.NewLine;
             cls += "<DetailType>DepositLineDetail</DetailType>" + Environment.NewLine + "<DepositLineDetail>" + Environment.NewLine;
@@ -741,14 +741,14 @@ namespace QuickBooksOnline
         {
             string cls = string.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
                 "<Amount>{1}</Amount>" + Environment.NewLine , id.ToString(),
-            amount.ToString());
+            amount.ToString(System.Globalization.CultureInfo.InvariantCulture));
 
             if (!string.IsNullOrEmpty(memo)) cls += "<Description>" + memo + "</Description>" + Environment.NewLine;
             cls += "<DetailType>SalesItemLineDetail</DetailType>" + Environment.NewLine +
                 "<SalesItemLineDetail>" + Environment.NewLine ;
             cls += string.Format("<ItemRef name=\"{0}\">{1}</ItemRef>" + Environment.NewLine, itemRefName, itemRefId.ToString());
             // Qty appears only for a positive quantity; zero or a negative quantity omits it.
-            if (quantity > 0 ) cls += "<Qty>" + quantity.ToString() + "</Qty>" + Environment.NewLine;
+            if (quantity > 0 ) cls += "<Qty>" + quantity.ToString(System.Globalization.CultureInfo.InvariantCulture) + "</Qty>" + Environment.NewLine;
             if (!string.IsNullOrEmpty(classRefName)) cls += string.Format("<ClassRef name=\"{0}\">{1}</ClassRef>" + Environment.NewLine, classRefName, classRefId.ToString());
 
             cls += "</SalesItemLineDetail>" + Environment.NewLine  + "</Line>";

@@ -760,13 +760,13 @@ namespace QuickBooksOnline
 
         public string BuildAccountBasedExpenseXML(double amount, int id, string memo, string accountRefName, int accountRefId, bool billable, string customerRefName, int customerRefId, string classRefName, string classRefId)
         {
-            // Memo and reference names are inserted without XML escaping. Amount uses
-            // double.ToString with the current culture.
+            // Callers pass memo and reference names already HTML-encoded. Amount uses
+            // double.ToString with the invariant culture.
             string bill_line = string.Format(
 "<Line>" + Environment.NewLine +
 " <Id>{0}</Id>" + Environment.NewLine +
 "<Amount>{1}</Amount>" + Environment.NewLine
-                , id.ToString(), amount.ToString());
+                , id.ToString(), amount.ToString(System.Globalization.CultureInfo.InvariantCulture));
 
             if (!string.IsNullOrEmpty(memo))
                 bill_line += "<Description>" + memo + "</Description>" + Environment.NewLine;

@@ -27,7 +27,7 @@ namespace QuickBooksOnline
             string xml = String.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine, id);
 
             // A zero or negative amount omits the Amount element entirely rather than sending 0.
-            xml = amount > 0 ? xml + string.Format("<Amount>{0}</Amount>" + Environment.NewLine, amount.ToString()) : xml;
+            xml = amount > 0 ? xml + string.Format("<Amount>{0}</Amount>" + Environment.NewLine, amount.ToString(CultureInfo.InvariantCulture)) : xml;
 
             if (!String.IsNullOrEmpty(memo))
                 xml += "<Description>" + memo + "</Description>" + Environment.NewLine;
@@ -43,9 +43,9 @@ namespace QuickBooksOnline
 
             // Qty and UnitPrice are written only when positive, so passing 0 leaves them out of
             // the line.
-            xml = quantity > 0 ? xml + string.Format("<Qty>{0}</Qty>" + Environment.NewLine, quantity) : xml;
+            xml = quantity > 0 ? xml + string.Format("<Qty>{0}</Qty>" + Environment.NewLine, quantity.ToString(CultureInfo.InvariantCulture)) : xml;
 
-            xml = rate > 0 ? xml + string.Format("<UnitPrice>{0}</UnitPrice>" + Environment.NewLine, rate.ToString()) : xml;
+            xml = rate > 0 ? xml + string.Format("<UnitPrice>{0}</UnitPrice>" + Environment.NewLine, rate.ToString(CultureInfo.InvariantCulture)) : xml;
 
             if (!String.IsNullOrEmpty(customerRefName))
                 xml += string.Format("<CustomerRef name=\"{0}\">{1}</CustomerRef>" + Environment.NewLine, customerRefName, customerRefId.ToString());
@@ -747,7 +747,7 @@ namespace QuickBooksOnline
             double newAmount = amount > 0 ? amount : -amount;
 
             string xml = String.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
-                                        "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(), newAmount.ToString());
+                                        "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(), newAmount.ToString(CultureInfo.InvariantCulture));
 
             if (!String.IsNullOrEmpty(memo))
                 xml += "<Description>" + memo + "</Description>" + Environment.NewLine;
