@@ -2,6 +2,7 @@ using System;
 using System.Data;
 using System.Net;
 using System.Text;
+using System.Globalization;
 using log4net;
 using VelvoTix.CommonClasses.CommonFucntions;
 using System.Xml;
@@ -58,7 +59,7 @@ namespace QuickBooksOnline
         }
         /// <summary>
         /// This builds the deposit Line elements for a bank transaction. Without split items it
-        /// emits a bank-account line plus one offset line. With split items it emits one line per
+        /// emits one offset line. With split items it emits one line per
         /// item row. Every lookup must find a match in its local list, or indexing [0] throws.
         /// </summary>
         public String BuildDepositLines(VelvoTix.CommonClasses.CommonTables.BankTransactionsRow transaction)
@@ -111,7 +112,7 @@ namespace QuickBooksOnline
                 this.dvAccounts.RowFilter = "FullName like " + "'" + CommonFunctions.FilterSafeString(transaction.Account) + "'";
                 accountRefName = transaction.Account;
                 accountRefId = int.Parse(this.dvAccounts[0]["ID"].ToString());
-                depositToAccountRef = depositToAccountRef + BuildDepositLine(double.Parse(transaction.Amount.ToString()), lineId, HttpUtility.HtmlEncode(memo), HttpUtility.HtmlEncode(accountRefName), accountRefId, entityRefName, entityRefId, classRefName, classRefId);
+                depositToAccountRef = BuildDepositLine(double.Parse(transaction.Amount.ToString()), lineId, HttpUtility.HtmlEncode(memo), HttpUtility.HtmlEncode(accountRefName), accountRefId, entityRefName, entityRefId, classRefName, classRefId);
                 return depositToAccountRef;
             }
 
@@ -217,7 +218,7 @@ namespace QuickBooksOnline
                 // The bank amount is negated so the bank-account line takes the opposite posting
                 // type from the offset line built below. With an Amount of 100, the bank line
                 // becomes a Debit of 100 and the offset-account line a Credit of 100.
-                depositToAccountRef = BuildJournalLine(-double.Parse(transaction.Amount.ToString()), 1, "", accountRefName, accountRefId, "", 0, "", "");
+                depositToAccountRef = BuildJournalLine(-double.Parse(transaction.Amount.ToString()), 1, "", HttpUtility.HtmlEncode(accountRefName), accountRefId, "", 0, "", "");
                 lineId++;
 
                 memo = HttpUtility.HtmlEncode(transaction.Memo);
@@ -250,7 +251,7 @@ namespace QuickBooksOnline
             this.dvAccounts.RowFilter = "FullName like " + "'" + CommonFunctions.FilterSafeString(transaction.BankAcct) + "'";
             accountRefName = transaction.BankAcct;
             accountRefId = int.Parse(this.dvAccounts[0]["ID"].ToString());
-            depositToAccountRef = BuildJournalLine(-double.Parse(transaction.Amount.ToString()), 1, "", accountRefName, accountRefId, "", 0, "", "");
+            depositToAccountRef = BuildJournalLine(-double.Parse(transaction.Amount.ToString()), 1, "", HttpUtility.HtmlEncode(accountRefName), accountRefId, "", 0, "", "");
             lineId++;
 
             // The bank-side line takes Id 1, so split lines are numbered from 2.
@@ -314,7 +315,7 @@ namespace QuickBooksOnline
                 lineId++;
 
             }
-            return Lines;
+            return depositToAccountRef + Lines;
         }
         /// <summary>
         /// This builds account-based expense lines, either one line from the header fields or one
@@ -569,18 +570,18 @@ namespace QuickBooksOnline
                     double amount=0, quantity=0, rate=0;
                     // Amount, Rate and Quantity columns are optional. A missing column leaves the
                     // value at 0, and BuildItemBasedExpenseXML then omits that element.
-                    if (ds.Tables[0].Columns.Contains("Amount"))
+                    if (ds.Tables[0].Columns.Contains("Amount") && !string.IsNullOrEmpty(ds.Tables[0].Rows[i]["Amount"].ToString()))
                     {
                         amount = double.Parse(XmlConvert.DecodeName(ds.Tables[0].Rows[i]["Amount"].ToString()));
                         amount = amount < 0 ? -amount : amount;
                     }
 
-                    if (ds.Tables[0].Columns.Contains("Rate"))
+                    if (ds.Tables[0].Columns.Contains("Rate") && !string.IsNullOrEmpty(ds.Tables[0].Rows[i]["Rate"].ToString()))
                     {
                         rate = double.Parse(XmlConvert.DecodeName(ds.Tables[0].Rows[i]["Rate"].ToString()));
                         rate = rate < 0 ? -rate : rate;
                     }
-                    if (ds.Tables[0].Columns.Contains("Quantity"))
+                    if (ds.Tables[0].Columns.Contains("Quantity") && !string.IsNullOrEmpty(ds.Tables[0].Rows[i]["Quantity"].ToString()))
                     {
                         quantity = double.Parse(XmlConvert.DecodeName(ds.Tables[0].Rows[i]["Quantity"].ToString()));
                         quantity = quantity < 0 ? -quantity : quantity;
@@ -618,10 +619,9 @@ namespace QuickBooksOnline
                     HttpWebRequest request = (HttpWebRequest)HttpWebRequest.Create(endpoint);
                     request.Method = "POST";
                     byte[] bytes;
-                    // ASCII encoding replaces every non-ASCII character with '?', so accented
-                    // names in the XML reach the service altered. ContentLength must match this
-                    // byte array.
-                    bytes = ASCIIEncoding.ASCII.GetBytes(xmlString);
+                    // UTF-8 encoding keeps accented names in the XML intact. ContentLength must
+                    // match this byte array.
+                    bytes = Encoding.UTF8.GetBytes(xmlString);
                     // The access token is sent as an OAuth 2.0 bearer credential on every call.
                     request.Headers.Add(String.Format("Authorization: Bearer {0}", _accessToken));
                     request.ContentType = "application/xml";
@@ -706,7 +706,7 @@ namespace QuickBooksOnline
             double newAmount = amount > 0 ? amount : -amount;
 
             string xml = String.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
-                                        "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(), newAmount.ToString());
+                                        "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(), newAmount.ToString(CultureInfo.InvariantCulture));
 
             if (!String.IsNullOrEmpty(memo))
                 xml += "<Description>" + memo + "</Description>" + Environment.NewLine;

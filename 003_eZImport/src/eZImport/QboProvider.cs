@@ -1832,7 +1832,7 @@ namespace eZImport
                     // expense-line row, so the row keeps the negative value after this method
                     // returns. A second call over the same view negates it again: 125.50 becomes
                     // -125.50, then 125.50.
-                    row["Amount"] = -decimal.Parse(row["Amount"].ToString());
+                    if (RowText(row.Row, "Amount") != null) row["Amount"] = -decimal.Parse(row["Amount"].ToString());
                     _Lines.Add(GetExpenseLine(row.Row, ref message));
                     if (message.Length > 0)
                     {
