@@ -8,6 +8,7 @@ using System.Net;
 using System.Text;
 using System.Windows.Forms;
 using System.Diagnostics;
+using System.Globalization;
 
 using VelvoTix.CommonClasses;
 using VelvoTix.CommonClasses.CommonFucntions;
@@ -40,7 +41,7 @@ namespace QuickBooksOnline
             string sClassRefId = string.Empty;
             double quantity = 0;
 
-            for (int i = 1, iter = 0; iter <= lines.Count - 1; iter++)
+            for (int i = 1, iter = 0; iter <= lines.Count - 1; iter++, i++)
             {
                 if (!string.IsNullOrEmpty(lines[iter].ClassRef))
                 {
@@ -80,7 +81,7 @@ namespace QuickBooksOnline
         {
             string AlineXml = string.Format("<Line>" + Environment.NewLine
                                           + " <Id>{0}</Id>"  + Environment.NewLine 
-                                          + "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(), amount.ToString());
+                                          + "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(), amount.ToString(CultureInfo.InvariantCulture));
 
             if (!string.IsNullOrEmpty(memo))
                 AlineXml = AlineXml + "<Description>" + memo + "</Description>" + Environment.NewLine;
@@ -91,7 +92,7 @@ namespace QuickBooksOnline
             AlineXml = AlineXml + string.Format("<ItemRef name=\"{0}\">{1}</ItemRef>" + Environment.NewLine, itemRefName, itemRefId.ToString());
 
             if (quantity > 0)
-                AlineXml = AlineXml + "<Qty>" + quantity.ToString() + "</Qty>" + Environment.NewLine;
+                AlineXml = AlineXml + "<Qty>" + quantity.ToString(CultureInfo.InvariantCulture) + "</Qty>" + Environment.NewLine;
 
             if (!string.IsNullOrEmpty(classRefName))
                 AlineXml = AlineXml + string.Format("<ClassRef name=\"{0}\">{1}</ClassRef>" + Environment.NewLine, classRefName, classRefId.ToString());
@@ -102,7 +103,7 @@ namespace QuickBooksOnline
             return AlineXml;
         }
 
-        private string QboApiCall(string callString)
+        private string QboApiCall(string callString, bool retryOn401 = true)
         {
             string strResp = null;
             
@@ -119,7 +120,17 @@ namespace QuickBooksOnline
 
                     request.Accept = "*/*";
 
-                    HttpWebResponse response = (HttpWebResponse)request.GetResponse();
+                    HttpWebResponse response;
+                    try
+                    {
+                        response = (HttpWebResponse)request.GetResponse();
+                    }
+                    catch (WebException wex)
+                    {
+                        response = wex.Response as HttpWebResponse;
+                        if (response == null || response.StatusCode != HttpStatusCode.Unauthorized)
+                            throw;
+                    }
 
                     if (response.StatusCode == HttpStatusCode.Unauthorized)
                     {
@@ -128,9 +139,9 @@ namespace QuickBooksOnline
 
                         _oAuth2Base.PerformRefreshToken(_clientId, _clientSecret, ref _refreshToken, ref _accessToken);
 
-                        if (!string.IsNullOrEmpty(_accessToken) && !string.IsNullOrEmpty(_refreshToken) && !string.IsNullOrEmpty(_realmId))
+                        if (retryOn401 && !string.IsNullOrEmpty(_accessToken) && !string.IsNullOrEmpty(_refreshToken) && !string.IsNullOrEmpty(_realmId))
                         {
-                            _oAuth2Base.PerformRefreshToken(_clientId, _clientSecret, ref _refreshToken, ref _accessToken);
+                            strResp = QboApiCall(callString, false);
                         }
                     }
                     else

@@ -2950,7 +2950,7 @@ namespace eZImport
         /// string when an error body was read and logged. Callers must treat null and empty alike
         /// as failure.
         /// </summary>
-        private string QboApiCall(string callString)
+        private string QboApiCall(string callString, bool retryOn401 = true)
         {
             string sOutput = null;
 
@@ -2966,18 +2966,27 @@ namespace eZImport
                     oRequest.ContentType = "application/json;charset=UTF-8";
                     oRequest.Accept = "*/*";
 
-                    var oResponse = (HttpWebResponse)oRequest.GetResponse();
+                    HttpWebResponse oResponse;
+                    try
+                    {
+                        oResponse = (HttpWebResponse)oRequest.GetResponse();
+                    }
+                    catch (WebException wex)
+                    {
+                        oResponse = wex.Response as HttpWebResponse;
+                        if (oResponse == null || oResponse.StatusCode != HttpStatusCode.Unauthorized)
+                            throw;
+                    }
                     if (oResponse.StatusCode == HttpStatusCode.Unauthorized)
                     {
                         log.Debug("Invalid/Expired Access Token.");
                         _accessToken = string.Empty;
-                        // After this refresh the new access token is only stored in the field.
-                        // sOutput stays null, so this call still reports failure.
+                        // After this refresh the call is sent once more with the new access token.
                         _oAuth2Base.PerformRefreshToken(_clientId, _clientSecret, ref _refreshToken, ref _accessToken);
 
-                        if (!(string.IsNullOrEmpty(_accessToken))  && !string.IsNullOrEmpty(_refreshToken) && !string.IsNullOrEmpty(_realmId))
+                        if (retryOn401 && !(string.IsNullOrEmpty(_accessToken))  && !string.IsNullOrEmpty(_refreshToken) && !string.IsNullOrEmpty(_realmId))
                         {
-                            _oAuth2Base.PerformRefreshToken(_clientId, _clientSecret, ref _refreshToken, ref _accessToken);
+                            sOutput = QboApiCall(callString, false);
                         }
                     }
                     else
