@@ -689,10 +689,14 @@ namespace QuickBooksOnline
             var responseXmlStr = QboApiCall(qboBaseCountQuery);
             int returnedCount = GetReturnCount(responseXmlStr);
             Logger.log.Debug("Getting Items-Retrieving:" + returnedCount.ToString());
+            int Threshold = (returnedCount / 1000) + 1;
+            int iterator = 0;
             int ordinalPosition = 1;
-            // No page cap here. The loop stops only once the loaded rows reach the reported count.
-            while (myDataTable.Count < returnedCount)
+            // Page requests are capped. The loop stops once the loaded rows reach the reported count
+            // or the cap is reached.
+            while ((myDataTable.Count < returnedCount) && (iterator < Threshold))
             {
+                iterator++;
                 ordinalPosition = myDataTable.Count + 1;
                 var qboBaseQuery = $"query?query=select * from Department where Active=True {"" } STARTPOSITION {ordinalPosition} MAXRESULTS 1000";
                 Logger.log.Debug("Getting location-URL:" + qboBaseQuery);
@@ -727,9 +731,12 @@ namespace QuickBooksOnline
             var responseXmlStr = QboApiCall(qboBaseCountQuery);
             int returnedCount = GetReturnCount(responseXmlStr);
             Logger.log.Debug("Getting Items-Retrieving:" + returnedCount.ToString());
+            int Threshold = (returnedCount / 1000) + 1;
+            int iterator = 0;
             int ordinalPosition = 1;
-            while (myDataTable.Count < returnedCount)
+            while ((myDataTable.Count < returnedCount) && (iterator < Threshold))
             {
+                iterator++;
                 ordinalPosition = myDataTable.Count + 1;
                 var qboBaseQuery = $"query?query=select * from Item where Active=True {""} STARTPOSITION {ordinalPosition} MAXRESULTS 1000";
                 Logger.log.Debug("Getting items-URL:" + qboBaseQuery);
