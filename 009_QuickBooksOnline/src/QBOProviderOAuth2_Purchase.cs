@@ -44,10 +44,10 @@ namespace QuickBooksOnline
         private BankTransactionsDataTable GetPurchases(DateTime iStartDate, DateTime iEndDate,string PaymentType)
         {
 			Logger.log.Debug("Getting Purhcases");
-            // Both bounds use strict comparisons on date-only strings, so transactions dated
-            // exactly on iStartDate or iEndDate are excluded. Example: 2-Jan to 5-Jan returns only
-            // the 3rd and 4th.
-            string filterString = string.Format(" TxnDate > '{0}' and TxnDate < '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
+            // Both bounds use inclusive comparisons on date-only strings, so transactions dated
+            // exactly on iStartDate or iEndDate are included. Example: 2-Jan to 5-Jan returns
+            // the 2nd through the 5th.
+            string filterString = string.Format(" TxnDate >= '{0}' and TxnDate <= '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
 
             BankTransactionsDataTable dt = new BankTransactionsDataTable();
 
@@ -110,7 +110,7 @@ namespace QuickBooksOnline
         private BankTransactionsDataTable GetBillPayments(DateTime iStartDate, DateTime iEndDate)
         {
 			Logger.log.Debug("Getting Bill Payments");
-            string filterString = string.Format(" TxnDate > '{0}' and TxnDate < '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
+            string filterString = string.Format(" TxnDate >= '{0}' and TxnDate <= '{1}' ", iStartDate.ToString("yyyy-MM-dd"), iEndDate.ToString("yyyy-MM-dd"));
 
             BankTransactionsDataTable dt = new BankTransactionsDataTable();
 
