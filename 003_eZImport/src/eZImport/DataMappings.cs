@@ -34,7 +34,7 @@ namespace eZImport
         {
 
             _dataMappings.AcceptChanges();
-            if (!Directory.Exists(Path.GetDirectoryName(_fileName)))
+            if (!String.IsNullOrEmpty(Path.GetDirectoryName(_fileName)) && !Directory.Exists(Path.GetDirectoryName(_fileName)))
                 Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
 
             if (_dataMappings != null)
@@ -49,7 +49,7 @@ namespace eZImport
             TranMappings.MappingsDataTable mapData = new TranMappings.MappingsDataTable();
             try
             {
-                if (!Directory.Exists(Path.GetDirectoryName(_fileName)))
+                if (!String.IsNullOrEmpty(Path.GetDirectoryName(_fileName)) && !Directory.Exists(Path.GetDirectoryName(_fileName)))
                     Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
 
                 // This reads into a fresh table, so reloading replaces the rules rather than

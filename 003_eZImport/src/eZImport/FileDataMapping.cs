@@ -37,7 +37,7 @@ namespace eZImport
             // AcceptChanges runs before the null check below. A null _fileMappings would therefore
             // throw here, and the else branch is never reached.
             _fileMappings.AcceptChanges();
-            if (!Directory.Exists(Path.GetDirectoryName(_fileName)))
+            if (!String.IsNullOrEmpty(Path.GetDirectoryName(_fileName)) && !Directory.Exists(Path.GetDirectoryName(_fileName)))
                 Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
 
             if (_fileMappings != null)
@@ -52,7 +52,7 @@ namespace eZImport
             TranMappings.ExcelCSVMappingDataTable mapData = new TranMappings.ExcelCSVMappingDataTable();
             try
             {
-                if (!Directory.Exists(Path.GetDirectoryName(_fileName)))
+                if (!String.IsNullOrEmpty(Path.GetDirectoryName(_fileName)) && !Directory.Exists(Path.GetDirectoryName(_fileName)))
                     Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
 
                 // ReadXml adds to the rows already in _fileMappings, so calling this again can

@@ -46,7 +46,7 @@ namespace TelleRex
             // state.
             _fileMappings.AcceptChanges();
             // If the directory does not exist, then create it
-            if (!Directory.Exists(Path.GetDirectoryName(_fileName))) Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
+            if (!String.IsNullOrEmpty(Path.GetDirectoryName(_fileName)) && !Directory.Exists(Path.GetDirectoryName(_fileName))) Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
 
             if (this._fileMappings != null)
                 _fileMappings.WriteXml(_fileName);
@@ -61,7 +61,7 @@ namespace TelleRex
             try
             {
                 // If the directory does not exist, then create it
-                if (!Directory.Exists(Path.GetDirectoryName(_fileName))) Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
+                if (!String.IsNullOrEmpty(Path.GetDirectoryName(_fileName)) && !Directory.Exists(Path.GetDirectoryName(_fileName))) Directory.CreateDirectory(Path.GetDirectoryName(_fileName));
 
                 // ReadXml adds to the rows already in the table, so calling this more than once
                 // can duplicate mappings.
@@ -93,7 +93,7 @@ namespace TelleRex
             foreach (TranMappings.ExcelCSVMappingRow dataRow in _fileMappings)
             {
                 // DataType Of Column
-                if (dataRow["DataType"] != null)
+                if (!dataRow.IsNull("DataType"))
                 {
                     switch (dataRow["DataType"].ToString())
                     {
