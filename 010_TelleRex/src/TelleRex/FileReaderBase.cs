@@ -70,7 +70,7 @@ namespace TelleRex
                     var row = drv.Row as TranMappings.ExcelCSVMappingRow;
                     // Columns already present in the passed-in table are kept with their existing
                     // type, so a later type mismatch shows up as a row error.
-                    if (row["DataType"] != null && !tranExport.Columns.Contains(row["DataItemName"].ToString())) 
+                    if (!row.IsNull("DataType") && !tranExport.Columns.Contains(row["DataItemName"].ToString())) 
                     {
                         switch (row["DataType"].ToString().ToLower())
                         {
@@ -466,10 +466,11 @@ namespace TelleRex
                             }
                             if (hasTax)
                             {
-                                // The ID lists are never filled, so this check never matches and
-                                // every source row gets its own tax line.
+                                // Each transaction ID is recorded once its tax line is added, so
+                                // only the first source row of a transaction gets a tax line.
                                 if (!taxTxnIDs.Contains(tranRow["TxnID"].ToString()))
                                 {
+                                    taxTxnIDs.Add(tranRow["TxnID"].ToString());
                                     DataRow tranRow1 = tranExport.NewRow();
                                     tranRow1["TxnID"] = tranRow["TxnID"];
                                     tranRow1["ItemRef.FullName"] = taxItemName;
@@ -487,6 +488,7 @@ namespace TelleRex
                             {
                                 if (!shippingTxnIDs.Contains(tranRow["TxnID"].ToString()))
                                 {
+                                    shippingTxnIDs.Add(tranRow["TxnID"].ToString());
                                     DataRow tranRow1 = tranExport.NewRow();
                                     tranRow1["TxnID"] = tranRow["TxnID"];
                                     tranRow1["ItemRef.FullName"] = shippingItemName;
@@ -502,6 +504,8 @@ namespace TelleRex
                     }
                     catch (Exception ex)
                     {
+                        HasErrors = true;
+                        ErrorMessage += string.Format("Error parsing transaction-(Row:{0})\n\n", rowCount + 1);
                         Logger.Error("Error parsing transaction", ex);
                     }
                 }
