@@ -905,7 +905,7 @@ namespace eZImport
                     }
                 }
             }
-            bool TuckedIn = true;
+            bool hasLineErrors = true;
             foreach (UltraGridRow r in ugReport.Rows)
             {
                 // Each row's lines and customers are filtered by its TxnID before validation.
@@ -921,8 +921,8 @@ namespace eZImport
 
                 // A true result from ValidateLines marks the row's Status as invalid and clears
                 // Valid.
-                TuckedIn = _lineItemsForm.ValidateLines();
-                if (TuckedIn)
+                hasLineErrors = _lineItemsForm.ValidateLines();
+                if (hasLineErrors)
                 {
                     r.Cells["Status"].Appearance.BackColor2 = Color.Salmon;
                     r.Cells["Status"].Appearance.BackGradientStyle = GradientStyle.Vertical;
@@ -930,7 +930,7 @@ namespace eZImport
                     r.ToolTipText = "Click on Status for Details.";
 
                 }
-                Valid = TuckedIn ? false : Valid;
+                Valid = hasLineErrors ? false : Valid;
                 r.Update();
             }
             if (Valid)

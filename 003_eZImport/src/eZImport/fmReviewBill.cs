@@ -834,7 +834,7 @@ namespace eZImport
                 }
             }
 
-            bool isValid = true;
+            bool hasLineErrors = true;
             foreach (var ugr in ugReport.Rows)
             {
                 // The filters are cleared first so Count reflects the whole table before it is
@@ -854,9 +854,9 @@ namespace eZImport
                 _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping
                        , _dvExpenseLines, _expenseLineFileMapping
                        , _dvVendorsToAdd, _vendorFileMapping, null, null, AccountingDataTypes.BillItemLinesCardChgsNoLinks, true);
-                isValid = _lineItemsForm.ValidateLines();
+                hasLineErrors = _lineItemsForm.ValidateLines();
 
-                if (isValid)
+                if (hasLineErrors)
                 {
                     ugr.Cells["Status"].Appearance.BackColor2 = Color.Salmon;
                     ugr.Cells["Status"].Appearance.BackGradientStyle = GradientStyle.Vertical;
@@ -865,7 +865,7 @@ namespace eZImport
                 }
                 // The success message appears only if every column check passed and no row went
                 // through the branch above.
-                addHeader = (isValid ? false : addHeader);
+                addHeader = (hasLineErrors ? false : addHeader);
                 ugr.Update();
             }
             if (addHeader)
