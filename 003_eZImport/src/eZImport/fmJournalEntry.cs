@@ -662,7 +662,7 @@ namespace eZImport
             DataView dvMaps = new DataView(this._fileDataMappings.FileMappings);
             UltraGridCell cell;
             bool debitCreditError = false;
-            bool invalidDataError;
+            bool allColumnsValid;
 
             foreach (UltraGridRow row in ugReport.Rows.GetAllNonGroupByRows()) 
             {
@@ -690,9 +690,9 @@ namespace eZImport
                 }
             }
 
-            // invalidDataError stays true only while every list or required column passes
+            // allColumnsValid stays true only while every list or required column passes
             // ValidateDataInColumn. Columns are taken from the first grid row.
-            invalidDataError = true;
+            allColumnsValid = true;
             UltraGridRow firstRow = this.ugReport.Rows.GetAllNonGroupByRows()[0];
             for (int col = 0; col < firstRow.Cells.Count; col++)
             {
@@ -707,18 +707,18 @@ namespace eZImport
                     if (Convert.ToBoolean(dvMaps[0]["IsList"]) || Convert.ToBoolean(dvMaps[0]["IsRequired"]))
                     {
                         if (!this.ValidateDataInColumn(this.ugReport, col, (TranMappings.ExcelCSVMappingRow)dvMaps[0].Row))
-                            invalidDataError = false;
+                            allColumnsValid = false;
                     }
                 }
             } 
 
 
-            if (!invalidDataError && debitCreditError)
+            if (!allColumnsValid && debitCreditError)
             {
                 MessageBox.Show("There is invalid data and a line which had a debit and credit amount.  A line can only have a debit or credit amount not both. Errors are marked in red. Please correct.",
                     "Error", MessageBoxButtons.OK, MessageBoxIcon.Error);
             }
-            else if (!invalidDataError)
+            else if (!allColumnsValid)
             {
                 MessageBox.Show("There was invalid data. Errors are marked in red. Please correct.",
                     "Error", MessageBoxButtons.OK, MessageBoxIcon.Error);

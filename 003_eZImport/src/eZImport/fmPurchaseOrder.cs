@@ -684,7 +684,7 @@ namespace eZImport
 				}
 			}
 
-			bool showMsgLine = true;
+			bool hasLineErrors = true;
 			foreach (UltraGridRow transaction in ugReport.Rows)
 			{
 				_dvLineItems.RowFilter = string.Format("TxnID like '{0}'", CommonFunctions.FilterSafeString(transaction.Cells["TxnID"].Value.ToString()));
@@ -699,9 +699,9 @@ namespace eZImport
 
 				// A true result from ValidateLines is treated as invalid lines, and the row is
 				// marked that way.
-				showMsgLine = _lineItemsForm.ValidateLines();
+				hasLineErrors = _lineItemsForm.ValidateLines();
 
-				if (showMsgLine)
+				if (hasLineErrors)
 				{
 					transaction.Cells["Status"].Appearance.BackColor2 = Color.Salmon;
 					transaction.Cells["Status"].Appearance.BackGradientStyle = Infragistics.Win.GradientStyle.Vertical;
@@ -710,7 +710,7 @@ namespace eZImport
 				}
 				// The success message shows only if every column check and every order's line
 				// check passed.
-				showMsg = showMsgLine ? false : showMsg;
+				showMsg = hasLineErrors ? false : showMsg;
 				transaction.Update();
 			}
 

@@ -813,7 +813,7 @@ namespace eZImport
                 dr.Cells["Status"].Appearance.BackGradientStyle = GradientStyle.None;
             }
 
-            bool addHeader = true;
+            bool allValid = true;
             // The set of columns comes from the first grid row's cells, so at least one row must
             // be present. Only columns mapped as a list or as required are checked.
             for (int i = 0; i < ugReport.Rows[0].Cells.Count; i++)
@@ -829,7 +829,7 @@ namespace eZImport
                     // non-null booleans.
                     if ((bool)dvFileMap[0]["IsList"] || (bool)dvFileMap[0]["IsRequired"])
                     {
-                        addHeader = (ValidateDataInColumn(ugReport, i, (TranMappings.ExcelCSVMappingRow)dvFileMap[0].Row) ? addHeader : false);
+                        allValid = (ValidateDataInColumn(ugReport, i, (TranMappings.ExcelCSVMappingRow)dvFileMap[0].Row) ? allValid : false);
                     }
                 }
             }
@@ -865,10 +865,10 @@ namespace eZImport
                 }
                 // The success message appears only if every column check passed and no row went
                 // through the branch above.
-                addHeader = (hasLineErrors ? false : addHeader);
+                allValid = (hasLineErrors ? false : allValid);
                 ugr.Update();
             }
-            if (addHeader)
+            if (allValid)
                 MessageBox.Show("QuickBooks List data is valid.");
         }
         #endregion

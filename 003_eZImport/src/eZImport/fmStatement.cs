@@ -1484,7 +1484,7 @@ namespace eZImport
                 row.Cells["Status"].Appearance.BackGradientStyle = Infragistics.Win.GradientStyle.None;
             }
 
-            bool rtwValueForList = true;
+            bool allValid = true;
             // Only the first row's cells are walked, to find the columns. ValidateDataInColumn
             // checks each column by index across the grid. This needs at least one grid row.
             for (int i = 0; i < ugReport.Rows[0].Cells.Count; i++)
@@ -1498,9 +1498,9 @@ namespace eZImport
                     // must be non-null for the casts.
                     if ((bool)dvMappings[0]["IsList"] || (bool)dvMappings[0]["IsRequired"])
                     {
-                        // A failing column clears rtwValueForList. A passing column leaves the
+                        // A failing column clears allValid. A passing column leaves the
                         // earlier result in place.
-                        rtwValueForList = ValidateDataInColumn(ugReport, i, (TranMappings.ExcelCSVMappingRow)dvMappings[0].Row) ? rtwValueForList : false;
+                        allValid = ValidateDataInColumn(ugReport, i, (TranMappings.ExcelCSVMappingRow)dvMappings[0].Row) ? allValid : false;
                     }
                 }
             }
@@ -1533,12 +1533,12 @@ namespace eZImport
                     row.Cells["StatusMessage"].Value = "Invalid Lines or Vendor Information";
                     row.ToolTipText = "Click on Status for Details.";
                 }
-                rtwValueForList = hasLineErrors ? false : rtwValueForList;
+                allValid = hasLineErrors ? false : allValid;
                 row.Update();
             }
 
             
-            if (rtwValueForList ) MessageBox.Show("QuickBooks List data is valid.");
+            if (allValid ) MessageBox.Show("QuickBooks List data is valid.");
         }
     }
 }
