@@ -818,14 +818,14 @@ namespace eZImport
         public override bool HasJournalEntry(DataRow row)
         {
             bool returnValue = false;
-            string JeProperty = row["RefNumber"].ToString();
+            string refNumber = row["RefNumber"].ToString();
             try
             {
-                returnValue = QueryByDocNumber<JournalEntry>(JeProperty).Count > 0;
+                returnValue = QueryByDocNumber<JournalEntry>(refNumber).Count > 0;
             }
             catch (Exception ex)
             {
-                Program.Logger.Info("HasJournalEntry threw exception for " + JeProperty, ex);
+                Program.Logger.Info("HasJournalEntry threw exception for " + refNumber, ex);
             }
             Program.Logger.Info("Qb Import Journal Entry.  Status: " + returnValue.ToString());
             return returnValue;
@@ -1104,9 +1104,9 @@ namespace eZImport
         {
             return PurchaseBuildRequest(charge, PaymentTypeEnum.CreditCard, false);
         }
-        private Purchase CreditCardCreditBuild(DataRow charge)
+        private Purchase CreditCardCreditBuild(DataRow credit)
         {
-            return PurchaseBuildRequest(charge, PaymentTypeEnum.CreditCard, true);
+            return PurchaseBuildRequest(credit, PaymentTypeEnum.CreditCard, true);
         }
 
         public override void CreditCardCreditAdd(ref DataRow payment)

@@ -503,7 +503,7 @@ namespace eZImport
         {
             
             List<string> ErrorList = new List<string>();
-            int error = 0;
+            int errorCount = 0;
             int tried = 0;
             int imported = 0;
             DataView dv = new DataView(this._transactions);
@@ -513,7 +513,7 @@ namespace eZImport
             dlg.Show();
             dlg.TopMost = true;
             Application.DoEvents();
-            string error1 = "";
+            string errorMessage = "";
             bool bStatus = false;
             if (this._journalNbrs.Count > 0)
             {
@@ -538,7 +538,7 @@ namespace eZImport
                             bConfirm)
                             
                         {
-                            bStatus = QBData.QbProvider.AddJournalEntry(ref dv, ref error1);
+                            bStatus = QBData.QbProvider.AddJournalEntry(ref dv, ref errorMessage);
                             tried++;
                             if (bStatus)
                             {
@@ -553,20 +553,20 @@ namespace eZImport
                             }
                             else
                             {
-                                error++;
+                                errorCount++;
                                 jeRow.Appearance.BackColor2 = Color.Salmon;
                                 jeRow.Appearance.BackGradientStyle = GradientStyle.Vertical;
                                 jeRow.ToolTipText = "Click 'Status' Cell to See Details.";
                                 // A failed entry is marked Error, so pressing Import again retries
                                 // it. Imported entries are skipped from then on.
                                 dv[0]["Status"] = @"Error";
-                                dv[0]["StatusMessage"] = error1;
-                                Program.Logger.Info(string.Format("Error importing journal entry - {0}-{1}", journalEntry,error1));
+                                dv[0]["StatusMessage"] = errorMessage;
+                                Program.Logger.Info(string.Format("Error importing journal entry - {0}-{1}", journalEntry,errorMessage));
                             }
                             this._transactions.AcceptChanges();
 
                             dlg.AttemptLbl.Text = tried.ToString();
-                            dlg.ErrLbl.Text = error.ToString();
+                            dlg.ErrLbl.Text = errorCount.ToString();
                             dlg.ImportLbl.Text = imported.ToString();
                             dlg.Refresh();
                             Application.DoEvents();
@@ -589,7 +589,7 @@ namespace eZImport
                     tried++;
                     if (dv[0]["Status"].ToString() == this._unMatchedString
                         || dv[0]["Status"].ToString() == "Error")
-                        bStatus = QBData.QbProvider.AddJournalEntry(ref dv, ref error1);
+                        bStatus = QBData.QbProvider.AddJournalEntry(ref dv, ref errorMessage);
                     if (bStatus)
                     {
                         imported++;
@@ -603,18 +603,18 @@ namespace eZImport
                     }
                     else
                     {
-                        error++;
+                        errorCount++;
                         dv[0]["Status"] = @"Error";
                         ugReport.Rows[0].Appearance.BackColor2 = Color.Salmon;
                         ugReport.Rows[0].Appearance.BackGradientStyle = GradientStyle.Vertical;
                         ugReport.Rows[0].ToolTipText = "Click 'Status' Cell to See Details.";
-                        dv[0]["StatusMessage"] = error1;
-                        Program.Logger.Info(string.Format("Error importing journal entry - {0}", error1));
+                        dv[0]["StatusMessage"] = errorMessage;
+                        Program.Logger.Info(string.Format("Error importing journal entry - {0}", errorMessage));
                     }
                     this._transactions.AcceptChanges();
 
                     dlg.AttemptLbl.Text = tried.ToString();
-                    dlg.ErrLbl.Text = error.ToString();
+                    dlg.ErrLbl.Text = errorCount.ToString();
                     dlg.ImportLbl.Text = imported.ToString();
                     dlg.Refresh();
                     Application.DoEvents();

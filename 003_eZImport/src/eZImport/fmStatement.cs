@@ -1094,18 +1094,18 @@ namespace eZImport
                                 // The new payee is added to the local list as well, so later rows
                                 // naming the same payee find it in _dvPayees and do not add it
                                 // again.
-                                DataRow vend1 = QBData.Vendors.NewRow();
-                                vend1["FullName"] = tran["PayeeEntityRef.FullName"];
-                                vend1["ListID"] = row1["ListID"];
-                                QBData.Vendors.Rows.Add(vend1);
+                                DataRow newPayee = QBData.Vendors.NewRow();
+                                newPayee["FullName"] = tran["PayeeEntityRef.FullName"];
+                                newPayee["ListID"] = row1["ListID"];
+                                QBData.Vendors.Rows.Add(newPayee);
 
                             }
                             else if (hasCustomerAdd)
                             {
-                                DataRow vend1 = QBData.CustomersJobs.NewRow();
-                                vend1["FullName"] = tran["PayeeEntityRef.FullName"];
-                                vend1["ListID"] = row1["ListID"];
-                                QBData.CustomersJobs.Rows.Add(vend1);
+                                DataRow newPayee = QBData.CustomersJobs.NewRow();
+                                newPayee["FullName"] = tran["PayeeEntityRef.FullName"];
+                                newPayee["ListID"] = row1["ListID"];
+                                QBData.CustomersJobs.Rows.Add(newPayee);
                             }
 
                             if (_dataType == AcctingBaseClass.AcctSoftCommon.AccountingDataTypes.BankAccount)
