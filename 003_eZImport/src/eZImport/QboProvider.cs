@@ -1453,7 +1453,7 @@ namespace eZImport
             if (customer.Table.Columns.Contains("Phone") && !string.IsNullOrEmpty(customer["Phone"].ToString()))
             {
                 TelephoneNumber phone = new TelephoneNumber();
-                phone.FreeFormNumber = (string)customer["Phone"].ToString();
+                phone.FreeFormNumber = customer["Phone"].ToString();
                 _Customer.PrimaryPhone = phone;
             }
             return _Customer;

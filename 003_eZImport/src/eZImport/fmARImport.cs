@@ -197,10 +197,10 @@ namespace eZImport
                             NewRow["ItemRef.FullName"] = _transactions.Rows[Row]["SingleLineTaxItemRef"];
                             // apply the user's selection to make the tax amount 
                             // positive or negative
-                            int reverse = ReverseTax == true ? -1 : 1;                              
+                            int reverse = ReverseTax ? -1 : 1;                              
                             // decimal.Parse throws if SingleLineTaxAmount is blank or not numeric.
                             // Example: 5.00 with "reverse" becomes -5.00.
-                            NewRow["Amount"] =  ((decimal) reverse) * decimal.Parse(_transactions.Rows[Row]["SingleLineTaxAmount"].ToString());
+                            NewRow["Amount"] =  reverse * decimal.Parse(_transactions.Rows[Row]["SingleLineTaxAmount"].ToString());
                             NewRow["TxnID"] = _transactions.Rows[Row]["TxnID"];
                             _lineItems.Rows.Add(NewRow);
                         }
@@ -210,8 +210,8 @@ namespace eZImport
                             NewRow["ItemRef.FullName"] = _transactions.Rows[Row]["SingleLineDiscountItemRef"];
                             // apply the user's selection to make the discount amount 
                             // positive or negative
-                            int reverse = ReverseDiscount == true ? -1 : 1;
-                            NewRow["Amount"] = ((decimal)reverse) * decimal.Parse(_transactions.Rows[Row]["SingleLineDiscountAmount"].ToString());
+                            int reverse = ReverseDiscount ? -1 : 1;
+                            NewRow["Amount"] = reverse * decimal.Parse(_transactions.Rows[Row]["SingleLineDiscountAmount"].ToString());
                             NewRow["TxnID"] = _transactions.Rows[Row]["TxnID"];
                             _lineItems.Rows.Add(NewRow);
                         }
@@ -362,11 +362,11 @@ namespace eZImport
                         if (ClassExists)
                             NewRow["ClassRef.FullName"] = Line["ClassRef.FullName"];
 
-                        int Multiplyer = LinesReverseTaxAmount == true ? -1 : 1;
+                        int sign = LinesReverseTaxAmount ? -1 : 1;
                         decimal amount = 0;
                         // credit memos could have negative amounts
                         if (!string.IsNullOrWhiteSpace(Line["LineShippingAmount"].ToString() ))
-                             amount = (decimal)Multiplyer * decimal.Parse(Line["LineShippingAmount"].ToString());
+                             amount = sign * decimal.Parse(Line["LineShippingAmount"].ToString());
                             if (amount != decimal.Zero)
                         {
                             NewRow["Amount"] = amount;
@@ -383,10 +383,10 @@ namespace eZImport
                     {
                         DataRow NewRow = _lineItems.NewRow();
                         NewRow["ItemRef.FullName"] = Line["LineTaxItemRef"];
-                        int Multiplyer = LinesReverseTaxAmount == true ? -1 : 1;
+                        int sign = LinesReverseTaxAmount ? -1 : 1;
                         // decimal.Parse throws on a blank or non-numeric LineTaxAmount whenever a
                         // tax item is given. A zero amount adds no row and changes no total.
-                        decimal amount = (decimal)Multiplyer * decimal.Parse(Line["LineTaxAmount"].ToString());
+                        decimal amount = sign * decimal.Parse(Line["LineTaxAmount"].ToString());
                         if (amount != decimal.Zero)
                         {
                             NewRow["Amount"] = amount;
@@ -404,8 +404,8 @@ namespace eZImport
                     {
                         DataRow NewRow = _lineItems.NewRow();
                         NewRow["ItemRef.FullName"] = Line["LineDiscountItemRef"];
-                        int Multiplyer = LineReverseDiscount == true ? -1 : 1;
-                        decimal amount = (decimal)Multiplyer * decimal.Parse(Line["LineDiscountAmount"].ToString());
+                        int sign = LineReverseDiscount ? -1 : 1;
+                        decimal amount = sign * decimal.Parse(Line["LineDiscountAmount"].ToString());
                         if (amount != decimal.Zero)
                         {
                             NewRow["Amount"] = amount;
@@ -770,7 +770,7 @@ namespace eZImport
                 // new ("New Invoice" etc.) or "Error". For Deselect All, every row ends unchecked.
                 if ((r.Cells["Status"].Value.ToString().Equals(_unMatchedString) || r.Cells["Status"].Value.ToString().Equals("Error")) | answerYes)
                 {
-                    r.Cells["Import"].Value = (btnSelect.Text.Equals("Select All")) ? true : false;
+                    r.Cells["Import"].Value = btnSelect.Text.Equals("Select All");
                 }
                 else
                     if (btnSelect.Text.Equals("Deselect All"))
@@ -827,8 +827,8 @@ namespace eZImport
                     _dvCustomersToAdd.RowFilter = $"TxnID like '{ CommonFunctions.FilterSafeString( ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString() )}'";
 
                 // The details form opens read-only-aware for rows already imported.
-                bool IsActiveInvoice = ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported";
-                _lineItemsForm.InitializeData( _dvLineItems, _lineItemFileMapping, null, null, null, null, _dvCustomersToAdd, _customerFileMapping, AcctSoftCommon.AccountingDataTypes.InvoiceLine, IsActiveInvoice );
+                bool isImported = ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported";
+                _lineItemsForm.InitializeData( _dvLineItems, _lineItemFileMapping, null, null, null, null, _dvCustomersToAdd, _customerFileMapping, AcctSoftCommon.AccountingDataTypes.InvoiceLine, isImported );
                 _lineItemsForm.Show();
             }
             else
@@ -867,8 +867,8 @@ namespace eZImport
                 if (_dvCustomersToAdd.Table.Columns.Contains("TxnID"))
                     _dvCustomersToAdd.RowFilter = $"TxnID like '{ CommonFunctions.FilterSafeString( ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString() )}'";
 
-                bool IsActiveInvoice = ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported";
-                _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null, null, null, _dvCustomersToAdd, _customerFileMapping, AcctSoftCommon.AccountingDataTypes.InvoiceLine, IsActiveInvoice);
+                bool isImported = ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported";
+                _lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null, null, null, _dvCustomersToAdd, _customerFileMapping, AcctSoftCommon.AccountingDataTypes.InvoiceLine, isImported);
             }
         }
 

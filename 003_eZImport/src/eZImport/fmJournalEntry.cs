@@ -599,7 +599,7 @@ namespace eZImport
                         ugReport.Rows[0].ResetToolTipText();
                         dv[0]["Status"] = @"Imported";
                         dv[0]["StatusMessage"] = "";
-                        Program.Logger.Info(string.Format("JE imported"));
+                        Program.Logger.Info("JE imported");
                     }
                     else
                     {

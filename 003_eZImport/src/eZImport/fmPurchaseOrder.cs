@@ -430,7 +430,7 @@ namespace eZImport
 			foreach (UltraGridRow iRow in ugReport.Rows)
 			{
 
-				if (bool.Parse(iRow.Cells["Import"].Value.ToString()) == true)
+				if (bool.Parse(iRow.Cells["Import"].Value.ToString()))
 				{
                     // After more than 4 demo imports, each checked row opens the limit dialog.
                     // Anything but OK stops the loop, and OK clears demo mode for the rest of the
@@ -609,11 +609,11 @@ namespace eZImport
 				if (_dvLineItems.Table.Columns.Contains("TxnID")) _dvLineItems.RowFilter = string.Format("TxnID like '{0}'", CommonFunctions.FilterSafeString(ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString()));
 				// Here the first selected row decides which lines are shown, and an imported order
 				// is flagged to the line form.
-				bool isChecked = (ugReport.Selected.Rows[0].Cells["Status"].Text.ToString() == "Imported");
+				bool isImported = (ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported");
 
 				_lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null,
 					_dvVendorsToAdd, _vendorFileMapping, null, null,
-					AcctSoftCommon.AccountingDataTypes.PurchaseOrderLine, isChecked);
+					AcctSoftCommon.AccountingDataTypes.PurchaseOrderLine, isImported);
 				_lineItemsForm.Show();
 
 
@@ -641,10 +641,10 @@ namespace eZImport
 				if (_dvLineItems.Table.Columns.Contains("TxnID")) _dvLineItems.RowFilter = string.Format("TxnID like '{0}'", CommonFunctions.FilterSafeString(ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString()));
 				if (_dvVendorsToAdd.Table.Columns.Contains("TxnID")) _dvVendorsToAdd.RowFilter = string.Format("TxnID like '{0}'", CommonFunctions.FilterSafeString(ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString()));
 
-				bool isChecked = (ugReport.Selected.Rows[0].Cells["Status"].Text.ToString() == "Imported");
+				bool isImported = (ugReport.Selected.Rows[0].Cells["Status"].Text == "Imported");
 				_lineItemsForm.InitializeData(_dvLineItems, _lineItemFileMapping, null, null,
 					_dvVendorsToAdd, _vendorFileMapping, null, null,
-					AcctSoftCommon.AccountingDataTypes.PurchaseOrderLine, isChecked);
+					AcctSoftCommon.AccountingDataTypes.PurchaseOrderLine, isImported);
 			}
 		}
 
