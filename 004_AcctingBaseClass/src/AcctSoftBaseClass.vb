@@ -956,10 +956,10 @@ Public MustInherit Class AcctSoftBaseClass
         Return retcombodisplaydt
     End Function
 
-    Public Overridable Sub EmployeeAdd(ByRef Vendor As DataRow)
+    Public Overridable Sub EmployeeAdd(ByRef employee As DataRow)
 
     End Sub
-    Public Overridable Sub EmployeeMod(ByRef Vendor As DataRow)
+    Public Overridable Sub EmployeeMod(ByRef employee As DataRow)
 
     End Sub
     Public Overridable Sub VendorAdd(ByRef Vendor As DataRow)
@@ -976,23 +976,23 @@ Public MustInherit Class AcctSoftBaseClass
 
     End Sub
 
-    Public Overridable Sub AccountAdd(ByRef Vendor As DataRow)
+    Public Overridable Sub AccountAdd(ByRef account As DataRow)
 
     End Sub
-    Public Overridable Sub AccountMod(ByRef Vendor As DataRow)
+    Public Overridable Sub AccountMod(ByRef account As DataRow)
 
     End Sub
-    Public Overridable Sub OtherNameAdd(ByRef Vendor As DataRow)
+    Public Overridable Sub OtherNameAdd(ByRef otherName As DataRow)
 
     End Sub
-    Public Overridable Sub OtherNameMod(ByRef Vendor As DataRow)
+    Public Overridable Sub OtherNameMod(ByRef otherName As DataRow)
 
     End Sub
 
     Public Overridable Function HasBill(refno As String) As Boolean
 
     End Function
-    Public Overridable Sub AddBill(billPayment As DataRow)
+    Public Overridable Sub AddBill(bill As DataRow)
 
     End Sub
     Public Overridable Function HasBill(refno As String, ByRef txnId As String, ByRef editSequence As String) As Boolean
@@ -1080,25 +1080,25 @@ Public MustInherit Class AcctSoftBaseClass
     Public Overridable Sub CheckAdd(ByRef check As DataRow)
 
     End Sub
-    Public Overridable Function HasDeposit(refno As Double, bankAccount As String, txnDate As Date) As Boolean
+    Public Overridable Function HasDeposit(amount As Double, bankAccount As String, txnDate As Date) As Boolean
         Return False
     End Function
 
-    Public Overridable Sub DepositAdd(ByRef check As DataRow)
+    Public Overridable Sub DepositAdd(ByRef deposit As DataRow)
 
     End Sub
 
     Public Overridable Function HasCreditCardCharge(refno As String, ccAccount As String) As Boolean
         Return False
     End Function
-    Public Overridable Sub CreditCardChargeAdd(ByRef check As DataRow)
+    Public Overridable Sub CreditCardChargeAdd(ByRef charge As DataRow)
 
     End Sub
 
     Public Overridable Function HasCreditCardPayment(refno As String, ccAccount As String) As Boolean
         Return False
     End Function
-    Public Overridable Sub CreditCardCreditAdd(ByRef check As DataRow)
+    Public Overridable Sub CreditCardCreditAdd(ByRef credit As DataRow)
 
     End Sub
 End Class

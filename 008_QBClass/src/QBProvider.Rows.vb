@@ -98,23 +98,23 @@ Partial Public Class QBProvider
         SendRowRequest(row, "Updated", Sub(requestMsgSet) SetRowFields(requestMsgSet.AppendVendorModRq(), row, ModFields.Concat(VendorFields)))
     End Sub
 
-    Public Overrides Sub EmployeeAdd(ByRef Vendor As DataRow)
-        Dim row As DataRow = Vendor
+    Public Overrides Sub EmployeeAdd(ByRef employee As DataRow)
+        Dim row As DataRow = employee
         SendRowRequest(row, "Imported", Sub(requestMsgSet) SetRowFields(requestMsgSet.AppendEmployeeAddRq(), row, EmployeeFields))
     End Sub
 
-    Public Overrides Sub EmployeeMod(ByRef Vendor As DataRow)
-        Dim row As DataRow = Vendor
+    Public Overrides Sub EmployeeMod(ByRef employee As DataRow)
+        Dim row As DataRow = employee
         SendRowRequest(row, "Updated", Sub(requestMsgSet) SetRowFields(requestMsgSet.AppendEmployeeModRq(), row, ModFields.Concat(EmployeeFields)))
     End Sub
 
-    Public Overrides Sub OtherNameAdd(ByRef Vendor As DataRow)
-        Dim row As DataRow = Vendor
+    Public Overrides Sub OtherNameAdd(ByRef otherName As DataRow)
+        Dim row As DataRow = otherName
         SendRowRequest(row, "Imported", Sub(requestMsgSet) SetRowFields(requestMsgSet.AppendOtherNameAddRq(), row, OtherNameFields))
     End Sub
 
-    Public Overrides Sub OtherNameMod(ByRef Vendor As DataRow)
-        Dim row As DataRow = Vendor
+    Public Overrides Sub OtherNameMod(ByRef otherName As DataRow)
+        Dim row As DataRow = otherName
         SendRowRequest(row, "Updated", Sub(requestMsgSet) SetRowFields(requestMsgSet.AppendOtherNameModRq(), row, ModFields.Concat(OtherNameFields)))
     End Sub
 

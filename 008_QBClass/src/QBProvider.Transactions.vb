@@ -280,8 +280,8 @@ Partial Public Class QBProvider
         Return False
     End Function
 
-    ''' <summary>A deposit has no reference number: it is found by its date, account and total (refno is the amount).</summary>
-    Public Overrides Function HasDeposit(refno As Double, bankAccount As String, txnDate As Date) As Boolean
+    ''' <summary>A deposit has no reference number: it is found by its date, account and total.</summary>
+    Public Overrides Function HasDeposit(amount As Double, bankAccount As String, txnDate As Date) As Boolean
         If QBSessionMgr Is Nothing Then Throw New AcctingBaseClass.AcctSoftCommon.ConnectionFailure
         Dim requestMsgSet As QBFC13Lib.IMsgSetRequest = GetLatestMsgSetRequest()
         Dim dates As QBFC13Lib.ITxnDateFilter = requestMsgSet.AppendDepositQueryRq().ORDepositQuery.DepositFilter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter
@@ -294,25 +294,25 @@ Partial Public Class QBProvider
         For i As Integer = 0 To deposits.Count - 1
             Dim deposit As QBFC13Lib.IDepositRet = deposits.GetAt(i)
             If String.Equals(deposit.DepositToAccountRef.FullName.GetValue(), bankAccount, StringComparison.OrdinalIgnoreCase) AndAlso
-               Math.Round(deposit.DepositTotal.GetValue(), 2) = Math.Round(refno, 2) Then Return True
+               Math.Round(deposit.DepositTotal.GetValue(), 2) = Math.Round(amount, 2) Then Return True
         Next
         Return False
     End Function
 
     Public Overrides Sub CheckAdd(ByRef check As DataRow)
-        AddBankTransaction(check, "Check")
+        AddBankTransaction(check, CheckName)
     End Sub
 
-    Public Overrides Sub DepositAdd(ByRef check As DataRow)
-        AddBankTransaction(check, "Deposit")
+    Public Overrides Sub DepositAdd(ByRef deposit As DataRow)
+        AddBankTransaction(deposit, DepositName)
     End Sub
 
-    Public Overrides Sub CreditCardChargeAdd(ByRef check As DataRow)
-        AddBankTransaction(check, "CC")
+    Public Overrides Sub CreditCardChargeAdd(ByRef charge As DataRow)
+        AddBankTransaction(charge, "CC")
     End Sub
 
-    Public Overrides Sub CreditCardCreditAdd(ByRef check As DataRow)
-        AddBankTransaction(check, "CC Credit")
+    Public Overrides Sub CreditCardCreditAdd(ByRef credit As DataRow)
+        AddBankTransaction(credit, "CC Credit")
     End Sub
 
     ''' <summary>
