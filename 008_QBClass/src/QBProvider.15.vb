@@ -10,7 +10,7 @@ Partial Public Class QBProvider
     Inherits AcctSoftBaseClass
 
 
-    'BUG11324 udpate QBFC dll to version 13
+    'update QBFC dll to version 13
     Public Sub BuildCheckAddRq(ByVal requestMsgSet As IMsgSetRequest, ByRef iBankTran As BankTransactionsRow, ByVal iIncludeVAT As Boolean)
 
         ' Fills the message set with a single CheckAdd built from iBankTran, using either one
@@ -64,7 +64,7 @@ Partial Public Class QBProvider
                 If iBankTran.TranClass <> Nothing Then
                     ExpenseLineAdd.ClassRef.FullName.SetValue(iBankTran.TranClass)
                 End If
-                'BUG 6846: Billing option
+                'Billing option
                 If iBankTran.CustomerJob <> Nothing Then
                     ExpenseLineAdd.CustomerRef.FullName.SetValue(iBankTran.CustomerJob)
                     ' A billable status is written only when a customer is set. It starts as not
@@ -394,7 +394,7 @@ Partial Public Class QBProvider
                 If iBankTran.TranClass <> Nothing Then
                     DepositLineAdd.ORDepositLineAdd.DepositInfo.ClassRef.FullName.SetValue(iBankTran.TranClass)
                 End If
-                'set blank CheckNumber to fix bug 2179
+                'set blank CheckNumber
                 DepositLineAdd.ORDepositLineAdd.DepositInfo.CheckNumber.SetValue(" ")
             Else
                 Dim ds As New DataSet

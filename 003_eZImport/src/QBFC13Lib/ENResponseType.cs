@@ -524,7 +524,7 @@ namespace QBFC13Lib
         /// </summary>
         rtThisIsNotTheLast_MoreToComeInTheFuture = 1498,
         /// <summary>
-        /// Other names for the answers of three list queries, as QBClass tests them.
+        /// Other names for the answers of three list queries, as the desktop provider (008) matches them.
         /// </summary>
         rtCreditCardChargeRetList = rtCreditCardChargeQueryRs,
         rtCreditCardCreditRetList = rtCreditCardCreditQueryRs,
