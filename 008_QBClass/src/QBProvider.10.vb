@@ -183,8 +183,8 @@ Partial Public Class QBProvider
             log.Debug(rcpMsgResponse.ToXMLString())
 
             ' Only one query was appended, so only the first response is read.
-            Dim resicpponseList As IResponse = rcpMsgResponse.ResponseList.GetAt(0)
-            Dim RcpRetList As ISalesReceiptRetList = resicpponseList.Detail
+            Dim rcpResponse As IResponse = rcpMsgResponse.ResponseList.GetAt(0)
+            Dim RcpRetList As ISalesReceiptRetList = rcpResponse.Detail
             ' Detail is Nothing when the query found nothing or failed. Both cases return an empty
             ' table.
             If RcpRetList Is Nothing Then Return (posInvs)
@@ -269,8 +269,8 @@ Partial Public Class QBProvider
             If rcpMsgResponse.ResponseList Is Nothing Then Return (posInvs)
             log.Debug(rcpMsgResponse.ToXMLString())
 
-            Dim resicpponseList As IResponse = rcpMsgResponse.ResponseList.GetAt(0)
-            Dim RcpRetList As ISalesReceiptRetList = resicpponseList.Detail
+            Dim rcpResponse As IResponse = rcpMsgResponse.ResponseList.GetAt(0)
+            Dim RcpRetList As ISalesReceiptRetList = rcpResponse.Detail
             If RcpRetList Is Nothing Then Return (posInvs)
 
             Dim j As Integer

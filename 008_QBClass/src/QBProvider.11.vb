@@ -605,7 +605,7 @@ Partial Public Class QBProvider
             Dim paymentrecord As IReceivePaymentToDepositRet
             Dim customer, txnid, paymentmethod, rnumber As String
             Dim camount As Decimal
-            Dim telldate As String
+            Dim txnDateText As String
             Dim qbenum As ENTxnType
             Dim ttype As String
 
@@ -627,7 +627,7 @@ Partial Public Class QBProvider
                 txnid = paymentrecord.TxnID.GetValue()
                 ' The date is stored as short date text in the current culture, so its format
                 ' follows the machine's regional settings.
-                telldate = paymentrecord.TxnDate.GetValue.ToShortDateString
+                txnDateText = paymentrecord.TxnDate.GetValue.ToShortDateString
                 'Reading RefNumber and Txn Type values
                 If paymentrecord.RefNumber IsNot Nothing Then
                     rnumber = paymentrecord.RefNumber.GetValue()
@@ -652,7 +652,7 @@ Partial Public Class QBProvider
                 End If
 
                 'added blank for payment method as this value is no longer used as it is not a payment method but ttype incorrectly
-                lbanktrans.AddBankTransactionsRow(telldate, ttype, camount, txnid, customer, rnumber, "", False _
+                lbanktrans.AddBankTransactionsRow(txnDateText, ttype, camount, txnid, customer, rnumber, "", False _
                             , "", "", Nothing, txnid, "", "", "", Nothing, Nothing, Nothing, Nothing, False, False, False, "", "", "", "", "", "", "", "", "", "", "", 0, "")
 
 

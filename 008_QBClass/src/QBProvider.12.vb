@@ -334,17 +334,17 @@ Partial Public Class QBProvider
                             log.Info(String.Format("Retrieved Transferss. QB Count {0} ", tmpRet.Count.ToString))
                             For i = 0 To tmpRet.Count - 1
                                 Dim tran As BankTransactionsRow = bankTranList.NewBankTransactionsRow
-                                Dim blrTran As ITransferRet = tmpRet.GetAt(i)
+                                Dim transferRet As ITransferRet = tmpRet.GetAt(i)
                                 ' Transfers are negated as outflows from the from-account. The
                                 ' amount is parsed from its string form.
-                                tran.Amount = -Decimal.Parse(blrTran.Amount.GetAsString)
-                                tran.BankAcct = blrTran.TransferFromAccountRef.FullName.GetValue
-                                tran.Account = blrTran.TransferToAccountRef.FullName.GetValue
-                                tran.TranDate = blrTran.TxnDate.GetValue
+                                tran.Amount = -Decimal.Parse(transferRet.Amount.GetAsString)
+                                tran.BankAcct = transferRet.TransferFromAccountRef.FullName.GetValue
+                                tran.Account = transferRet.TransferToAccountRef.FullName.GetValue
+                                tran.TranDate = transferRet.TxnDate.GetValue
                                 ' TxnID holds the transaction number, and AcctSoftID holds the
                                 ' QuickBooks TxnID.
-                                tran.TxnID = blrTran.TxnNumber.GetValue.ToString
-                                tran.AcctSoftID = blrTran.TxnID.GetValue
+                                tran.TxnID = transferRet.TxnNumber.GetValue.ToString
+                                tran.AcctSoftID = transferRet.TxnID.GetValue
                                 tran.TranType = "Transfer"
                                 ' Only transfers out of the requested account are kept, compared
                                 ' case-insensitively. Transfers into it are skipped.

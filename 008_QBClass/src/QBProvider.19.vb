@@ -496,11 +496,11 @@ Partial Public Class QBProvider
                                     Dim iHours As Short
                                     Dim iMinutes As Short
                                     Dim iSeconds As Short
-                                    Dim bIsIsNegative As Boolean
+                                    Dim isNegative As Boolean
                                     ' The stored duration comes back as separate hours, minutes
                                     ' and seconds. The sign is read but not used in the
                                     ' comparison.
-                                    timetrackingret.Duration.GetValue(iHours, iMinutes, iSeconds, bIsIsNegative)
+                                    timetrackingret.Duration.GetValue(iHours, iMinutes, iSeconds, isNegative)
                                     Dim ImportTimeSpan As TimeSpan
 
                                     ' The row duration is rounded to the nearest minute before
