@@ -190,15 +190,15 @@ namespace QuickBooksOnline
             
             string xmlResponse = PostXML(xml, url);
 
-            VendorsDataTable venders = new VendorsDataTable();
-            ParseResponse(xmlResponse, "Vendor", venders, vendorRowMapper);
+            VendorsDataTable vendors = new VendorsDataTable();
+            ParseResponse(xmlResponse, "Vendor", vendors, vendorRowMapper);
 
                 vendor.SubLevel = "0";
                 // The new ListID must be numeric, because int.Parse throws on anything else,
                 // including a response that holds no Vendor.
-                vendor.ID = int.Parse(venders[0].ListID);
-                vendor.ListID = venders[0].ListID;
-                vendor.EditSequence = venders[0].EditSequence;
+                vendor.ID = int.Parse(vendors[0].ListID);
+                vendor.ListID = vendors[0].ListID;
+                vendor.EditSequence = vendors[0].EditSequence;
                 vendor.DisplayName = vendor.Name;
 
                 // The new vendor is also added to the cached vendor list and accepted, so later
@@ -207,9 +207,9 @@ namespace QuickBooksOnline
                 qvendor.Name = vendor.Name;
                 qvendor.ID = vendor.ID;
                 qvendor.ListID = vendor.ListID;
-                qvendor.FullName = venders[0].FullName;
+                qvendor.FullName = vendors[0].FullName;
 
-                qvendor.EditSequence = venders[0].EditSequence;
+                qvendor.EditSequence = vendors[0].EditSequence;
                 _AllVendors.AddVendorsRow(qvendor);
                 _AllVendors.AcceptChanges();
 
@@ -269,22 +269,22 @@ namespace QuickBooksOnline
 
             string xmlResponse = PostXML(xml, url);
 
-            VendorsDataTable venders = new VendorsDataTable();
-                ParseResponse(xmlResponse, "Vendor", venders, vendorRowMapper);
+            VendorsDataTable vendors = new VendorsDataTable();
+                ParseResponse(xmlResponse, "Vendor", vendors, vendorRowMapper);
 
                 vendor.SubLevel = "0";
-                vendor.ID = int.Parse(venders[0].ListID);
+                vendor.ID = int.Parse(vendors[0].ListID);
                 vendor.DisplayName = vendor.Name;
-                vendor.EditSequence = venders[0].EditSequence;
+                vendor.EditSequence = vendors[0].EditSequence;
 
                 // The updated vendor is added as a new row in the cache rather than replacing an
                 // existing row.
                 VendorsRow qvendor = _AllVendors.NewVendorsRow();
                 qvendor.Name = vendor.Name;
                 qvendor.ID = vendor.ID;
-                qvendor.FullName = venders[0].FullName;
+                qvendor.FullName = vendors[0].FullName;
 
-                qvendor.EditSequence = venders[0].EditSequence;
+                qvendor.EditSequence = vendors[0].EditSequence;
                 _AllVendors.AddVendorsRow(qvendor);
                 _AllVendors.AcceptChanges();
 
@@ -316,19 +316,19 @@ namespace QuickBooksOnline
 
             string xmlResponse = PostXML(xml, url);
 
-            CustomersDataTable venders = new CustomersDataTable();
-            ParseResponse(xmlResponse, "Customer", venders, customerRowMapper);
+            CustomersDataTable customers = new CustomersDataTable();
+            ParseResponse(xmlResponse, "Customer", customers, customerRowMapper);
 
             customer.SubLevel = "0";
             // A non-numeric or missing Id makes int.Parse throw after the customer has already
             // been created.
-            customer.ID = int.Parse(venders[0].ListID);
+            customer.ID = int.Parse(customers[0].ListID);
             customer.DisplayName = customer.Name;
 
             CustomersRow c = _AllCustomerJobs.NewCustomersRow();
             c.Name = customer.Name;
             c.ID = customer.ID;
-            c.FullName = venders[0].FullName;
+            c.FullName = customers[0].FullName;
 
             // The cached customer list gets the new row, but its changes are not accepted here.
             _AllCustomerJobs.AddCustomersRow(c);

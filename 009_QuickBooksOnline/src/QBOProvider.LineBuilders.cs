@@ -632,7 +632,7 @@ namespace QuickBooksOnline
         {
             // Writes the absolute amount; the sign only chooses the posting type, and zero posts
             // as a Debit.
-            double A = ((amount > 0) ? (double)amount : -amount);
+            double A = ((amount > 0) ? amount : -amount);
 
             // Numbers are formatted with the invariant culture.
             string cls = string.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
@@ -660,7 +660,7 @@ namespace QuickBooksOnline
             string entityRef, int entityRefId, string classRefName, string classRefId)
         {
             // The sign is dropped; a deposit line carries only the magnitude.
-            double A = ((amount > 0) ? (double)amount : -amount);
+            double A = ((amount > 0) ? amount : -amount);
 
             string cls = string.Format("<Line>" + Environment.NewLine + " <Id>{0}</Id>" + Environment.NewLine +
                 "<Amount>{1}</Amount>" + Environment.NewLine, id.ToString(),

@@ -23,8 +23,8 @@ namespace QuickBooksOnline
             // Control characters are stripped before parsing, including CR, LF and tab, so any
             // line breaks inside text values are lost along with characters XmlTextReader would
             // reject.
-            string gooodXml = new string(xmlResponse.Where(c => !char.IsControl(c)).ToArray());
-            XmlTextReader xtr = new XmlTextReader(new StringReader(gooodXml));
+            string cleanXml = new string(xmlResponse.Where(c => !char.IsControl(c)).ToArray());
+            XmlTextReader xtr = new XmlTextReader(new StringReader(cleanXml));
             // No resolver is set, so DTDs or external entities named in the response are not
             // fetched while reading.
             xtr.XmlResolver = null;
@@ -129,8 +129,8 @@ namespace QuickBooksOnline
         private static void ParsePurhcaseResponse(string xmlResponse, string tableName, DataTable table, string[,] rowMapper)
         {
             Logger.log.Debug("Enter Parse Response");
-            string gooodXml = new string(xmlResponse.Where(c => !char.IsControl(c)).ToArray());
-            XmlTextReader xtr = new XmlTextReader(new StringReader(gooodXml));
+            string cleanXml = new string(xmlResponse.Where(c => !char.IsControl(c)).ToArray());
+            XmlTextReader xtr = new XmlTextReader(new StringReader(cleanXml));
             xtr.XmlResolver = null;
             DataSet res = new DataSet();
             res.ReadXml(xtr);
@@ -333,7 +333,7 @@ namespace QuickBooksOnline
                             if (GetBillPaymentDetails)
                             {
                                 CommonTables.BillsDataTable billTable = new CommonTables.BillsDataTable();
-                                string[] billProm = new string[] { "txnid" };
+                                string[] filterNames = new string[] { "txnid" };
                                 string[] val = new string[1];
                                 decimal billAmount = 0.0M;
                                 for (int i = 0; i < row.GetChildRows(res.Relations["BillPayment_Line"]).Length; i++)
@@ -350,12 +350,12 @@ namespace QuickBooksOnline
                                     val[0] = txnId;
                                     if (txnType.Equals("Bill"))
                                     {
-                                        billTable = GetBills(billProm, val);
+                                        billTable = GetBills(filterNames, val);
                                         billAmount = decimal.Parse(row.GetChildRows("BillPayment_Line")[i]["Amount"].ToString());
                                     }
                                     else if (txnType.Equals("VendorCredit"))
                                     {
-                                        billTable = GetVendorCredits(billProm, val);
+                                        billTable = GetVendorCredits(filterNames, val);
                                         // Vendor-credit amounts are negated here, which is what
                                         // makes them take the VendorCredit label below.
                                         billAmount = -decimal.Parse(row.GetChildRows("BillPayment_Line")[i]["Amount"].ToString());

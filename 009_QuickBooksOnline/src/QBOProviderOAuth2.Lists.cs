@@ -589,9 +589,9 @@ namespace QuickBooksOnline
                 bankTranList.AcceptChanges();
                 // Bill payments are added after the check filter, so they are not required to have
                 // TranType "Check".
-                foreach (BankTransactionsRow deptranRec in GetBillPaymentsForAccount(iAcctName, iStartDate, iEndDate))
+                foreach (BankTransactionsRow billPaymentRow in GetBillPaymentsForAccount(iAcctName, iStartDate, iEndDate))
                 {
-                    bankTranList.ImportRow(deptranRec);
+                    bankTranList.ImportRow(billPaymentRow);
                 }
                 bankTranList.AcceptChanges();
                 Logger.log.Info(string.Format("GetChecksIssued-Returned Purchases: {0}", bankTranList.Rows.Count));
