@@ -577,8 +577,7 @@ namespace QuickBooksOnline
         {
             string[] filters = { "startdate", "enddate" };
             string[] filtervalues = { iStartDate.ToShortDateString(), iEndDate.ToShortDateString() };
-            InvoiceDataTable Invoices = GetInvoices(filters, filtervalues);
-            return Invoices;
+            return GetInvoices(filters, filtervalues);
         }
     }
 }

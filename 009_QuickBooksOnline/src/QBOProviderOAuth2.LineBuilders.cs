@@ -150,7 +150,7 @@ namespace QuickBooksOnline
                     {
                         // Only the exact text "True" counts as billable. Any other non-empty text
                         // sets the line to not billable.
-                        billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True")  ? true : false;
+                        billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True");
                     }
                 }
 
@@ -279,7 +279,7 @@ namespace QuickBooksOnline
                 {
                     if (!string.IsNullOrEmpty(ds.Tables[0].Rows[i]["Billable"].ToString()))
                     {
-                        billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True") ? true : false;
+                        billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True");
                     }
                 }
 
@@ -407,7 +407,7 @@ namespace QuickBooksOnline
                     {
                         // Only the exact text "True" counts as billable. Any other non-empty value
                         // clears the flag for this row and for the rows after it.
-                        billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True")  ? true : false ;
+                        billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True");
                     }
                 }
 
@@ -544,7 +544,7 @@ namespace QuickBooksOnline
                     {
                         if (!string.IsNullOrEmpty(ds.Tables[0].Rows[i]["Billable"].ToString()))
                         {
-                            billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True")  ? true : false ;
+                            billable = ds.Tables[0].Rows[i]["Billable"].ToString().Equals("True");
                         }
                     }
 
