@@ -90,7 +90,7 @@ namespace eZImport
                     int newRowCount = 0;
                     // Matches are copied out first because rewritten rows can drop out of the
                     // filtered view, or stay in it when OutPutValue itself still matches the
-                    // filter, for example a "%" pattern.
+                    // filter, for example a rule that only changes the capitals (LIKE ignores case).
                     DataRowView[] matchedRows = new DataRowView[oldRowCount];
                     view.CopyTo(matchedRows, 0);
                     while (newRowCount < oldRowCount)

@@ -54,14 +54,12 @@ namespace eZImport
                             // The header row is also added as a data row; it is removed again
                             // after reading.
                             dtData.Rows.Add(new object[0]);
-                            int i = 0;
                             foreach (IXLCell cell in row.Cells())
                             {
                                 // Cells are placed by their sheet
                                 // column number, so blank cells do not shift the data.
                                 while (dtData.Columns.Count < cell.Address.ColumnNumber) dtData.Columns.Add();
                                 dtData.Rows[dtData.Rows.Count - 1][cell.Address.ColumnNumber - 1] = cell.Value.ToString();
-                                i++;
                             }
                         }
                     }

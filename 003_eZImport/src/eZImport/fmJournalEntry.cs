@@ -59,6 +59,9 @@ namespace eZImport
             return ugReport;
         }
 
+        /// <summary>
+        /// The grid row that shows the given row of the bound table, wherever the sort puts it.
+        /// </summary>
         private UltraGridRow GetGridRow(int listIndex)
         {
             foreach (UltraGridRow row in ugReport.Rows.GetAllNonGroupByRows())
