@@ -502,6 +502,8 @@ namespace QuickBooksOnline
                 // request below then checks the token against the service. An Unauthorized
                 // response is handled in the WebException handler.
                 this.QBOSession.AccessToken = GetAuthorizeToken();
+                if (this.QBOSession.AccessToken == null)
+                    return;
 
 
                 string strURL = string.Format("{0}/{1}/query?query=select  * from companyinfo", (isProduction ? productionUrlBase : sandboxUrlBase), this.QBOSession.AccessToken.Realm);
@@ -546,7 +548,7 @@ namespace QuickBooksOnline
                     }
 
                     IOAuthSession session = CreateSession();
-                    session.AccessToken = GetAuthorizeToken();
+                    this.QBOSession.AccessToken = GetAuthorizeToken();
                 }
             }
             catch (Exception ex)
