@@ -202,6 +202,7 @@ Public MustInherit Class AcctSoftBaseClass
             ' Writes the cached table. Read or assign CompanyFiles_DT first, otherwise there
             ' is no table to write and the resulting exception is only logged.
             _CompanyFiles_DT.WriteXml(DataFilePath & "/" & CompanyFileDTFileName)
+            SaveCompanyFiles_DT = True
         Catch ex As Exception
             log.Info(MethodBase.GetCurrentMethod().Name, ex)
         End Try
