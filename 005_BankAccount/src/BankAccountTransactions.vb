@@ -113,6 +113,7 @@ Public Class BankAccountTransactions
                     If Path.GetExtension(iFileName).ToLower().Equals(".qif") Then
                         Dim file As TextReader = New StreamReader(iFileName)
                         Dim s As String = file.ReadToEnd()
+                        file.Close()
                         log.Debug("Read File: " & iFileName & " Length: " & s.Length.ToString)
                         If s.Length = 0 Then
                             Throw New EmptyFileException
@@ -138,6 +139,7 @@ Public Class BankAccountTransactions
                     ElseIf Path.GetExtension(iFileName).ToLower().Equals(".qfx") Or Path.GetExtension(iFileName).ToLower().Equals(".qbo") Or Path.GetExtension(iFileName).ToLower().Equals(".ofx") Then
                         Dim file As TextReader = New StreamReader(iFileName)
                         Dim s As String = file.ReadToEnd()
+                        file.Close()
                         log.Debug("Read File: " & iFileName & " Length: " & s.Length.ToString)
                         If s.Length = 0 Then
                             Throw New EmptyFileException
@@ -240,6 +242,7 @@ Public Class BankAccountTransactions
                     ElseIf Path.GetExtension(iFileName).ToLower().Equals(".qif") Then
                         Dim file As TextReader = New StreamReader(iFileName)
                         Dim s As String = file.ReadToEnd()
+                        file.Close()
                         log.Debug("Read File: " & iFileName & " Length: " & s.Length.ToString)
                         If s.Length = 0 Then
                             Throw New EmptyFileException
