@@ -690,7 +690,7 @@ Public Module BankAcctCommon
             Next
             If hasValidation Then
                 For Each dr As DataRow In importData.Rows
-                    If Not acctList.Contains(dr(AccountColumn).ToString & "||") Then
+                    If Not ("||" & acctList).Contains("||" & dr(AccountColumn).ToString & "||") Then
                         Dim acctinf As AccountInfo
                         acctinf.AcctType = "Bank"
                         acctinf.AcctID = CType(dr(AccountColumn).ToString, String)
@@ -707,6 +707,7 @@ Public Module BankAcctCommon
                     ' RowSelected is used as an index into Accts, which is in the order given to
                     ' LoadAccounts. The cast copies the structure out of the ArrayList.
                     selectedAcct = CType(Accts(acctform.RowSelected), AccountInfo)
+                    acctform.Dispose()
 
                     Dim i = importData.Rows.Count
                     Dim j As Integer = 0
@@ -917,7 +918,7 @@ Public Module BankAcctCommon
                     'Create the custome filter to use this datavew to extract the
                     'the specific data row using the Item(x) where x is the 
                     'current row number assigned.
-                    dvview.RowFilter = GroupRowBy & " like '" & g.Replace("'", "''") & "'"
+                    dvview.RowFilter = GroupRowBy & " = '" & g.Replace("'", "''") & "'"
 
 
                     'If any ros apearing here are greater than 1, we need to create
@@ -947,12 +948,12 @@ Public Module BankAcctCommon
                             ' character that is not valid in an XML name. "Office Supplies"
                             ' becomes "Office_x0020_Supplies", and a leading minus sign or digit
                             ' is escaped as well. These values read back correctly only through
-                            ' XmlConvert.DecodeName. Memo, Quantity, TranClass and Billable are
-                            ' inserted as plain text.
+                            ' XmlConvert.DecodeName. Memo is entity-escaped; Quantity, TranClass
+                            ' and Billable are inserted as plain text.
                             newRow.TranItems += vbNewLine & "<Items>" & vbNewLine & vbTab & "<TXNID />" & vbNewLine & vbTab _
                             & "<CustomerJob>" & Xml.XmlConvert.EncodeName(dvview(i).Row("CustomerJob")) & "</CustomerJob>" & vbNewLine & vbTab _
                             & "<Account>" & Xml.XmlConvert.EncodeName(dvview(i).Row("Account")) & "</Account>" & vbNewLine & vbTab _
-                            & "<Memo>" & dvview(i).Row("Memo") & "</Memo>" & vbNewLine & vbTab _
+                            & "<Memo>" & System.Security.SecurityElement.Escape(dvview(i).Row("Memo").ToString) & "</Memo>" & vbNewLine & vbTab _
                             & "<ItemRef>" & Xml.XmlConvert.EncodeName(dvview(i).Row("ItemRef")) & "</ItemRef>" & vbNewLine & vbTab _
                             & "<Quantity>" & dvview(i).Row("Quantity").ToString & "</Quantity>" & vbNewLine & vbTab _
                             & "<TranClass>" & dvview(i).Row("TranClass").ToString() & "</TranClass>" & vbNewLine & vbTab _
@@ -1048,7 +1049,7 @@ Public Module BankAcctCommon
                     'Create the custome filter to use this datavew to extract the
                     'the specific data row using the Item(x) where x is the 
                     'current row number assigned.
-                    dvview.RowFilter = GroupRowBy & " like '" & g.Replace("'", "''") & "'"
+                    dvview.RowFilter = GroupRowBy & " = '" & g.Replace("'", "''") & "'"
 
 
                     'If any ros apearing here are greater than 1, we need to create
