@@ -19,8 +19,8 @@ Public Module ExcelFile
         Logger.log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
 
         ' The temporary copy sits beside the source and is named from the current millisecond
-        ' (0-999), e.g. C:\in\temp427.xlsx. Finally deletes it.
-        Dim tempfile As String = Path.GetDirectoryName(iFileName) + "\temp" + (DateTime.Now.Millisecond).ToString() + Path.GetExtension(iFileName)
+        ' (0-999) and a unique suffix, e.g. C:\in\temp427<guid>.xlsx. Finally deletes it.
+        Dim tempfile As String = Path.GetDirectoryName(iFileName) + "\temp" + (DateTime.Now.Millisecond).ToString() + Guid.NewGuid().ToString("N") + Path.GetExtension(iFileName)
 
         Dim IsEvretixY As Boolean = formatfile.EndsWith("_Y.evretix")
 
@@ -96,8 +96,8 @@ Public Module ExcelFile
                             oRow.TranType = "Check"
                         End If
 
-                        If oRow.TranDate < oStartDate Then oStartDate = oRow.TranDate
-                        If oRow.TranDate > oEndDate Then oEndDate = oRow.TranDate
+                        If oRow.TranDate <> #1/1/1900# And oRow.TranDate < oStartDate Then oStartDate = oRow.TranDate
+                        If oRow.TranDate <> #1/1/1900# And oRow.TranDate > oEndDate Then oEndDate = oRow.TranDate
                         If oRow.RefNo = "0" Then oRow.RefNo = ""
 
                         ' Strips leading zeros, e.g. "000123" becomes "123". An all-zero value
@@ -158,14 +158,14 @@ Public Module ExcelFile
                                  ByRef oStartDate As DateTime, ByRef oEndDate As DateTime, formatfile As String)
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod.Name)
 
-        ' The temporary name uses the current second (0-59).
-        Dim tempfile As String = Path.GetDirectoryName(iFileName) & "\temp" & DateTime.Now.Second & Path.GetExtension(iFileName)
+        ' The temporary name uses the current second (0-59) and a unique suffix.
+        Dim tempfile As String = Path.GetDirectoryName(iFileName) & "\temp" & DateTime.Now.Second & Guid.NewGuid().ToString("N") & Path.GetExtension(iFileName)
         Dim IsEvretixY As Boolean = formatfile.EndsWith("_Y.evretix")
+        Dim cnn As OleDbConnection = Nothing
 
         Try
             Dim dm As String
             Dim sql As String
-            Dim cnn As OleDbConnection
             Dim cmd As OleDbCommand
             Dim ds As New DataSet
             Dim dt As New DataTable
@@ -300,6 +300,7 @@ Public Module ExcelFile
         Catch ex As Exception
             Logger.log.Error("Error reading excel file.", ex)
         Finally
+            If cnn IsNot Nothing Then cnn.Dispose()
             File.Delete(tempfile)
         End Try
 
@@ -315,14 +316,14 @@ Public Module ExcelFile
                                     ByRef oStartDate As DateTime, ByRef oEndDate As DateTime, formatfile As String)
         Logger.log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
 
-        Dim tempfile As String = Path.GetDirectoryName(iFileName) + "\temp" + (DateTime.Now.Millisecond).ToString() + Path.GetExtension(iFileName)
+        Dim tempfile As String = Path.GetDirectoryName(iFileName) + "\temp" + (DateTime.Now.Millisecond).ToString() + Guid.NewGuid().ToString("N") + Path.GetExtension(iFileName)
 
         Dim IsEvretixY As Boolean = formatfile.EndsWith("_Y.evretix")
+        Dim cnn As OleDbConnection = Nothing
         Try
 
             Dim dm As String
             Dim sql As String
-            Dim cnn As OleDbConnection
             Dim cmd As OleDbCommand
             Dim ds As New DataSet
             Dim dt As New DataTable
@@ -435,6 +436,7 @@ Public Module ExcelFile
         Catch ex As Exception
             Logger.log.Error("Error reading excel file.", ex)
         Finally
+            If cnn IsNot Nothing Then cnn.Dispose()
             File.Delete(tempfile)
         End Try
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod.Name)
@@ -515,7 +517,7 @@ Public Module ExcelFile
 
         ' The source file is opened directly, with no temporary copy, and always through ACE 12.0
         ' whatever the extension.
-        conString = String.Format("Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Extended Properties=""Excel 12.0;HD R=No;IMEX=1""", filename)
+        conString = String.Format("Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Extended Properties=""Excel 12.0;HDR=No;IMEX=1""", filename)
 
         Using cn As New OleDbConnection(conString)
             cn.Open()

@@ -22,7 +22,7 @@ namespace eZImport
             Program.Logger.Debug("Enter:" + MethodBase.GetCurrentMethod().Name);
             bool hasTitles = true;
             DataTable dtData;
-            string tempFile = Path.GetDirectoryName(iFileName) + "\\temp" + DateTime.Now.Millisecond.ToString() + Path.GetExtension(iFileName);
+            string tempFile = Path.GetDirectoryName(iFileName) + "\\temp" + DateTime.Now.Millisecond.ToString() + Guid.NewGuid().ToString("N") + Path.GetExtension(iFileName);
             System.IO.File.Copy(iFileName, tempFile); 
             try
             {
@@ -120,9 +120,8 @@ namespace eZImport
             Program.Logger.Debug("Enter:" + MethodBase.GetCurrentMethod().Name);
             DataTable dtData = null;
 
-            // Same temporary copy scheme as ParseImportTransactions, with the same risk of a name
-            // clash within one millisecond.
-            string tempFile = Path.GetDirectoryName(iFileName) + "\\temp" + DateTime.Now.Millisecond.ToString() + Path.GetExtension(iFileName);
+            // Same temporary copy scheme as ParseImportTransactions.
+            string tempFile = Path.GetDirectoryName(iFileName) + "\\temp" + DateTime.Now.Millisecond.ToString() + Guid.NewGuid().ToString("N") + Path.GetExtension(iFileName);
             System.IO.File.Copy(iFileName, tempFile);
 
             try
