@@ -71,6 +71,8 @@ Public Class InvoiceTransactions
             Select Case BankAcctCommon.GetParseRoutine(csvexcelfileformat)
 
                 Case "Liberty"
+                    CSVFile.GenericParseCSVFile(iFileName, tbInvoices, csvexcelfileformat)
+                    CSVFile.GenericParseCSVFile(iFileName, tbItems, csvexcelfileformat & "_li")
                     Dim dv1 As System.Data.DataView = New System.Data.DataView(tbInvoices)
 
                     Dim i As Integer
