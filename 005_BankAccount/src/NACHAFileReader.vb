@@ -61,6 +61,7 @@ Public Module NACHAFileReader
                     Case "5"c
                         aBatchHeader = ReadBatchHeader(Line)
                         currentBatchHeader = aBatchHeader.BatchNumber
+                        currentBatchCompID = aBatchHeader.CompanyID
                         ' If a batch number appears twice, only the first header is kept. Entries
                         ' from the later batch then take that first header's date and description.
                         If Not aBatchHeader Is Nothing And Not BatchHeaders.ContainsKey(aBatchHeader.BatchNumber) Then
@@ -101,6 +102,7 @@ Public Module NACHAFileReader
                 MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
             End Try
         Loop
+        FileIn.Close()
 
         Dim BatchNumberOfEntry As String
         ' The throw for an unknown batch stops the loop partway. Rows already added to
@@ -163,7 +165,7 @@ Public Module NACHAFileReader
             Dim BH As New BatchHeader
             BH.ServiceClassCode = line.Substring(1, 3)
             BH.CompanyName = line.Substring(4, 16)
-            BH.CompanyDescretionaryData = line.Substring(20, 10)
+            BH.CompanyDescretionaryData = line.Substring(20, 20)
             BH.CompanyID = line.Substring(40, 10)
             BH.StandardEntryClass = line.Substring(50, 3)
             BH.CompanyEntryDescription = line.Substring(53, 10)
@@ -186,7 +188,7 @@ Public Module NACHAFileReader
             ' Both totals are 12 digits with implied cents, so "000000012345" becomes 123.45.
             BC.TotalDebit = Double.Parse(line.Substring(20, 12)) / 100
             BC.TotalCredit = Double.Parse(line.Substring(32, 12)) / 100
-            BC.OriginatingDFIId = line.Substring(9, 9)
+            BC.OriginatingDFIId = line.Substring(79, 8)
             BC.BatchNumber = line.Substring(87, 7)
             Return BC
         Else
@@ -219,11 +221,11 @@ Public Module NACHAFileReader
     Private Function ReadAddenda(ByVal line As String) As Addenda
         If line.Substring(0, 3) = "705" Then
             Dim A As New Addenda
-            A.PaymentInformation = line.Substring(4, 80)
+            A.PaymentInformation = line.Substring(3, 80)
             ' Integer.Parse throws on non-digit text, which causes the whole addenda line to be
             ' skipped.
-            A.Sequence = Integer.Parse(line.Substring(84, 4))
-            A.TraceNumber = line.Substring(88, 7)
+            A.Sequence = Integer.Parse(line.Substring(83, 4))
+            A.TraceNumber = line.Substring(87, 7)
             Return A
         Else
             Return Nothing
