@@ -16,13 +16,13 @@ Public Module NatCityNCC
 
         ' The copy always gets ".xls", whatever the source extension, and is opened through Jet as
         ' Excel 8.0.
-        Dim tempfile As String = Path.GetDirectoryName(iFileName) & "\temp" & DateTime.Now.Second & ".xls"
+        Dim tempfile As String = Path.GetDirectoryName(iFileName) & "\temp" & DateTime.Now.Second & Guid.NewGuid().ToString("N") & ".xls"
+        Dim cnn As OleDbConnection = Nothing
 
         Try
 
             Dim dm As String
             Dim sql As String
-            Dim cnn As OleDbConnection
             Dim cmd As OleDbCommand
             Dim ds As New DataSet
             Dim dt As New DataTable
@@ -96,9 +96,12 @@ Public Module NatCityNCC
                 End Try
             Next
 
+            bankTranTable = bankTable
+
         Catch ex As Exception
             Logger.log.Error("Error reading excel file.", ex)
         Finally
+            If cnn IsNot Nothing Then cnn.Close()
             File.Delete(tempfile)
         End Try
 
