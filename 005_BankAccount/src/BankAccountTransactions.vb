@@ -10,8 +10,7 @@ Imports log4net
 
 ''' <summary>
 ''' Loads one statement file into a BankTransactionsDataTable and keeps debit and credit totals for
-''' it. The date range is held in Shared fields, so every instance in the process reads and widens
-''' the same StartDate and EndDate.
+''' it. Each instance keeps its own StartDate and EndDate.
 ''' </summary>
 Public Class BankAccountTransactions
 
@@ -29,11 +28,10 @@ Public Class BankAccountTransactions
     Private _CreditAmt As Decimal
     ''' <summary>
     ''' The start sentinel lies later than any real date and the end sentinel earlier, so the first
-    ''' dated row replaces both. Nothing here resets them, so a second import widens the earlier
-    ''' range instead of starting fresh.
+    ''' dated row replaces both.
     ''' </summary>
-    Private Shared StartDate As Date = "1-1-2100"
-    Private Shared EndDate As Date = "1-1-1900"
+    Private StartDate As Date = "1-1-2100"
+    Private EndDate As Date = "1-1-1900"
     ''' <summary>
     ''' Set these before calling ReadData. The parsing constructor reads the file before the caller
     ''' can assign them, so it always parses with both False.

@@ -7,11 +7,11 @@ Public Class PaymentTransactions
 
     ''' <summary>
     ''' Start begins after any real date and End before any, so the first dated row sets both. With
-    ''' no rows, Start stays later than End. These fields are Shared and never reset, so the range
-    ''' keeps widening across every instance created in the process.
+    ''' no rows, Start stays later than End. These fields belong to each instance, so the range
+    ''' covers only the file loaded by that instance.
     ''' </summary>
-    Private Shared StartDate As Date = "1-1-2100"
-    Private Shared EndDate As Date = "1-1-1900"
+    Private StartDate As Date = "1-1-2100"
+    Private EndDate As Date = "1-1-1900"
     Private Shared AccountName As String
     Private Shared TRNCount As Integer
 
