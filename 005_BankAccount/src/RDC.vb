@@ -192,7 +192,7 @@ Public Module RDC
                 lMemo = CStr(iRow.Item(10))
             End If
 
-            If String.IsNullOrEmpty(iRow.Item(1).ToString) Then
+            If String.IsNullOrEmpty(iRow.Item(15).ToString) Then
                 lDate = Date.Now()
             Else
                 lDate = CDate(iRow.Item(15))
@@ -249,7 +249,7 @@ Public Module RDC
             ' Doubling apostrophes keeps the filter expression valid. The view also sees rows
             ' added earlier in this import.
             Dim dv As New DataView(oBankTran_TB)
-            dv.RowFilter = "TranID like '" & lDesc.Replace("'", "''") & "'"
+            dv.RowFilter = "TranID = '" & lDesc.Replace("'", "''") & "'"
             If dv.Count = 0 Then
                 oBankTran_TB.AddBankTransactionsRow(lDate, "CheckToDeposit", lCost, lDesc, "", lDesc, iAcctName, False, "", lChkInfo, "", "", "", "", lChkName, "", "", "", "", False, False, False, "", "", "", "", "", "", "", "", "", "", "", CDec(0), "")
             End If
