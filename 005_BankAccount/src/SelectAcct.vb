@@ -45,6 +45,7 @@ Public Class SelectAcct
             mIdx = AcctDG.Rows.Add()
             AcctDG.Rows(mIdx).Cells(0).Value = acct.AcctType
             AcctDG.Rows(mIdx).Cells(1).Value = acct.AcctID
+            AcctDG.Rows(mIdx).Tag = mIdx
 
         Next
         AcctDG.Refresh()
@@ -54,6 +55,6 @@ Public Class SelectAcct
     ''' Also fires when the grid first makes a row current.
     ''' </summary>
     Private Sub AcctDG_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles AcctDG.RowEnter
-        RowSelected = e.RowIndex
+        RowSelected = CInt(AcctDG.Rows(e.RowIndex).Tag)
     End Sub
 End Class
