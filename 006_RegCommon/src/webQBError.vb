@@ -22,6 +22,7 @@ Public Class webQBError
         _FSPID = fspid
         _FI_CS_URL = fi_cs_url
         _BusinessId = businessid
+        InitializeConfig()
     End Sub
 
     Private Sub InitializeConfig()
@@ -60,8 +61,8 @@ Public Class webQBError
             Me.Height = doc.Window.Size.Height + 25
         End If
 
-        If doc.GetElementById("hdnStatus").GetAttribute("Value") = "Success" Then
-            If doc.GetElementById("hdnAction").GetAttribute("Value") = "TryAgain" Then
+        If doc.GetElementById("hdnStatus") IsNot Nothing AndAlso doc.GetElementById("hdnStatus").GetAttribute("Value") = "Success" Then
+            If doc.GetElementById("hdnAction") IsNot Nothing AndAlso doc.GetElementById("hdnAction").GetAttribute("Value") = "TryAgain" Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             Else
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
