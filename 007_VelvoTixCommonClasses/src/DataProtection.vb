@@ -141,7 +141,7 @@ Public Function Encrypt(ByVal data As String, _
         If (blob.pbData = IntPtr.Zero) Then
             Return Nothing
         End If
-        Dim data(0 To blob.cbData) As Byte
+        Dim data(0 To blob.cbData - 1) As Byte
         Runtime.InteropServices.Marshal.Copy(blob.pbData, data, 0, blob.cbData)
         Win32.LocalFree(blob.pbData)
         Return data
