@@ -31,7 +31,7 @@ Public Class Mask64
             Dim textEncoding As Encoding = Encoding.UTF8
             Return textEncoding.GetString(ms.ToArray())
         Catch e As Exception
-            Return e.Message
+            Throw
         End Try
     End Function
 
@@ -49,7 +49,7 @@ Public Class Mask64
 
             Return Convert.ToBase64String(ms.ToArray())
         Catch e As Exception
-            Return e.Message
+            Throw
         End Try
     End Function
 End Class
