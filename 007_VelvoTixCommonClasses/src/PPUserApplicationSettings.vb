@@ -116,7 +116,7 @@ Public Class PPUserApplicationSettings
                 End If
             Next
         Catch ex As Exception
-
+            Throw
         End Try
 
 
