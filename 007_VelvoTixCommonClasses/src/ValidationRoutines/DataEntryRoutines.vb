@@ -5,7 +5,7 @@ Public Module DataEntryRoutines
 
     Public Function IsValidEmailAddr(strIn As String) As Boolean
         ' Return True if strIn is in valid email format.
-        Return Regex.IsMatch(strIn, "^([\w-\.]+)@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([\w-]+\.)+))([a-zA-Z]{2,4}|[0-9]{1,3})(\]?)$")
+        Return Regex.IsMatch(strIn, "^([\w-\.]+)@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([\w-]+\.)+))([a-zA-Z]{2,}|[0-9]{1,3})(\]?)$")
     End Function
 
     Public Function IsValidPhoneNbr(ByRef strIn As String) As Boolean
