@@ -48,10 +48,10 @@ Public Class AddModQBFile
             If TB_CompanyName.TextLength > 0 And TB_description.TextLength > 0 And CB_QBVersion.Text.Length > 0 And CB_QBYear.Text.Length > 0 And TB_File.TextLength > 0 Then
 
                 If MessageBox.Show("We are about to access QuickBooks.  Please open QuickBooks with the company file selected.  Follow the prompts and allow unattended access to the QuickBooks File.", "Information", MessageBoxButtons.OKCancel) = System.Windows.Forms.DialogResult.OK Then
+                    Dim TempConnection As QBProvider = Nothing
                     Try
                         Windows.Forms.Application.DoEvents()
-                        Dim TempConnection As QBProvider
-                        TempConnection = New QBProvider(_AppName, AttendedMode.Unattended, CB_QBVersion.Text, CStr(Date.Now.Year), "US")
+                        TempConnection = New QBProvider(_AppName, AttendedMode.Unattended, CB_QBVersion.Text, CB_QBYear.Text, "US")
                         Windows.Forms.Application.DoEvents()
                         ' The access test passes only if a session opens on the chosen file
                         ' without throwing.
@@ -62,6 +62,8 @@ Public Class AddModQBFile
                     Catch ex As Exception
                         _QBSuccessful = False
                         Throw ex
+                    Finally
+                        If TempConnection IsNot Nothing Then TempConnection.Dispose()
                     End Try
 
                 End If
@@ -72,8 +74,10 @@ Public Class AddModQBFile
         End If
 
 
-        Me.DialogResult = Windows.Forms.DialogResult.OK
-        Me.Close()
+        If _QBSuccessful Then
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
     End Sub
     Public Sub test()
