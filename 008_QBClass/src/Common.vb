@@ -30,7 +30,11 @@ Public Class Common
 
         Dim vals() As Byte
         Dim asciiEnc As New ASCIIEncoding()
-        vals = CType(objKey.GetValue("ConnTkt", 0), Byte())
+        vals = TryCast(objKey.GetValue("ConnTkt", Nothing), Byte())
+        If vals Is Nothing Then
+            objKey.Close()
+            Return
+        End If
         Dim chars(vals.Length - 1) As Char
 
         For i As Integer = 0 To chars.Length - 1
@@ -55,9 +59,8 @@ Public Class Common
         subkey = "Software\\Intuit\\QBOEQBXMLRP\\" & appname & "\\"
 
         Dim HKCU As RegistryKey = Registry.CurrentUser
-        ' OpenSubKey does not create the key, so nothing is saved unless the subkey for appname
-        ' already exists.
-        objKey = HKCU.OpenSubKey(subkey, True)
+        ' CreateSubKey opens the subkey for appname for writing, creating it if it does not exist.
+        objKey = HKCU.CreateSubKey(subkey)
 
         Dim chars(connectiontkt.Length - 1) As Byte
         For index = 0 To connectiontkt.Length - 1
@@ -90,8 +93,11 @@ Public Class Common
             If Not (objKey Is Nothing) Then
                 ' Failures here, such as a missing subkey or one with child keys, are caught below
                 ' and ignored.
-                objKey.DeleteSubKey(appname)
-                objKey.Close()
+                Try
+                    objKey.DeleteSubKey(appname)
+                Finally
+                    objKey.Close()
+                End Try
             End If
 
         Catch ex As Exception
