@@ -49,7 +49,7 @@ Partial Public Class QBProvider
         End If
 
         If invoice.SalesTaxRef.ToString.Length > 0 Then
-            creditMemoAddRq.SalesTaxCodeRef.SetValue(invoice.SalesTaxRef)
+            creditMemoAddRq.SalesTaxCodeRef.FullName.SetValue(invoice.SalesTaxRef)
         End If
         Dim addrView As DataView
 
@@ -144,7 +144,7 @@ Partial Public Class QBProvider
                 requestMsgSet.Attributes.OnError = ENRqOnError.roeContinue
 
                 ' When the bank row has an AcctSoftID, the whole amount is applied to that
-                ' transaction. Otherwise the row's own AutoApply flag decides.
+                ' transaction. Otherwise the caller's flag or the row's own AutoApply flag decides.
                 BuildReceivePaymentRq(requestMsgSet, iBankTran, iMemo, iAutoApply)
                 log.Debug(requestMsgSet.ToXMLString)
 
@@ -287,9 +287,9 @@ Partial Public Class QBProvider
             appliedTo.TxnID.SetValue(iBankTran.AcctSoftID)
             appliedTo.PaymentAmount.SetValue(CDbl(iBankTran.Amount))
         Else
-            ' Only the row's AutoApply flag is read here. When it is not True the flag is left
-            ' out.
-            If iBankTran.AutoApply = True Then receivePaymentAdd.ORApplyPayment.IsAutoApply.SetValue(True)
+            ' Auto-apply is sent when the caller or the row's AutoApply flag asks for it. Otherwise
+            ' the flag is left out.
+            If iBankTran.AutoApply = True OrElse iAutoApply Then receivePaymentAdd.ORApplyPayment.IsAutoApply.SetValue(True)
         End If
 
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -345,7 +345,7 @@ Partial Public Class QBProvider
 
         ' The applied line points at InvoiceQBId, not at the payment's own TxnID set above, and
         ' applies the full TotalAmount to that invoice.
-        If Not String.IsNullOrEmpty(payment.AcctSoftID.ToString) Then
+        If Not String.IsNullOrEmpty(payment.InvoiceQBId.ToString) Then
             Dim appliedTo As IAppliedToTxnMod
             appliedTo = receivePaymentMod.AppliedToTxnModList.Append
             appliedTo.TxnID.SetValue(payment.InvoiceQBId)

@@ -460,10 +460,10 @@ Partial Public Class QBProvider
         ' sending false.
         If iIncludeVAT Then billAddRq.IsTaxIncluded.SetValue(True)
         If Not String.IsNullOrEmpty(iBill.SalesTaxRef) Then
-            billAddRq.SalesTaxCodeRef.SetValue(iBill.SalesTaxRef)
+            billAddRq.SalesTaxCodeRef.FullName.SetValue(iBill.SalesTaxRef)
         End If
         If Not String.IsNullOrEmpty(iBill.Terms) Then
-            billAddRq.TermsRef.SetValue(iBill.Terms)
+            billAddRq.TermsRef.FullName.SetValue(iBill.Terms)
         End If
         Dim expenselinead As QBFC13Lib.IExpenseLineAdd
         ' An ExpenseList of at most one character counts as no list, and the bill gets a single
@@ -601,10 +601,10 @@ Partial Public Class QBProvider
         End If
         If iIncludeVAT Then billAddRq.IsTaxIncluded.SetValue(True)
         If billrow.SalesTaxRef.ToString.Length > 0 Then
-            billAddRq.SalesTaxCodeRef.SetValue(billrow.SalesTaxRef)
+            billAddRq.SalesTaxCodeRef.FullName.SetValue(billrow.SalesTaxRef)
         End If
         If billrow.Terms.ToString.Length > 0 Then
-            billAddRq.TermsRef.SetValue(billrow.Terms)
+            billAddRq.TermsRef.FullName.SetValue(billrow.Terms)
         End If
         ' Lines are appended in table order. An empty table sends a bill with no expense lines.
         For LineCnt As Integer = 0 To expenselines.Count - 1

@@ -38,11 +38,9 @@ Partial Public Class QBProvider
         If iIncludeVAT Then oVendorCreditAdd.IsTaxIncluded.SetValue(True)
 
         If billrow.SalesTaxRef.ToString.Length > 0 Then
-            ' SalesTaxCodeRef and TermsRef are set directly with the row's value, not through
-            ' FullName as the vendor and account are.
-            oVendorCreditAdd.SalesTaxCodeRef.SetValue(billrow.SalesTaxRef)
+            oVendorCreditAdd.SalesTaxCodeRef.FullName.SetValue(billrow.SalesTaxRef)
         End If
-        If billrow.Terms.ToString.Length > 0 Then oVendorCreditAdd.TermsRef.SetValue(billrow.Terms)
+        If billrow.Terms.ToString.Length > 0 Then oVendorCreditAdd.TermsRef.FullName.SetValue(billrow.Terms)
 
         ' An empty expenselines still appends a credit with no expense lines.
         For lngCtr As Integer = 0 To expenselines.Count - 1

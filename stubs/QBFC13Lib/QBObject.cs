@@ -89,8 +89,7 @@ namespace QBFC13Lib
                     }
                     return Value(Node.Value, type);
                 case "SetValue":
-                    if (Face == typeof(IQBBaseRef)) Node.SetElementValue("FullName", args[0]);
-                    else if (Face == typeof(IQBTimeIntervalType))
+                    if (Face == typeof(IQBTimeIntervalType))
                         Node.Value = string.Format("{3}PT{0}H{1}M{2}S", args[0], args[1], args[2], (bool)args[3] ? "-" : "");
                     else Node.Value = Text(args[0]);
                     return null;
