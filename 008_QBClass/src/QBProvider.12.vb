@@ -75,16 +75,17 @@ Partial Public Class QBProvider
             End If
 
         Catch ex As Exception
-            ' Any failure, including a missing session, is only logged. The function then returns
-            ' Nothing instead of the table.
+            ' Any failure, including a missing session, is logged and then passed on to the
+            ' caller.
             log.Error("Error setting transaction clearing status. ", ex)
+            Throw
         End Try
     End Function
 
     ''' <summary>
     ''' Collects checks, bill payments by check and by credit card, and credit card charges into one
     ''' new table, in that order. Each type is a separate request: a non-zero status skips only that
-    ''' type, but an exception ends the method and it returns Nothing.
+    ''' type, but an exception ends the method and is passed on to the caller after logging.
     ''' </summary>
     Public Overrides Function GetPayments(ByVal startDate As Date, ByVal endDate As Date) As BankTransactionsDataTable
         log.Debug("Enter Get Payments")
@@ -253,6 +254,7 @@ Partial Public Class QBProvider
 
         Catch ex As Exception
             log.Error("Error Get Payments", ex)
+            Throw
         End Try
     End Function
 
@@ -455,6 +457,7 @@ Partial Public Class QBProvider
                             Catch ex As Exception
                                 billmemo = ""
                                 discription = ""
+                                beforeCredit = 0
                             End Try
 
                         End If
@@ -503,9 +506,9 @@ Partial Public Class QBProvider
                     ' was read, this equals the applied amount.
                     orginalamnt = Decimal.Add(Decimal.Parse(amountstr), totalamnt)
                     ' Each applied bill adds one record of "~"-separated fields, then "|", then
-                    ' the bill description. Readers of TranItems split records on "|" and fields
+                    ' the bill description, then "|". Readers of TranItems split records on "|" and fields
                     ' on "~", so neither character may appear inside a field value.
-                    tran.TranItems = tran.TranItems & "Date:" & date1 & "~InvoiceNbr:" & RefNum & "~AmountWithOutCredit:" & orginalamnt.ToString & "~Amount:" & amountstr & "~Type:BillPayment~TotalAmount: " & beforeCredit.ToString & "~Discount:" & discountstr & "~Memo:" & billmemo & "|" & discription
+                    tran.TranItems = tran.TranItems & "Date:" & date1 & "~InvoiceNbr:" & RefNum & "~AmountWithOutCredit:" & orginalamnt.ToString & "~Amount:" & amountstr & "~Type:BillPayment~TotalAmount: " & beforeCredit.ToString & "~Discount:" & discountstr & "~Memo:" & billmemo & "|" & discription & "|"
 
                 Next
                 If tran.TranItems.Length > 0 Then

@@ -419,8 +419,8 @@ Partial Public Class QBProvider
                     amountWithOutCredit = Decimal.Parse(appliedAmount) + creditAmount
                     ' Record layout:
                     ' "Date:~AmountWithOutCredit:~InvoiceNbr:~Amount:~Type:BillPayment~TotalAmount:~Discount:~Memo:<memo>|"
-                    ' followed directly by the bill description.
-                    tran.TranItems = tran.TranItems & "Date:" & appliedDate & "~AmountWithOutCredit:" & amountWithOutCredit.ToString() & "~InvoiceNbr:" & appliedRefNo & "~Amount:" & appliedAmount & "~Type:BillPayment~TotalAmount:" & billTotal.ToString() & "~Discount:" & appliedDiscount & "~Memo:" & billMemo & "|" & billDescription
+                    ' followed by the bill description and "|".
+                    tran.TranItems = tran.TranItems & "Date:" & appliedDate & "~AmountWithOutCredit:" & amountWithOutCredit.ToString() & "~InvoiceNbr:" & appliedRefNo & "~Amount:" & appliedAmount & "~Type:BillPayment~TotalAmount:" & billTotal.ToString() & "~Discount:" & appliedDiscount & "~Memo:" & billMemo & "|" & billDescription & "|"
                 Next
                 If tran.TranItems.Length > 0 Then
                     tran.TranItems = tran.TranItems.Substring(0, tran.TranItems.Length - 1)
