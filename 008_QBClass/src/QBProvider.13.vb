@@ -15,8 +15,7 @@ Partial Public Class QBProvider
     ''' <summary>
     ''' Looks for a check in QuickBooks on the row's date, bank account and payee whose amount is
     ''' the negation of the row's amount. Any exception, including the no-connection one thrown
-    ''' below, is logged and not rethrown, so the function then returns the default False and the
-    ''' check is treated as already existing.
+    ''' below, is logged and rethrown to the caller.
     ''' </summary>
     Public Overrides Function IsCheckNew(check As CommonTables.BankTransactionsRow) As Boolean
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
@@ -75,6 +74,7 @@ Partial Public Class QBProvider
             Return isnew
         Catch ex As Exception
             log.Error("Error Getting Check exists. ", ex)
+            Throw
 
         End Try
     End Function
@@ -333,7 +333,7 @@ Partial Public Class QBProvider
 
     ''' <summary>
     ''' Builds a customer balance detail report query. It requests Open Balance and Original Amount,
-    ''' which have no Case in ParseReportRet. The customer value is placed in the account filter.
+    ''' which have no Case in ParseReportRet. The customer value is placed in the entity filter.
     ''' </summary>
     Private Sub BuildCutomerDetailReportQueryRq(ByVal requestMsgSet As IMsgSetRequest, ByVal customer As String, ByVal startdate As Date, ByVal enddate As Date)
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
@@ -359,7 +359,7 @@ Partial Public Class QBProvider
             GeneralDetailReportQuery.IncludeColumnList.Add(ENIncludeColumn.icName)
             GeneralDetailReportQuery.IncludeColumnList.Add(ENIncludeColumn.icSplitAccount)
 
-            GeneralDetailReportQuery.ReportAccountFilter.ORReportAccountFilter.FullNameList.Add(customer)
+            GeneralDetailReportQuery.ReportEntityFilter.ORReportEntityFilter.FullNameList.Add(customer)
             GeneralDetailReportQuery.ORReportPeriod.ReportPeriod.FromReportDate.SetValue(startdate)
             GeneralDetailReportQuery.ORReportPeriod.ReportPeriod.ToReportDate.SetValue(enddate)
             log.Debug("Exit:" + MethodBase.GetCurrentMethod.Name)
@@ -507,13 +507,16 @@ Partial Public Class QBProvider
                                             ' "Payroll" with a trailing colon, and the colon is
                                             ' removed below. A value without "·" is kept as it is.
                                             Dim strSplitArray() As String = splitaccount.Split(CChar(":"))
+                                            splitaccount = ""
                                             For i As Integer = 0 To strSplitArray.Length - 1
-                                                If splitaccount.Contains("·") Then
-                                                    splitaccount = splitaccount.Split("·"c)(1).Trim & ":"
+                                                If strSplitArray(i).Contains("·") Then
+                                                    splitaccount &= strSplitArray(i).Split("·"c)(1).Trim & ":"
+                                                Else
+                                                    splitaccount &= strSplitArray(i) & ":"
                                                 End If
                                             Next
-                                            ' This strips the colon appended above, and also a
-                                            ' trailing colon on any other value.
+                                            ' This strips the colon appended after the last
+                                            ' segment above.
                                             If splitaccount.EndsWith(":") Then
                                                 splitaccount = splitaccount.Substring(0, splitaccount.Length - 1)
                                             End If

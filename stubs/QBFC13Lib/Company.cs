@@ -408,7 +408,7 @@ namespace QBFC13Lib
         }
 
         /// <summary>
-        /// A transaction detail report: one row for each transaction that uses the accounts named, within
+        /// A transaction detail report: one row for each transaction that uses the accounts or names given, within
         /// the period, with the columns asked for.
         /// </summary>
         XElement Report(XElement rq)
@@ -419,7 +419,7 @@ namespace QBFC13Lib
             var to = Field(rq.Descendants("ReportPeriod").FirstOrDefault(), "ToReportDate");
             var types = rq.Descendants("TxnTypeFilterList").Elements().Select(e => e.Value).ToList();
             var rows = new XElement("ORReportDataList");
-            foreach (var t in root.Elements().Where(e => e.Element("TxnID") != null && Passes(e, rq.Element("ReportAccountFilter") ?? new XElement("X"))))
+            foreach (var t in root.Elements().Where(e => e.Element("TxnID") != null && Passes(e, rq.Element("ReportAccountFilter") ?? new XElement("X")) && Passes(e, rq.Element("ReportEntityFilter") ?? new XElement("X"))))
             {
                 var date = Field(t, "TxnDate");
                 var type = t.Name.LocalName.Replace("Ret", "");

@@ -660,6 +660,7 @@ namespace QBFC13Lib
         IQBENGeneralDetailReportTypeType GeneralDetailReportType { get; }
         IENIncludeColumnList IncludeColumnList { get; }
         IReportAccountFilter ReportAccountFilter { get; }
+        IReportEntityFilter ReportEntityFilter { get; }
         IORReportPeriod ORReportPeriod { get; }
         IReportTxnTypeFilter ReportTxnTypeFilter { get; }
     }
@@ -1040,6 +1041,7 @@ namespace QBFC13Lib
     public interface IORNameFilter : IQBBase { INameRangeFilter NameRangeFilter { get; } }
     public interface IORRefNumberFilter : IQBBase { IRefNumberFilter RefNumberFilter { get; } }
     public interface IORReportAccountFilter : IQBBase { IBSTRList FullNameList { get; } }
+    public interface IORReportEntityFilter : IQBBase { IBSTRList FullNameList { get; } }
     public interface IORReportData : IQBBase { IDataRow DataRow { get; } }
     public interface IORReportDataList : IQBBase { int Count { get; } IORReportData GetAt(int index); }
     public interface IORReportPeriod : IQBBase { IReportPeriod ReportPeriod { get; } }
@@ -1281,6 +1283,7 @@ namespace QBFC13Lib
         IQBStringType RefNumber { get; }
     }
     public interface IReportAccountFilter : IQBBase { IORReportAccountFilter ORReportAccountFilter { get; } }
+    public interface IReportEntityFilter : IQBBase { IORReportEntityFilter ORReportEntityFilter { get; } }
     public interface IReportData : IQBBase { IORReportDataList ORReportDataList { get; } }
     public interface IReportPeriod : IQBBase { IQBDateType FromReportDate { get; } IQBDateType ToReportDate { get; } }
     public interface IReportRet : IQBBase
