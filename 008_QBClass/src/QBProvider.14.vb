@@ -272,7 +272,7 @@ Partial Public Class QBProvider
                     ' "|".
                     tran.TranItems = tran.TranItems & "~ExpenseMemo:" & lineMemo & "~Date:" & tran.TranDate.ToShortDateString() & "~Amount:" & lineAmount & "~Type:Check|"
                 Next
-                If tran.TranItems.Length > 0 Then
+                If tran.TranItems.Length > 0 AndAlso iCheckRet.ORItemLineRetList Is Nothing Then
                     tran.TranItems = tran.TranItems.Substring(0, tran.TranItems.Length - 1)
                 End If
             End If
@@ -297,7 +297,7 @@ Partial Public Class QBProvider
                     End If
                     If itemDesc.Length = 0 Then itemDesc = itemName
                     If Not iCheckRet.ORItemLineRetList.GetAt(itemIndex).ItemLineRet.Quantity Is Nothing Then
-                        itemQuantity = String.Format("~Quantity:{0}", "1")
+                        itemQuantity = String.Format("~Quantity:{0}", iCheckRet.ORItemLineRetList.GetAt(itemIndex).ItemLineRet.Quantity.GetValue())
                     Else
                         itemQuantity = ""
                     End If
@@ -361,6 +361,7 @@ Partial Public Class QBProvider
                 Dim billsTable As New BillsDataTable
                 For appliedIndex As Integer = 0 To creditCardRet.AppliedToTxnRetList.Count - 1
                     appliedItem = ""
+                    creditAmount = 0D
                     Dim amountWithOutCredit As Decimal
                     If Not creditCardRet.AppliedToTxnRetList.GetAt(appliedIndex).TxnID Is Nothing Then
                         billTxnID = creditCardRet.AppliedToTxnRetList.GetAt(appliedIndex).TxnID.GetValue()
