@@ -292,7 +292,7 @@ Partial Public Class QBProvider
                         ' "Undeposited Funds", and the TXNID is kept only as that line's memo. The
                         ' row's Account, CustomerJob and TranClass are ignored. The name must
                         ' match an account in the company file exactly.
-                        If ds.Tables(0).Rows(i)("TXNID") <> Nothing Then
+                        If ds.Tables(0).Columns.Contains("TXNID") AndAlso ds.Tables(0).Rows(i)("TXNID").ToString.Length > 0 Then
                             AcctDetailRow.AccountRef = "Undeposited Funds"
                             AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Amount"))
                             If Not String.IsNullOrEmpty(AcctName) Then
@@ -307,15 +307,15 @@ Partial Public Class QBProvider
                             If Not String.IsNullOrEmpty(AcctName) Then
                                 AcctDetailRow.AccountRef = AcctName
                             End If
-                            AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("CustomerJob"))
+                            AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("CustomerJob").ToString)
                             If Not String.IsNullOrEmpty(AcctName) Then
                                 AcctDetailRow.CustomerRef = AcctName
                             End If
-                            AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Amount"))
+                            AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Amount").ToString)
                             If Not String.IsNullOrEmpty(AcctName) Then
                                 AcctDetailRow.CreditAmount = Decimal.Parse(AcctName)
                             End If
-                            AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Memo"))
+                            AcctName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Memo").ToString)
                             If Not String.IsNullOrEmpty(AcctName) Then
                                 AcctDetailRow.Memo = AcctName
                             End If
@@ -409,7 +409,7 @@ Partial Public Class QBProvider
                     ' A row with a TXNID becomes a payment line that points at that existing
                     ' transaction. Only TXNID is read from it, and no DepositInfo fields are set
                     ' on the same line.
-                    If ds.Tables(0).Rows(i)("TXNID") <> Nothing Then
+                    If ds.Tables(0).Columns.Contains("TXNID") AndAlso ds.Tables(0).Rows(i)("TXNID").ToString.Length > 0 Then
                         ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("TXNID"))
                         DepositLineAdd.ORDepositLineAdd.PaymentLine.PaymentTxnID.SetValue(ItemName)
                     Else
@@ -417,17 +417,17 @@ Partial Public Class QBProvider
                         If Not String.IsNullOrEmpty(ItemName) Then
                             DepositLineAdd.ORDepositLineAdd.DepositInfo.AccountRef.FullName.SetValue(ItemName)
                         End If
-                        ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("CustomerJob"))
+                        ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("CustomerJob").ToString)
                         If Not String.IsNullOrEmpty(ItemName) Then
                             DepositLineAdd.ORDepositLineAdd.DepositInfo.EntityRef.FullName.SetValue(ItemName)
                         End If
-                        ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Amount"))
+                        ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Amount").ToString)
                         If Not String.IsNullOrEmpty(ItemName) Then
                             ' The decoded string is passed to SetValue and converted implicitly,
                             ' so it must be a valid number.
                             DepositLineAdd.ORDepositLineAdd.DepositInfo.Amount.SetValue(ItemName)
                         End If
-                        ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Memo"))
+                        ItemName = System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(i)("Memo").ToString)
                         If Not String.IsNullOrEmpty(ItemName) Then
                             DepositLineAdd.ORDepositLineAdd.DepositInfo.Memo.SetValue(ItemName)
                         End If
@@ -596,7 +596,7 @@ Partial Public Class QBProvider
 
             ' Unlike the credit-card version, the AP account here is set only when the first row
             ' has one.
-            If Not String.IsNullOrEmpty(ds.Tables(0).Rows(0)("APACCOUNT")) Then
+            If Not String.IsNullOrEmpty(ds.Tables(0).Rows(0)("APACCOUNT").ToString) Then
                 BillPaymentCheckAdd.APAccountRef.FullName.SetValue(System.Xml.XmlConvert.DecodeName(ds.Tables(0).Rows(0)("APACCOUNT")))
             End If
 
