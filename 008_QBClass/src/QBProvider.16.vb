@@ -171,10 +171,9 @@ Partial Public Class QBProvider
                                     BankTransRow = CCTrans.NewBankTransactionsRow
                                     ParseCCChargeRet(CCChargeRetList.GetAt(i), BankTransRow)
                                     ' Online queries carry no account filter, so rows are filtered
-                                    ' here. This is a substring match, so an account name "Visa"
-                                    ' also keeps rows for "Visa Gold".
+                                    ' here. The account name must match exactly.
                                     If QBVersion.Equals("QuickBooks Online Edition") Then
-                                        If BankTransRow.BankAcct.Contains(iAcctName) Then
+                                        If BankTransRow.BankAcct.Equals(iAcctName) Then
                                             CCTrans.AddBankTransactionsRow(BankTransRow)
                                         End If
                                     Else
@@ -470,7 +469,7 @@ Partial Public Class QBProvider
                 If xmlTranDS.Tables(0).Rows(iRow).Item("Account") IsNot Nothing Then
                     ' A row with an empty Account falls through to the ItemRef branch, so each XML
                     ' row becomes either an expense line or an item line.
-                    If Not String.IsNullOrEmpty(CStr(xmlTranDS.Tables(0).Rows(iRow).Item("Account"))) Then
+                    If Not String.IsNullOrEmpty(xmlTranDS.Tables(0).Rows(iRow).Item("Account").ToString) Then
 
                         iExpenseLineAdd = iCChargeAdd.ExpenseLineAddList.Append
                         ' Names were stored XML-encoded, so DecodeName restores them. For example
