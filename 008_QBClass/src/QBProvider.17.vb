@@ -555,7 +555,7 @@ Partial Public Class QBProvider
         responseList = responseMsgSet.ResponseList
         If responseList Is Nothing Then Exit Sub
         If responseList.GetAt(0).StatusCode = 0 Then
-            lBankTran.Item("Status") = "Marked As Cleared"
+            lBankTran.Item("Status") = "Imported"
         Else
             lBankTran.Item("Status") = responseList.GetAt(0).StatusMessage
         End If
