@@ -171,6 +171,7 @@ Partial Public Class QBProvider
                 iVendor.ListID = VendorRet.ListID.GetValue()
                 iVendor.EditSequence = VendorRet.EditSequence.GetValue()
                 iVendor.DisplayName = CreateDisplayName(iVendor.Name, iVendor.SubLevel, "Vendor")
+                retval = True
 
 
             Else
@@ -453,7 +454,6 @@ Partial Public Class QBProvider
             If Not String.IsNullOrEmpty(vendor.BillCity) Then VendorMod.VendorAddress.City.SetValue(vendor.BillCity)
             If Not String.IsNullOrEmpty(vendor.BillState) Then VendorMod.VendorAddress.State.SetValue(vendor.BillState)
             If Not String.IsNullOrEmpty(vendor.BillPostalCode) Then VendorMod.VendorAddress.PostalCode.SetValue(vendor.BillPostalCode)
-            VendorMod.VendorAddress.PostalCode.SetValue(vendor.BillPostalCode)
 
             ' Unlike the other fields, an empty Country is sent as an explicit empty value. Any
             ' other empty field is left out of the request, so QuickBooks keeps what it already
@@ -527,7 +527,7 @@ Partial Public Class QBProvider
                 SetDataExtension(requestMsgSet2, ENAssignToObject.atoVendor, "PaymentInstructions",
                     vendor.PaymentInstructions, vendor.FullName)
 
-                log.Debug(requestMsgSet.ToXMLString())
+                log.Debug(requestMsgSet2.ToXMLString())
                 responseMsgSet = QBSessionMgr.DoRequests(requestMsgSet2)
                 ' Returning here leaves the vendor modify applied and EditSequence already
                 ' refreshed, even though no custom field result was checked.
@@ -544,8 +544,8 @@ Partial Public Class QBProvider
                     retval = (response.StatusCode = 0)
                     ' Failures that say the attribute already exists, is already in use or cannot
                     ' be found are treated as harmless. Any other failure shows a message box and
-                    ' stops checking the rest. retval holds the status of the last response looked
-                    ' at, so it is False only when the loop exits on a real failure.
+                    ' stops checking the rest. retval is set back to True after each accepted
+                    ' response, so it is False only when the loop exits on a real failure.
                     If Not retval And Not (response.StatusMessage.Contains("Attribute with specified name already exists") Or
                             response.StatusMessage.Contains("element is already in use") Or
                             response.StatusMessage.Contains("Attribute with specified name cannot be found")) Then
@@ -553,6 +553,7 @@ Partial Public Class QBProvider
                             $"Error updating vendor, {vendor.Name}, Setting the following element: {response.StatusMessage}")
                         Exit For
                     End If
+                    retval = True
                 Next
 
             Else

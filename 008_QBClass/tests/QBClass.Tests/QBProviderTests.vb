@@ -48,4 +48,15 @@ Public Class QBProviderTests
         Assert.Equal(New Date(2024, 4, 14), CDate(back.DateDue))
         Assert.Empty(If(provider.GetBills("RefNoOnly", "INV-0000"), New CommonTables.BillsDataTable))
     End Sub
+
+    <Fact>
+    Public Sub AddVendor_ReportsItsSuccess_AndKeepsTheNewListID()
+        Dim vendors As New CommonTables.VendorsDataTable
+        Dim vendor = vendors.NewVendorsRow()
+        vendor.Name = "Harbor Freight"
+        vendors.AddVendorsRow(vendor)
+
+        Assert.True(provider.AddVendor(vendor))
+        Assert.NotEmpty(vendor.ListID)
+    End Sub
 End Class
