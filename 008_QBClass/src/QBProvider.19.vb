@@ -470,8 +470,7 @@ Partial Public Class QBProvider
         timeTrackingQuery.ORTimeTrackingTxnQuery.TimeTrackingTxnFilter.TimeTrackingEntityFilter.ORTimeTrackingEntityFilter.FullNameList.Add(row("Employee").ToString)
 
 
-        ' Any failure from here on ends the search silently and returns the flag as it stands. No
-        ' exception reaches the caller.
+        ' Any failure from here on is logged and passed on to the caller.
         Try
             responseMsgSet = QBSessionMgr.DoRequests(requestMsgSet)
             If Not responseMsgSet Is Nothing Then
@@ -520,6 +519,7 @@ Partial Public Class QBProvider
                                     If row.Table.Columns.Contains("PayrollItem") AndAlso _
                                         Not String.IsNullOrEmpty(row("PayrollItem").ToString) Then
                                         bHasTimeEntry = ((New TimeSpan(iHours, iMinutes, iSeconds) = ImportTimeSpan) AndAlso
+                                                        timetrackingret.PayrollItemWageRef IsNot Nothing AndAlso
                                                         row("PayrollItem").ToString.Equals(timetrackingret.
                                                         PayrollItemWageRef.FullName.GetValue))
                                     Else
@@ -531,6 +531,7 @@ Partial Public Class QBProvider
                                     If row.Table.Columns.Contains("CustomerJobs") AndAlso _
                                         Not String.IsNullOrEmpty(row("CustomerJobs").ToString) Then
                                         bHasTimeEntry = bHasTimeEntry AndAlso
+                                                        timetrackingret.CustomerRef IsNot Nothing AndAlso
                                                         row("CustomerJobs").ToString.Equals(timetrackingret.CustomerRef.FullName.GetValue)
                                     End If
                                     ' The first matching entry ends the scan. A non-matching entry
@@ -548,6 +549,8 @@ Partial Public Class QBProvider
                 End If
             End If
         Catch ex As Exception
+            log.Error(System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
+            Throw
         End Try
 
         Return bHasTimeEntry
