@@ -676,6 +676,9 @@ Partial Public Class QBProvider
                         Try
                             VendorRet = VendorRetList.GetAt(x)
                             Name = VendorRet.Name.GetValue
+                            ' The name range is inclusive, so a later block repeats the last
+                            ' name of the block before.
+                            If x = 0 AndAlso VendorTable.Count > 0 AndAlso Name = LastVendorName Then Continue For
                             If VendorRet.AccountNumber Is Nothing Then
                                 AccountNumber = ""
                             Else

@@ -23,6 +23,7 @@ Partial Public Class QBProvider
             ' Paging starts at "!" so that the first name range covers ordinary names. Each
             ' batch then starts from the last name read.
             Dim fromName As String = "!"
+            Dim lastNameRead As String = Nothing
             Dim maxReturn = 99999
             Dim id As Integer = 1
             ' The QBOE cap of 1000 is lower than the 99999 used otherwise.
@@ -119,6 +120,11 @@ Partial Public Class QBProvider
                         Try
                             Dim vendorRet = vendorRetList.GetAt(vendorCounter)
                             Dim vendorName As String = vendorRet.Name.GetValue
+                            ' The name range is inclusive, so a new batch repeats the last
+                            ' name of the previous batch.
+                            If lastNameRead IsNot Nothing AndAlso vendorName = lastNameRead Then
+                                Continue For
+                            End If
                             Dim vendorAccountNumber As String
                             ' A missing account number becomes an empty string so that the
                             ' column is never null.
@@ -145,6 +151,7 @@ Partial Public Class QBProvider
                             ' A row that fails later in this block still moves the paging
                             ' point.
                             fromName = vendorName
+                            lastNameRead = vendorName
                             Dim vendorsrw As VendorsRow
                             vendorsrw = vendorList.NewVendorsRow
                             ' FullName and Name hold the same value, and SubLevel is always 0,

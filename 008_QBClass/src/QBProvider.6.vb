@@ -334,6 +334,9 @@ Partial Public Class QBProvider
                         Dim strAcctnum As String
 
                         Try
+                            ' The name range is inclusive, so a later page repeats the last
+                            ' name of the page before.
+                            If lngCtr = 0 AndAlso oDTCustomers.Count > 0 AndAlso oICustomerRet.Name.GetValue() = strLastName Then Continue For
                             ' Only top-level entries (Sublevel 0) become rows, so jobs are left
                             ' out here. GetCustomerJobs keeps every level.
                             If oICustomerRetList.GetAt(lngCtr).Sublevel.GetValue() = 0 Then
