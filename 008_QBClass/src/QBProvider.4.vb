@@ -144,6 +144,7 @@ Partial Public Class QBProvider
                 othernamequery = msgsetrequest.AppendOtherNameQueryRq
                 ' Return only non subchildren
                 othernamequery.OwnerIDList.Add("0")
+                othernamequery.ORListQuery.ListFilter.ActiveStatus.SetValue(QBFC13Lib.ENActiveStatus.asActiveOnly)
                 log.Debug(msgsetrequest.ToXMLString)
                 response = QBSessionMgr.DoRequests(msgsetrequest)
                 propResponse = response.ResponseList.GetAt(1)
@@ -830,6 +831,7 @@ Partial Public Class QBProvider
                                     linkedtxnnum = returneditems.Item(0).RefNo
                                 Else
                                     linkedtxnmemo = ""
+                                    linkedtxnnum = refnumber
                                 End If
                                 ' Each vendor credit adds one "|"-ended entry; a bill with ref
                                 ' "A100" and one credit "VC7" for -25.00 gives
