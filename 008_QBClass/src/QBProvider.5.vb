@@ -501,8 +501,8 @@ Partial Public Class QBProvider
                 If Not aDS.Tables(0).Rows(LineCnt).Item("Customer") Is Nothing Then
                     If aDS.Tables(0).Rows(LineCnt).Item("Customer").ToString.Length > 0 Then
                         expenselinead.CustomerRef.FullName.SetValue(XmlConvert.DecodeName(aDS.Tables(0).Rows(LineCnt).Item("Customer")))
-                        If Not aDS.Tables(0).Rows(LineCnt).Item("Customer") Is Nothing Then
-                            If aDS.Tables(0).Rows(LineCnt).Item("Customer").ToString = "True" Then
+                        If aDS.Tables(0).Columns.Contains("Billable") Then
+                            If aDS.Tables(0).Rows(LineCnt).Item("Billable").ToString = "True" Then
                                 expenselinead.BillableStatus.SetValue(QBFC13Lib.ENBillableStatus.bsBillable)
                             End If
                         End If
