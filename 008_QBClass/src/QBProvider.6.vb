@@ -520,15 +520,15 @@ Partial Public Class QBProvider
 
                         ' Extensions become XML-like text inside a DataExtensions element, one
                         ' element per extension named by its DataExtName. Name "Region" with value
-                        ' "West" gives "<Region>West</Region>". Names and values are inserted as
-                        ' they are, without escaping.
+                        ' "West" gives "<Region>West</Region>". Values are XML-escaped, and names
+                        ' are inserted as they are.
                         If Not oICustomerRet.DataExtRetList Is Nothing Then
                             oCustomerRow.DataExtensions &= "<DataExtensions>" & vbCrLf
                             For lngDataExtCtr As Integer = 0 To oICustomerRet.DataExtRetList.Count - 1
                                 Dim oDataExtRet As IDataExtRet = oICustomerRet.DataExtRetList.GetAt(lngDataExtCtr)
                                 If Not oDataExtRet.DataExtValue Is Nothing Then
                                     oCustomerRow.DataExtensions &= "<" & oDataExtRet.DataExtName.GetValue & ">" _
-                                        & oDataExtRet.DataExtValue.GetValue.ToString &
+                                        & System.Security.SecurityElement.Escape(oDataExtRet.DataExtValue.GetValue.ToString) &
                                         "</" & oDataExtRet.DataExtName.GetValue & ">" & vbCrLf
                                 End If
                             Next
