@@ -477,11 +477,12 @@ Partial Public Class QBProvider
 
                         dFltAmtDue = CDec(InvRet.CreditRemaining.GetValue)
                         dFltAmtOrig = CDec(InvRet.TotalAmount.GetValue)
-                        dfltAmtApplied = dFltAmtDue - dFltAmtOrig
+                        dfltAmtApplied = dFltAmtOrig - dFltAmtDue
 
                         'Add row to DataTable
-                        invad.OrigAmt = dfltAmtApplied
-                        invad.AppliedAmt = dFltAmtOrig.ToString
+                        invad.DueAmt = dFltAmtDue
+                        invad.OrigAmt = dFltAmtOrig
+                        invad.AppliedAmt = dfltAmtApplied.ToString
 
                         retDataTable.AddInvoiceRow(invad)
                         ' Setting Status and TranType after AddInvoiceRow still changes the row,
