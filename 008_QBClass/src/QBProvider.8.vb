@@ -49,6 +49,8 @@ Partial Public Class QBProvider
             creditQ.IncludeRetElementList.Add("DueDate")
             creditQ.IncludeRetElementList.Add("ShipMethodRef")
             creditQ.IncludeRetElementList.Add("TxnID")
+            creditQ.IncludeRetElementList.Add("RefNumber")
+            creditQ.IncludeRetElementList.Add("PONumber")
 
             ' A repeated date key overwrites the earlier value, while name and reference keys
             ' accumulate.
@@ -531,9 +533,9 @@ Partial Public Class QBProvider
                             End If
 
                             If invinfo.ORInvoiceLineRetList.GetAt(lineitem).InvoiceLineRet.ItemRef IsNot Nothing Then
-                                ' Reads the invoice DueDate without a null check. An invoice with
-                                ' item lines, sales tax or shipping but no due date throws here.
-                                lineTxnDate = "~Date:" & invinfo.DueDate.GetValue.ToShortDateString
+                                ' Uses TranDate, which holds the due date when one exists and the
+                                ' transaction date otherwise.
+                                lineTxnDate = "~Date:" & newrow.TranDate.ToShortDateString
                             Else
                                 lineTxnDate = ""
                             End If
@@ -544,11 +546,11 @@ Partial Public Class QBProvider
                 End If
                 If invinfo.SalesTaxTotal IsNot Nothing Then
                     'build up tranitem string
-                    newrow.TranItems = newrow.TranItems & "Type:" & "LineItem" & "~Memo:" & "Sales Tax" & "~Amount:" & invinfo.SalesTaxTotal.GetAsString & "~Date:" & invinfo.DueDate.GetValue.ToShortDateString & "|"
+                    newrow.TranItems = newrow.TranItems & "Type:" & "LineItem" & "~Memo:" & "Sales Tax" & "~Amount:" & invinfo.SalesTaxTotal.GetAsString & "~Date:" & newrow.TranDate.ToShortDateString & "|"
                 End If
                 If invinfo.ShippingLineRet IsNot Nothing Then
                     'build up tranitem string
-                    newrow.TranItems = newrow.TranItems + "Type:" + "LineItem" + "~Memo:" + "Shipping" + "~Amount:" + invinfo.ShippingLineRet.ORSalesTaxLineRet.Amount.GetAsString + "~Date:" + invinfo.DueDate.GetValue.ToShortDateString + "|"
+                    newrow.TranItems = newrow.TranItems + "Type:" + "LineItem" + "~Memo:" + "Shipping" + "~Amount:" + invinfo.ShippingLineRet.ORSalesTaxLineRet.Amount.GetAsString + "~Date:" + newrow.TranDate.ToShortDateString + "|"
                 End If
                 ' Drops the final "|" so entries are separated, not terminated. For example,
                 ' "a|b|" becomes "a|b".
