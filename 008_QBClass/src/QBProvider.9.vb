@@ -38,7 +38,7 @@ Partial Public Class QBProvider
             ' not listed here comes back as Nothing.
             InvoiceQueryRq.IncludeRetElementList.Add("CustomerRef")
             InvoiceQueryRq.IncludeRetElementList.Add("ClassRef")
-            InvoiceQueryRq.IncludeRetElementList.Add("ARAccount")
+            InvoiceQueryRq.IncludeRetElementList.Add("ARAccountRef")
             InvoiceQueryRq.IncludeRetElementList.Add("TxnDate")
             InvoiceQueryRq.IncludeRetElementList.Add("PONumber")
             InvoiceQueryRq.IncludeRetElementList.Add("Memo")
@@ -48,6 +48,7 @@ Partial Public Class QBProvider
             InvoiceQueryRq.IncludeRetElementList.Add("AppliedAmount")
             InvoiceQueryRq.IncludeRetElementList.Add("ShipMethodRef")
             InvoiceQueryRq.IncludeRetElementList.Add("TxnID")
+            InvoiceQueryRq.IncludeRetElementList.Add("RefNumber")
             If filter.Equals("Customer") Then
                 ' FullNameWithChildren includes sub-customers, so a parent name also returns its
                 ' jobs' invoices.
@@ -109,7 +110,7 @@ Partial Public Class QBProvider
 
                 overdueamount = tmpInvoice.BalanceRemaining.GetValue
                 tmpInvoiceRow.AppliedAmt = tmpInvoice.AppliedAmount.GetValue
-                tmpInvoiceRow.OrigAmt = overdueamount - Discount
+                tmpInvoiceRow.OrigAmt = overdueamount - Decimal.Parse(tmpInvoiceRow.AppliedAmt)
                 tmpInvoiceRow.DueAmt = overdueamount
                 If (tmpInvoice.Memo IsNot Nothing) Then
                     tmpInvoiceRow.Memo = tmpInvoice.Memo.GetValue
@@ -273,9 +274,10 @@ Partial Public Class QBProvider
             InvoiceQueryRq.IncludeLineItems.SetValue(False)
             InvoiceQueryRq.IncludeLinkedTxns.SetValue(False)
 
+            InvoiceQueryRq.IncludeRetElementList.Add("TxnID")
             InvoiceQueryRq.IncludeRetElementList.Add("CustomerRef")
             InvoiceQueryRq.IncludeRetElementList.Add("ClassRef")
-            InvoiceQueryRq.IncludeRetElementList.Add("ARAccount")
+            InvoiceQueryRq.IncludeRetElementList.Add("ARAccountRef")
             InvoiceQueryRq.IncludeRetElementList.Add("TxnDate")
             InvoiceQueryRq.IncludeRetElementList.Add("PONumber")
             InvoiceQueryRq.IncludeRetElementList.Add("Memo")
@@ -327,7 +329,8 @@ Partial Public Class QBProvider
 
                 overdueamount = tmpInvoice.BalanceRemaining.GetValue
                 tmpInvoiceRow.AppliedAmt = tmpInvoice.AppliedAmount.GetValue
-                tmpInvoiceRow.OrigAmt = overdueamount - Discount
+                tmpInvoiceRow.OrigAmt = overdueamount - Decimal.Parse(tmpInvoiceRow.AppliedAmt)
+                tmpInvoiceRow.DueAmt = overdueamount
                 If (tmpInvoice.Memo IsNot Nothing) Then
                     tmpInvoiceRow.Memo = tmpInvoice.Memo.GetValue
                 End If
@@ -477,7 +480,7 @@ Partial Public Class QBProvider
             Next x
             Return tmpInvoiceTable
         Catch ex As Exception
-            log.Error("Error getting invoices for " + filters(0) + "value of :" + filtervalues(0), ex)
+            log.Error("Error getting invoices for " + String.Join(",", filters) + "value of :" + String.Join(",", filtervalues), ex)
             Throw ex
         End Try
     End Function
