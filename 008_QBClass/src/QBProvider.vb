@@ -105,7 +105,21 @@ Partial Public Class QBProvider
 
         ' This overload begins a session and sets QBXMLVersion, so the log line below reads the
         ' cached value.
-        ConnectToQB(iApplicationName)
+        Try
+            ConnectToQB(iApplicationName)
+        Catch
+            If QBSessionMgr IsNot Nothing Then
+                Try
+                    QBSessionMgr.EndSession()
+                Catch endEx As System.Exception
+                End Try
+                Try
+                    QBSessionMgr.CloseConnection()
+                Catch closeEx As System.Exception
+                End Try
+            End If
+            Throw
+        End Try
 
         log.Info("QBXMLVersion:  " & QBXMLVersion)
         log.Debug("Exit:" & MethodBase.GetCurrentMethod.Name)
@@ -467,6 +481,7 @@ errorhandler:
 
         log.Info("QBXMLVersion:  " & QBXMLVersion)
 
+        On Error GoTo 0
         If QBXMLVersion = "2" Then
             Throw New AcctingBaseClass.AcctSoftCommon.InvalidAcctSoftVersion
         End If
@@ -539,10 +554,10 @@ errorhandler:
             If exc.Message.Contains("EndSession") Then
                 QBSessionMgr.EndSession()
                 QBSessionMgr.BeginSession("", ENOpenMode.omDontCare)
+            Else
+                log.Error("Begin Session Failed", exc)
+                Throw exc
             End If
-
-            log.Error("Begin Session Failed", exc)
-            Throw exc
         End Try
 
         ' Refreshed because the file now open may offer different qbXML versions than before.
@@ -606,9 +621,16 @@ errorhandler:
                     log.Error("Error starting QuickBooks with company file:  " & filename, exc)
                 End If
 
-                ' This call has no Try of its own. If it fails, the retry below is skipped and the
-                ' error is rethrown.
-                QBSessionMgr.EndSession()
+                ' A failure here is ignored, since there may be no session to end. The old
+                ' connection is closed before a new one replaces it.
+                Try
+                    QBSessionMgr.EndSession()
+                Catch endEx As System.Exception
+                End Try
+                Try
+                    QBSessionMgr.CloseConnection()
+                Catch closeEx As System.Exception
+                End Try
 
                 'QB needs to start in unattended mode then it will start
                 'after the first session begins and ends it can be connected to via 
@@ -653,6 +675,7 @@ errorhandler:
         End Try
 
         Try
+            QBConnected = False
             DisconnectFromQB()
             ConnectToQbWithUI(ApplicationName, Common.AttendedMode.Unattended)
 
@@ -672,7 +695,10 @@ errorhandler:
                     MsgBox(exc.Message)
                 End If
 
-                QBSessionMgr.EndSession()
+                Try
+                    QBSessionMgr.EndSession()
+                Catch endEx As System.Exception
+                End Try
 
                 'Application will try to open QB via a unattended mode and if an error occurs q close will be
                 'issued to make sure QB is closed.
@@ -787,6 +813,7 @@ errorhandler:
     End Function
 
     Dim QBTranTypes As ArrayList
+    Dim QBCCTranTypes As ArrayList
     Private AppName As String
     ''' <summary>
     ''' QBCountryCode never holds "SA", because the constructors map it to "UK", so this test reads
@@ -822,13 +849,13 @@ errorhandler:
 
     Public Overrides Function GetCCTransTypes() As ArrayList
 
-        If QBTranTypes Is Nothing Then
-            QBTranTypes = New ArrayList
-            QBTranTypes.Add("CC")
-            QBTranTypes.Add("CC Credit")
-            QBTranTypes.Add("Bill Payment-CC")
+        If QBCCTranTypes Is Nothing Then
+            QBCCTranTypes = New ArrayList
+            QBCCTranTypes.Add("CC")
+            QBCCTranTypes.Add("CC Credit")
+            QBCCTranTypes.Add("Bill Payment-CC")
         End If
-        Return QBTranTypes
+        Return QBCCTranTypes
     End Function
 
     ''' <summary>
