@@ -108,16 +108,11 @@ Partial Public Class QBProvider
         Try
             ConnectToQB(iApplicationName)
         Catch
-            If QBSessionMgr IsNot Nothing Then
-                Try
-                    QBSessionMgr.EndSession()
-                Catch endEx As System.Exception
-                End Try
-                Try
-                    QBSessionMgr.CloseConnection()
-                Catch closeEx As System.Exception
-                End Try
-            End If
+            ' The connection opened so far is closed, and any failure there is ignored.
+            Try
+                DisconnectFromQB()
+            Catch disconnectEx As System.Exception
+            End Try
             Throw
         End Try
 
