@@ -76,7 +76,6 @@ Partial Public Class QBProvider
             Dim x As Integer = 0
             Dim tmpInvoice As IInvoiceRet
             Dim overdueamount As Decimal
-            Dim Discount As Decimal
 
             For x = 0 To qbmInvoiceRetList.Count - 1
 
@@ -302,7 +301,6 @@ Partial Public Class QBProvider
             Dim x As Integer = 0
             Dim tmpInvoice As IInvoiceRet
             Dim overdueamount As Decimal
-            Dim Discount As Decimal
 
             For x = 0 To qbmInvoiceRetList.Count - 1
                 tmpInvoice = qbmInvoiceRetList.GetAt(x)

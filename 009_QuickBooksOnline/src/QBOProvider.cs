@@ -457,7 +457,7 @@ namespace QuickBooksOnline
         private const string ADDCUSTOMERCREDIT = "{2}/{0}/creditmemo?RequestID={1}";
 
         /// <summary>
-        /// STARTPOSITION is fixed at 1, so this returns a single page of at most 1000 bills. The
+        /// {3} is the STARTPOSITION the caller passes, and each call returns at most 1000 bills. The
         /// vendor credit query below works the same way.
         /// </summary>
         private const string BILLQUERY = "{2}/{0}/query?query=select  * from bill where {1} STARTPOSITION {3} MAXRESULTS 1000";
@@ -547,7 +547,6 @@ namespace QuickBooksOnline
                         }
                     }
 
-                    IOAuthSession session = CreateSession();
                     this.QBOSession.AccessToken = GetAuthorizeToken();
                 }
             }
