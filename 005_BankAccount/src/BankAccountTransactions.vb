@@ -166,7 +166,6 @@ Public Class BankAccountTransactions
                             ' Credit card files are parsed whole, with no account selection.
                             BankAccount.QFX._ParseCCQFXFile(s, iAccountName, BankTran_TB, StartDate, EndDate, dedup, UsePayee, UseAccount)
                         End If
-                        file.Close()
                     ElseIf Path.GetExtension(iFileName).ToLower().Equals(".xls") Or Path.GetExtension(iFileName).ToLower().Equals(".xlsx") Then
                         If iImportType = ImportType.BankAcct Then
                             BankAccount.ExcelFile._ParseExcelFile(iFileName, AccountName, BankTran_TB, StartDate, EndDate, csvexcelfileformat)
@@ -272,6 +271,7 @@ Public Class BankAccountTransactions
                     ElseIf Path.GetExtension(iFileName).ToLower().Equals(".qfx") Or Path.GetExtension(iFileName).ToLower().Equals(".qbo") Or Path.GetExtension(iFileName).ToLower().Equals(".ofx") Then
                         Dim file As TextReader = New StreamReader(iFileName)
                         Dim s As String = file.ReadToEnd()
+                        file.Close()
                         log.Debug("Read File: " & iFileName & " Length: " & s.Length.ToString)
                         If s.Length = 0 Then
                             Throw New EmptyFileException
@@ -292,7 +292,6 @@ Public Class BankAccountTransactions
                         ElseIf iImportType = ImportType.CreditCard Then
                             BankAccount.QFX._ParseCCQFXFile(s, iAccountName, BankTran_TB, StartDate, EndDate, dedup, UsePayee, UseAccount)
                         End If
-                        file.Close()
                     ElseIf Path.GetExtension(iFileName).ToLower().Equals(".xls") Or Path.GetExtension(iFileName).ToLower().Equals(".xlsx") Then
                         If iImportType = ImportType.BankAcct Then
                             BankAccount.ExcelFile._ParseExcelFile(iFileName, AccountName, BankTran_TB, StartDate, EndDate, csvexcelfileformat)
