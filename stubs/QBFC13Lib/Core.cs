@@ -25,7 +25,7 @@ namespace QBFC13Lib
         bool IsSet();
     }
 
-    /// <summary>A reference to a list object by ListID or FullName; SetValue sets the FullName.</summary>
+    /// <summary>A reference to a list object by ListID or FullName.</summary>
     public interface IQBBaseRef : IQBBase { IQBIDType ListID { get; } IQBStringType FullName { get; } }
 
     public interface IBSTRList : IQBBase { int Count { get; } string GetAt(int index); void Add(string val); }
