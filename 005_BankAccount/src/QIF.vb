@@ -31,10 +31,11 @@ Module QIF
 
             'Eliminte blank lines before parsing.
             Dim newLines As String = index2 + index2
-            ' One Replace pass only halves each run of line feeds: three in a row become two, so
-            ' empty lines can survive. CRLF blank lines are untouched because a CR sits between
-            ' the two line feeds.
-            iFileString = iFileString.Replace(newLines, index2)
+            ' Replace runs until no two line feeds stand together, since one pass only halves each
+            ' run. CRLF blank lines are untouched because a CR sits between the two line feeds.
+            While iFileString.Contains(newLines)
+                iFileString = iFileString.Replace(newLines, index2)
+            End While
 
 
             startpos = index
@@ -405,7 +406,9 @@ Module QIF
 
             'Eliminate blank lines before parsing.
             Dim newLines As String = index2 + index2
-            iFileString = iFileString.Replace(newLines, index2)
+            While iFileString.Contains(newLines)
+                iFileString = iFileString.Replace(newLines, index2)
+            End While
 
 
             startpos = index
@@ -467,11 +470,9 @@ Module QIF
                     firstletter = " "
                 End If
 
-                ' A "C*" (cleared) line closes the record exactly as "^" does, so any fields after
-                ' it start a new row. The "^" that usually follows then meets an empty default
-                ' row, which the add test in the "^" case drops.
+                ' A "C*" (cleared) line matches no field code, so the record goes on to its "^".
                 If firstletter.Equals("C*") Then
-                    firstletter = "^"
+                    firstletter = " "
                 End If
 
                 Select Case firstletter(0)
@@ -597,8 +598,7 @@ Module QIF
                             bankTran.Status = "Unmatched"
                         End If
                         ' Besides the null checks, a row still holding both defaults (amount 0,
-                        ' date 1/1/1900) is dropped. This is what discards the empty row left when
-                        ' "C*" has already closed the record.
+                        ' date 1/1/1900) is dropped.
                         If Not bankTran.IsAmountNull And Not bankTran.IsTranDateNull And Not (bankTran.Amount = 0 And bankTran.TranDate = #1/1/1900#) Then
                             bankTranTable.AddBankTransactionsRow(bankTran)
                         End If
