@@ -60,7 +60,9 @@ namespace TelleRex
             }
             catch (Exception ex)
             {
-                FileReaderBase.Logger.Debug("Error reading excel file: " + iFileName, ex);
+                FileReaderBase.Logger.Error("Error reading excel file: " + iFileName, ex);
+                HasErrors = true;
+                ErrorMessage += string.Format("Error reading excel file: {0}\n\n", iFileName);
                 return dtData;
             }
             Logger.Debug("Exit ExcelReader CreateTable");

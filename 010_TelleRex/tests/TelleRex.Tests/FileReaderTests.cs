@@ -82,6 +82,12 @@ namespace TelleRex.Tests
             DataTable rows = new DataTable();
             FileReaderBase.ReadDataFile(file, ref rows, SaveAndReadMapping("").FileMappings);
             AssertRows(rows);
+
+            // A workbook that can't be read is reported, not taken for one without rows.
+            File.WriteAllText(file, "Date,Customer,Amount");
+            FileReaderBase.ReadDataFile(file, ref rows, SaveAndReadMapping("").FileMappings);
+            Assert.True(FileReaderBase.HasErrors);
+            Assert.Contains(file, FileReaderBase.ErrorMessage);
         }
 
         [Fact]
