@@ -176,10 +176,9 @@ Partial Public Class QBProvider
                             ' The last column of the row always supplies trnType and replaces any
                             ' value taken from the TxnID column above.
                             trnType = ColDataList.GetAt(ColDataList.Count - 1).value.GetValue()
-                            ' A row is kept when either memo or refNo has text. refNo must then be
-                            ' a valid date string, because CDate throws on empty or unparseable
-                            ' text.
-                            If Not (String.IsNullOrEmpty(memo) And String.IsNullOrEmpty(refNo)) Then
+                            ' A row is kept when refNo, the date column, has text. It must be a
+                            ' valid date string, because CDate throws on unparseable text.
+                            If Not String.IsNullOrEmpty(refNo) Then
                                 ' The report amount is stored negated.
                                 iBankTransList.AddBankTransactionsRow(CDate(refNo), memo, -amount, trnType, "", iSplit, "", False, payee, iClass, recNum, trnType, "QB", "", "", "", Clr, "", "", False, False, False, num, "", "", "", "", "", "", "", "", "", "", 0D, "")
 

@@ -266,7 +266,7 @@ Partial Public Class QBProvider
             Dim totalamount As Decimal
             Dim txnid As String
             Dim txndate As String
-            Dim txn_type As String
+            Dim txn_type As String = "PMT"
             Dim depositaccount As String
             Dim refnumber As String
             Dim EditNumber As String
