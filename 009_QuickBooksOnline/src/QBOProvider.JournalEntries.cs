@@ -330,8 +330,8 @@ namespace QuickBooksOnline
         }
 
         /// <summary>
-        /// The XML root is Deposit, but the post goes to the journal-entry endpoint and the
-        /// response is read as "JournalEntry".
+        /// The deposit is posted as a journal entry, with the same journal lines as
+        /// AddJounralEntry.
         /// </summary>
         private void AddJounralDeposit(BankTransactionsRow transaction)
         {
@@ -339,11 +339,11 @@ namespace QuickBooksOnline
             Logger.log.Info("Adding Journal Entry:" + transaction.TranDate.ToShortDateString() + "-" + transaction.Amount.ToString("C2") + "-" + transaction.Account);
             try
             {
-                strXML = "<Deposit xmlns=\"http://schema.intuit.com/finance/v3\" Domain=\"QBO\" sparse=\"false\">" + Environment.NewLine;
+                strXML = "<JournalEntry xmlns=\"http://schema.intuit.com/finance/v3\" Domain=\"QBO\" sparse=\"false\">" + Environment.NewLine;
                 strXML = strXML + string.Format("<TxnDate>{0}</TxnDate>", transaction.TranDate.ToString("yyyy-MM-dd")) + Environment.NewLine;
                 strXML = strXML + " <Adjustment>false</Adjustment>" + Environment.NewLine;
                 strXML = strXML + BuildJournalLines(transaction) + Environment.NewLine;
-                strXML = strXML + "</Deposit>" + Environment.NewLine;
+                strXML = strXML + "</JournalEntry>" + Environment.NewLine;
                 string requestAppURI = string.Format(ADDJOURNAL, QBOSession.AccessToken.Realm, CurrentRequestId.ToString(), isProduction ? productionUrlBase : sandboxUrlBase);
 
                 string response = PostXML(strXML, requestAppURI);

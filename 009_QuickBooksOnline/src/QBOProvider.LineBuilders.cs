@@ -22,9 +22,8 @@ namespace QuickBooksOnline
         public static string callBackUrl = "https://auth.example/WebSite/applications/AuthorizeQBO.aspx";
 
         /// <summary>
-        /// Builds the Line elements of a deposit. With a single account, it writes a bank-account
-        /// line followed by one line for the account; with TranItems, it writes one line per item
-        /// row.
+        /// Builds the Line elements of a deposit. With a single account, it writes one line for the
+        /// account; with TranItems, it writes one line per item row.
         /// </summary>
         public string BuildDepositLines(BankTransactionsRow transaction)
         {
@@ -53,9 +52,8 @@ namespace QuickBooksOnline
                 // The name must match an account; with no match dvAccounts[0] throws instead of
                 // yielding an id.
                 accountRefId = int.Parse(dvAccounts[0]["ID"].ToString());
-                // Offsetting line for the bank account, always numbered 1. Its amount is negated,
-                // but BuildDepositLine writes the absolute value, so the sign does not reach the
-                // XML.
+                // Bank-account line, always numbered 1. BuildDepositLine writes the absolute value,
+                // so the account line below replaces it and the deposit totals the amount once.
                 result = BuildDepositLine(-double.Parse(transaction.Amount.ToString()), 1, "", accountRefName, accountRefId, "", 0, "", "");
 
                 linenum++;
@@ -86,7 +84,7 @@ namespace QuickBooksOnline
                 accountRefId = int.Parse(dvAccounts[0]["ID"].ToString());
 
 
-                result += BuildDepositLine((double)transaction.Amount, linenum, System.Web.HttpUtility.HtmlEncode(memo), System.Web.HttpUtility.HtmlEncode(accountRefName),
+                result = BuildDepositLine((double)transaction.Amount, linenum, System.Web.HttpUtility.HtmlEncode(memo), System.Web.HttpUtility.HtmlEncode(accountRefName),
                         accountRefId, customerJobRef, customerJobrefId, classRefName, classRefId);
 
                 return result;

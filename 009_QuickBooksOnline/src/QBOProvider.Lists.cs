@@ -34,14 +34,15 @@ namespace QuickBooksOnline
             int returnCount = GetReturnCount(consoleText);
             Logger.log.Debug("Getting Accounts-Count:" + returnCount.ToString());
 
-            string Query = string.Format(ACCOUNTQUERY,
-                QBOSession.AccessToken.Realm, filter, isProduction ? productionUrlBase : sandboxUrlBase);
-            Logger.log.Debug("Getting Accounts-URL:" + Environment.NewLine + Query);
-            // The loop runs until the table holds as many rows as the count query reported. No
-            // start position goes into this query, so rows only grow as far as ParseResponse adds
-            // them on each pass; a count of zero skips the loop and an empty table is returned.
+            string Query;
+            // The loop runs until the table holds as many rows as the count query reported. Each
+            // pass reads the page that starts after the rows already read; a count of zero skips
+            // the loop and an empty table is returned.
             while (retval.Count < returnCount)
             {
+                Query = string.Format(ACCOUNTQUERY,
+                    QBOSession.AccessToken.Realm, filter, isProduction ? productionUrlBase : sandboxUrlBase, retval.Count + 1);
+                Logger.log.Debug("Getting Accounts-URL:" + Environment.NewLine + Query);
                 // Characters that XmlConvert.IsXmlChar rejects are stripped from the response
                 // before parsing, since the XML parser would refuse the whole document if one
                 // stayed in.

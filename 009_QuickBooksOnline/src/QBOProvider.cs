@@ -381,11 +381,10 @@ namespace QuickBooksOnline
         }
 
         /// <summary>
-        /// {0} is the realm id, {1} is an extra filter, and {2} is the base URL. STARTPOSITION is
-        /// fixed at 1 with MAXRESULTS 1000, so this returns a single page of at most 1000 active
-        /// accounts.
+        /// {0} is the realm id, {1} is an extra filter, {2} is the base URL and {3} is the 1-based
+        /// start position. Each page holds up to 1000 active accounts.
         /// </summary>
-        private const string ACCOUNTQUERY = "{2}/{0}/query?query=select  FullyQualifiedName,Name,AcctNum,AccountType from Account where Active=True {1} STARTPOSITION 1 MAXRESULTS 1000";
+        private const string ACCOUNTQUERY = "{2}/{0}/query?query=select  FullyQualifiedName,Name,AcctNum,AccountType from Account where Active=True {1} STARTPOSITION {3} MAXRESULTS 1000";
         private const string ACCOUNTQUERYCOUNT = "{2}/{0}/query?query=select  count(*) from Account where Active=True {1}";
 
         /// <summary>

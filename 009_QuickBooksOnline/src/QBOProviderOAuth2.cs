@@ -102,8 +102,8 @@ namespace QuickBooksOnline
         private const string CUSTOMERCREDITQUERYCOUNT = "query?query=select  count(*) from creditmemo where {1}";
         private const string ADDCUSTOMERCREDIT = "creditmemo?RequestID={1}";
         /// <summary>
-        /// Bill and vendor credit queries fix STARTPOSITION at 1. Each call returns at most the
-        /// first 1000 matching rows.
+        /// Bill and vendor credit queries take the 1-based STARTPOSITION as {3}. Each call returns
+        /// at most 1000 matching rows.
         /// </summary>
         private const string BILLQUERY = "query?query=select  * from bill where {1} STARTPOSITION {3} MAXRESULTS 1000";
         private const string BILLQUERYCOUNT = "query?query=select  count(*) from bill where {1}";

@@ -41,7 +41,7 @@ namespace QuickBooksOnline
             O2Auth_RereshToken = string.Empty;
             O2Auth_AccessToken = string.Empty;
 
-            string oAuthLinkUrl = string.Format("{0}?clientid={1}&&clientsecret={2}&&isSandbox={3}", oAuthLink, clientId, clientSecret, isSandbox);
+            string oAuthLinkUrl = string.Format("{0}?clientid={1}&&clientsecret={2}&&isSandbox={3}", oAuthLink, Uri.EscapeDataString(clientId), Uri.EscapeDataString(clientSecret), isSandbox);
             webView1.Url = oAuthLinkUrl;
         }
 

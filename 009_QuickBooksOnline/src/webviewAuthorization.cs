@@ -36,7 +36,7 @@ namespace QuickBooksOnline
             O2Auth_AccessToken = string.Empty;
             
 
-            var url = string.Format("{0}?clientid={1}&&clientsecret={2}&&isSandbox={3}", oAuthLink, clientId, clientSecret, isSandbox);
+            var url = string.Format("{0}?clientid={1}&&clientsecret={2}&&isSandbox={3}", oAuthLink, Uri.EscapeDataString(clientId), Uri.EscapeDataString(clientSecret), isSandbox);
 
             wbvQBOAuth.Source = new Uri(url);
         }
