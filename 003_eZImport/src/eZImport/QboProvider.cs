@@ -346,11 +346,12 @@ namespace eZImport
             catch (WebException webEx)
             {
                 // Only a WebException whose message contains "Unauthorized" leads to a new
-                // interactive sign-in from here.
+                // interactive sign-in from here. Any other reaches the caller.
                 if (webEx.Message.Contains("Unauthorized"))
                 {
                     GetOAuth2Tokens(fileId);
                 }
+                else throw;
 
             }
             catch (Exception ex)
@@ -1719,7 +1720,7 @@ namespace eZImport
                         bill["StatusMessage"] = string.Format("{0}{1} not found in QBO.{2}", bill["StatusMessage"], bill["VendorRef.FullName"], System.Environment.NewLine);
                     }
                 }
-                if (bill.Table.Columns.Contains("Location") && !string.IsNullOrEmpty(bill["Location"].ToString()))
+                if (bill.Table.Columns.Contains("Location") && !string.IsNullOrEmpty(bill["Location"].ToString()) && Locations != null)
                 {
                     _Bill.DepartmentRef = GetLocationReference(bill["Location"].ToString());
                     if (_Bill.DepartmentRef == null)
@@ -1808,11 +1809,12 @@ namespace eZImport
                         credit["StatusMessage"] = string.Format("{0}{1} not found in QBO.{2}", credit["StatusMessage"], credit["VendorRef.FullName"], System.Environment.NewLine);
                     }
                 }
-                if (credit.Table.Columns.Contains("Location") && !string.IsNullOrEmpty(credit["Location"].ToString()))
+                if (credit.Table.Columns.Contains("Location") && !string.IsNullOrEmpty(credit["Location"].ToString()) && Locations != null)
                 {
                     _VendorCredit.DepartmentRef = GetLocationReference(credit["Location"].ToString());
                     if (_VendorCredit.DepartmentRef == null)
                     {
+                        credit["Status"] = "Error";
                         credit["StatusMessage"] = string.Format("{0}{1} not found in QBO.{2}", credit["StatusMessage"], credit["Location"], System.Environment.NewLine);
                     }
                 }

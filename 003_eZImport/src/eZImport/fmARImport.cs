@@ -370,7 +370,7 @@ namespace eZImport
                             if (amount != decimal.Zero)
                         {
                             NewRow["Amount"] = amount;
-                            totalAmount = totalAmount + decimal.Parse(Line["LineShippingAmount"].ToString());
+                            totalAmount = totalAmount + amount;
                             // Inserting at Row + 1 and then advancing Row keeps the generated rows
                             // in order (shipping, tax, discount) directly after their source line.
                             _lineItems.Rows.InsertAt(NewRow, Row + 1);

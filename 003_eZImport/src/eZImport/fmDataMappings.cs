@@ -101,11 +101,10 @@ namespace eZImport {
                 }
             }
 
-            // At least one qualifying column must exist, because Substring drops the trailing
-            // comma by cutting one character. Example: items VendorRef and ClassRef give
-            // "OutputColumn in ('VendorRef','ClassRef')". Mapping rows for other items stay in
-            // DataMappingsTable but are not shown.
-            dv.RowFilter = "OutputColumn in (" + qbOutputItems.Substring(0, qbOutputItems.Length - 1) + ")";
+            // The list ends with NULL, which matches no row, so it is never empty. Example: items
+            // VendorRef and ClassRef give "OutputColumn in ('VendorRef','ClassRef',NULL)". Mapping
+            // rows for other items stay in DataMappingsTable but are not shown.
+            dv.RowFilter = "OutputColumn in (" + qbOutputItems + "NULL)";
             // Replaces the designer's BindingSource with the filtered view.
             this.ugMappings.DataSource = dv;
             this.ugMappings.DisplayLayout.Bands[0].Columns["OutputColumn"].ValueList = qbItemsVl;
@@ -178,7 +177,7 @@ namespace eZImport {
                 }
             }
 
-            dv.RowFilter = "OutputColumn in (" + qbOutputItems.Substring(0, qbOutputItems.Length - 1) + ")";
+            dv.RowFilter = "OutputColumn in (" + qbOutputItems + "NULL)";
             this.ugMappings.DataSource = dv;
             this.ugMappings.DisplayLayout.Bands[0].Columns["OutputColumn"].ValueList = qbItemsVl;
             this.ugMappings.DisplayLayout.Bands[0].Columns["OutputColumn"].Header.Caption = "QuickBooks Item";

@@ -575,8 +575,8 @@ namespace eZImport
                                             TelleRex.EnumHelper<AcctingBaseClass.AcctSoftCommon.AccountingDataTypes>.
                                             GetFileAbbreviation(AcctingBaseClass.AcctSoftCommon.AccountingDataTypes.Payee.ToString()));
             // Here hasLines means a payee mapping file with more than one row exists. It has
-            // nothing to do with item lines.
-            hasLines = _payeeFileMapping.FileMappings.Rows.Count > 1;
+            // nothing to do with item lines. New payees are then added as vendors.
+            hasVendorAdd = hasLines = _payeeFileMapping.FileMappings.Rows.Count > 1;
           
             // Mappings are loaded only when a data-mapping file name is given. Otherwise
             // _dataMappings keeps whatever value it already holds.

@@ -28,7 +28,7 @@ namespace eZImport
             RealmId = String.Empty;
             O2Auth_RereshToken = String.Empty;
             O2Auth_AccessToken = String.Empty;
-            string url = $"{oAuthLink}?clientid={clientId}&&clientsecret={clientSecret}&&isSandbox={isSandbox}";
+            string url = $"{oAuthLink}?clientid={Uri.EscapeDataString(clientId)}&&clientsecret={Uri.EscapeDataString(clientSecret)}&&isSandbox={isSandbox}";
             eoWebControl.WebView.Url = url;
         }
         private static String[] SetBodyOverFlowHiddenString =

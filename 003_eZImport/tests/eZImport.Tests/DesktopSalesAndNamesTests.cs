@@ -117,6 +117,32 @@ namespace eZImport.Tests
             Assert.Empty(Company().Elements("InvoiceRet"));
         }
 
+        /// <summary>Line shipping, reversed by the line tax setting, counts reversed in the screen's total.</summary>
+        [Fact]
+        public void ReversedLineShipping_LowersTheTotal()
+        {
+            Setup.DesktopCompany();
+            string file = Data("sales.csv", "sales.map", "sales.map_il", "sales.map_cu");
+            string mapping = Path.Combine(Setup.Folder, "sales.map");
+            Func<decimal> total = () => decimal.Parse(OpenFromHub("Invoice", file, mapping).Controls.Find("lblTotalAmount", true)[0].Text,
+                System.Globalization.NumberStyles.Currency);
+            decimal before = total();
+            XDocument lines = XDocument.Load(mapping + "_il");
+            foreach (var (item, column, value) in new[] { ("LineShippingItemRef", "6", ""), ("LineShippingAmount", "7", ""), ("LineTaxAmount", "9", "reverse") })
+            {
+                XElement row = new XElement(lines.Root.Elements().Last());
+                row.Element("DataItemName").Value = item;
+                if (item.EndsWith("Ref")) row.Element("DataType").Value = "String";
+                row.Element("ColumnName").Value = column;
+                row.Element("Value").Value = value;
+                lines.Root.Add(row);
+            }
+            lines.Save(mapping + "_il");
+
+            // Shipping of 10.00 on both lines of S-9001 and 15.00 on S-9002.
+            Assert.Equal(before - 35m, total());
+        }
+
         [Fact]
         public void CustomerFile_AddsTheNewOne_AndWithUpdateMatchedModifiesTheMatchedOne_RefusesTheNamelessOne()
         {

@@ -97,6 +97,27 @@ namespace eZImport.Tests
 
             ReviewForm again = Again(hub, "Bill / Vendor Credit", files);
             Assert.Equal(new[] { "Exists", "Exists", "Exists" }, Cells(again, "Status"));
+
+            // A credit names its location; one the company lacks is refused, not posted without it.
+            XDocument map = XDocument.Load(Path.Combine(Setup.Folder, "bills.map"));
+            XElement location = new XElement(map.Root.Elements().Last());
+            location.Element("DataItemName").Value = location.Element("ColumnHeading").Value = "Location";
+            location.Element("ColumnName").Value = "12";
+            map.Root.Add(location);
+            map.Save(Path.Combine(Setup.Folder, "credit.map"));
+            foreach (string companion in new[] { "_bel", "_bil" })
+                File.Copy(Path.Combine(Setup.Folder, "bills.map" + companion), Path.Combine(Setup.Folder, "credit.map" + companion), true);
+            string file = Path.Combine(Setup.Folder, "credit.csv");
+            File.WriteAllLines(file, new[] { File.ReadLines(Path.Combine(Setup.Folder, files[0])).First() + ",Location",
+                "4,VC-8,Paper Planet,2024-03-13,,,,,Office Supplies,-5.00,Returned paper,555-0300,Nowhere",
+                "5,VC-9,Paper Planet,2024-03-13,,,,,Office Supplies,-6.00,Returned paper,555-0300,Downtown" });
+            hub.Show();
+            ReviewForm credit8 = OnlineCompanyTests.Open(hub, "Bill / Vendor Credit", file, Path.Combine(Setup.Folder, "credit.map"));
+            Click(credit8, "btnImport");
+            Assert.Equal(new[] { "Error", "Imported" }, Cells(credit8, "Status"));
+            var credits = ByNumber(_qbo.Company(fileId), "VendorCredit");
+            Assert.False(credits.ContainsKey("VC-8"));
+            Assert.Equal(Id(_qbo.Company(fileId), "Department", "Downtown"), (string)credits["VC-9"].Element(Ns + "DepartmentRef"));
         }
 
         [Fact]
