@@ -52,8 +52,8 @@ namespace QuickBooksOnline
                 // The name must match an account; with no match dvAccounts[0] throws instead of
                 // yielding an id.
                 accountRefId = int.Parse(dvAccounts[0]["ID"].ToString());
-                // Bank-account line, always numbered 1. BuildDepositLine writes the absolute value,
-                // so the account line below replaces it and the deposit totals the amount once.
+                // Bank-account line, always numbered 1. The account line below replaces it, so the
+                // deposit totals the amount once.
                 result = BuildDepositLine(-double.Parse(transaction.Amount.ToString()), 1, "", accountRefName, accountRefId, "", 0, "", "");
 
                 linenum++;

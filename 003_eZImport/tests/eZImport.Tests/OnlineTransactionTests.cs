@@ -112,9 +112,9 @@ namespace eZImport.Tests
                 "4,VC-8,Paper Planet,2024-03-13,,,,,Office Supplies,-5.00,Returned paper,555-0300,Nowhere",
                 "5,VC-9,Paper Planet,2024-03-13,,,,,Office Supplies,-6.00,Returned paper,555-0300,Downtown" });
             hub.Show();
-            ReviewForm credit8 = OnlineCompanyTests.Open(hub, "Bill / Vendor Credit", file, Path.Combine(Setup.Folder, "credit.map"));
-            Click(credit8, "btnImport");
-            Assert.Equal(new[] { "Error", "Imported" }, Cells(credit8, "Status"));
+            ReviewForm located = OnlineCompanyTests.Open(hub, "Bill / Vendor Credit", file, Path.Combine(Setup.Folder, "credit.map"));
+            Click(located, "btnImport");
+            Assert.Equal(new[] { "Error", "Imported" }, Cells(located, "Status"));
             var credits = ByNumber(_qbo.Company(fileId), "VendorCredit");
             Assert.False(credits.ContainsKey("VC-8"));
             Assert.Equal(Id(_qbo.Company(fileId), "Department", "Downtown"), (string)credits["VC-9"].Element(Ns + "DepartmentRef"));
