@@ -608,7 +608,7 @@ namespace eZImport
             int ImportImported = 0;
             // Grid edits are committed first so the Import checkbox values read below reflect what
             // the user last clicked.
-            ugReport.ActiveRow.Update();
+            ugReport.ActiveRow?.Update();
             dlgImportStatus importStatus = new dlgImportStatus(0, 0, 0);
             importStatus.Show();
             importStatus.TopMost = true;
@@ -739,12 +739,13 @@ namespace eZImport
             if (e.UltraGridAction == UltraGridAction.Paste)
             {
                 UltraGrid grid = (UltraGrid)sender;
-                // The whole clipboard text is written into every selected cell.
+                // A single clipboard value is written into every selected cell. A block of cells
+                // (tabs or line breaks) is left as the grid pasted it, cell by cell.
                 foreach (UltraGridCell c in ugReport.Selected.Cells)
                 {
 
 
-                    if (ido.GetDataPresent(DataFormats.Text))
+                    if (ido.GetDataPresent(DataFormats.Text) && ((string)ido.GetData(DataFormats.Text)).TrimEnd('\r', '\n').IndexOfAny(new[] { '\t', '\n' }) < 0)
                         c.Value = (string)ido.GetData(DataFormats.Text);
                 }
             }
@@ -860,7 +861,7 @@ namespace eZImport
 
         private void ugReport_AfterSelectChange(object sender, AfterSelectChangeEventArgs e)
         {
-            if (_lineItemsForm.Visible)
+            if (_lineItemsForm.Visible && ugReport.Selected.Rows.Count > 0)
             {
                 if (_dvLineItems.Table.Columns.Contains("TxnID"))
                     _dvLineItems.RowFilter = $"TxnID like '{CommonFunctions.FilterSafeString( ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString() )}'";

@@ -297,10 +297,11 @@ namespace eZImport
             if (e.UltraGridAction == UltraGridAction.Paste)
             {
                 UltraGrid grid = (UltraGrid)sender;
-                // Each selected cell receives the whole clipboard text as one value.
+                // A single clipboard value goes into every selected cell. A block of cells (tabs
+                // or line breaks) is left as the grid pasted it, cell by cell.
                 foreach (UltraGridCell cell in this.ugReport.Selected.Cells)
                 {
-                    if (dataObject.GetDataPresent(DataFormats.Text))
+                    if (dataObject.GetDataPresent(DataFormats.Text) && ((string)dataObject.GetData(DataFormats.Text)).TrimEnd('\r', '\n').IndexOfAny(new[] { '\t', '\n' }) < 0)
                     {
                         cell.Value = (string)dataObject.GetData(DataFormats.Text);
                     }
@@ -338,7 +339,7 @@ namespace eZImport
             DataView vendorView = new DataView(QBData.Vendors);
             // Commits the active row's pending edit, including its Import tick, before the rows
             // are read.
-            this.ugReport.ActiveRow.Update();
+            this.ugReport.ActiveRow?.Update();
 
             var isFileStatusDlg = new dlgImportStatus(0, 0, 0);
 
@@ -360,9 +361,9 @@ namespace eZImport
                     // Status tested below is read back from this same DataRow after the provider
                     // call.
                     dataRow = ((DataRowView)this.ugReport.Rows[i].ListObject).Row;
-                    // A row whose Status is "Error" is sent as an add, not an update, whichever
-                    // way it was first matched.
-                    if (((dataRow["Status"].ToString() == this._unMatchedString) || (dataRow["Status"].ToString() == "Error")))
+                    // A row whose Status is "Error" is sent again as it was first matched: as an
+                    // update when it holds the matched record's ListID, else as an add.
+                    if (((dataRow["Status"].ToString() == this._unMatchedString) || (dataRow["Status"].ToString() == "Error" && string.IsNullOrEmpty(dataRow["ListID"].ToString()))))
                     {
                         switch (this._entityType)
                         {
@@ -383,7 +384,7 @@ namespace eZImport
                                 break;
                         }
                     }
-                    else if (((dataRow["Status"].ToString() == this._matchedString) && this.rbUpdateYes.Checked))
+                    else if (((dataRow["Status"].ToString() == this._matchedString || dataRow["Status"].ToString() == "Error") && this.rbUpdateYes.Checked))
                     {
                         switch (this._entityType)
                         {

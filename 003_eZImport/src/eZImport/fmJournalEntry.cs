@@ -470,13 +470,14 @@ namespace eZImport
 
             IDataObject objData = Clipboard.GetDataObject();
 
-            // On this action the clipboard text is written into every selected cell.
-            if (e.UltraGridAction == UltraGridAction.AboveCell)
+            // On a paste a single clipboard value is written into every selected cell. A block of
+            // cells (tabs or line breaks) is left as the grid pasted it, cell by cell.
+            if (e.UltraGridAction == UltraGridAction.Paste)
             {
                 UltraGrid grid = (UltraGrid)sender;
                 foreach (UltraGridCell cell in ugReport.Selected.Cells)
                 {
-                    if (objData.GetDataPresent(DataFormats.Text))
+                    if (objData.GetDataPresent(DataFormats.Text) && ((string)objData.GetData(DataFormats.Text)).TrimEnd('\r', '\n').IndexOfAny(new[] { '\t', '\n' }) < 0)
                         cell.Value = (string)objData.GetData(DataFormats.Text);
                 }
             }
@@ -511,7 +512,7 @@ namespace eZImport
             int imported = 0;
             DataView dv = new DataView(this._transactions);
             // Commits any pending cell edit to the table before the view is read.
-            ugReport.ActiveRow.Update();
+            ugReport.ActiveRow?.Update();
             dlgImportStatus dlg = new dlgImportStatus(0, 0, 0);
             dlg.Show();
             dlg.TopMost = true;

@@ -413,7 +413,7 @@ namespace eZImport
 			int importedCount = 0;
 			// This commits a pending edit in the active row, such as a checkbox just clicked,
 			// before the Import values are read.
-			ugReport.ActiveRow.Update();
+			ugReport.ActiveRow?.Update();
 
 			dlgImportStatus statusDialog = new dlgImportStatus(0, 0, 0);
 			statusDialog.Show();
@@ -543,9 +543,9 @@ namespace eZImport
 				//loop through current selected cells and assign value
 				foreach (UltraGridCell cell in ugReport.Selected.Cells)
 				{
-					// The whole clipboard text goes into every selected cell, so a multi-line
-					// paste is not split across cells.
-					if (clipboard.GetDataPresent(DataFormats.Text))
+					// A single clipboard value goes into every selected cell. A block of cells
+					// (tabs or line breaks) is left as the grid pasted it, cell by cell.
+					if (clipboard.GetDataPresent(DataFormats.Text) && ((string)clipboard.GetData(DataFormats.Text)).TrimEnd('\r', '\n').IndexOfAny(new[] { '\t', '\n' }) < 0)
 						cell.Value = (string)clipboard.GetData(DataFormats.Text);
 				}
 

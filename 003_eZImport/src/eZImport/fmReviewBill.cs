@@ -513,7 +513,7 @@ namespace eZImport
 
             // Commits any pending edit in the active row so the Import ticks read below are
             // current.
-            ugReport.ActiveRow.Update();
+            ugReport.ActiveRow?.Update();
 
             dlgImportStatus dImp = new dlgImportStatus(0, 0, 0);
             dImp.Show();
@@ -647,13 +647,14 @@ namespace eZImport
         {
             IDataObject da = Clipboard.GetDataObject();
 
-            // A paste writes the same clipboard text into every selected cell.
+            // A paste of a single value writes it into every selected cell. A block of cells
+            // (tabs or line breaks) is left as the grid pasted it, cell by cell.
             if (e.UltraGridAction == Infragistics.Win.UltraWinGrid.UltraGridAction.Paste)
             {
                 var grid = (UltraGrid)sender;
                 foreach (UltraGridCell c in ugReport.Selected.Cells)
                 {
-                    if (da.GetDataPresent(DataFormats.Text))
+                    if (da.GetDataPresent(DataFormats.Text) && ((string)da.GetData(DataFormats.Text)).TrimEnd('\r', '\n').IndexOfAny(new[] { '\t', '\n' }) < 0)
                         c.Value = (string)da.GetData(DataFormats.Text);
                 }
             }

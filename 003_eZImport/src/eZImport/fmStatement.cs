@@ -1023,7 +1023,7 @@ namespace eZImport
             
             // Commits the active row's pending edit so the Import checkbox values read below are
             // current.
-            ugReport.ActiveRow.Update();
+            ugReport.ActiveRow?.Update();
 
 
             #region Demo
@@ -1219,7 +1219,8 @@ namespace eZImport
                 var activeGrid = ((UltraGrid)sender);
                 foreach (UltraGridCell cell in ugReport.Selected.Cells)
                 {
-                    if (objData.GetDataPresent(DataFormats.Text))
+                    // A block of cells (tabs or line breaks) is left as the grid pasted it.
+                    if (objData.GetDataPresent(DataFormats.Text) && ((string)objData.GetData(DataFormats.Text)).TrimEnd('\r', '\n').IndexOfAny(new[] { '\t', '\n' }) < 0)
                         cell.Value = (string)objData.GetData(DataFormats.Text);
                 }
             }
@@ -1365,13 +1366,13 @@ namespace eZImport
         }
 
         /// <summary>
-        /// Keeps an open line-items form in step with the grid selection. This relies on at least
-        /// one selected row.
+        /// Keeps an open line-items form in step with the grid selection. A selection without a
+        /// row leaves the form as it is.
         /// </summary>
         private void ugReport_AfterSelectChange(object sender, AfterSelectChangeEventArgs e)
         {
 
-            if(_lineItemsForm.Visible)
+            if(_lineItemsForm.Visible && ugReport.Selected.Rows.Count > 0)
             {
                 if (_dvLineItems.Table.Columns.Contains("TxnID"))
                     _dvLineItems.RowFilter = $"TxnID like '{CommonFunctions.FilterSafeString(ugReport.Selected.Rows[0].Cells["TxnID"].Value.ToString())}'";

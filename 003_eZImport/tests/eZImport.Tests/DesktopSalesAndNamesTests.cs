@@ -39,6 +39,15 @@ namespace eZImport.Tests
 
         internal static void Click(Form form, string button) => ((Button)form.Controls.Find(button, true)[0]).PerformClick();
 
+        /// <summary>Selects the cells of the first rows under the captions, as a user drags over them.</summary>
+        internal static void SelectCells(ReviewForm screen, int rows, params string[] captions)
+        {
+            DataGridView view = screen.GetGrid().Controls.OfType<DataGridView>().Single();
+            view.ClearSelection();
+            foreach (DataGridViewColumn column in view.Columns.Cast<DataGridViewColumn>().Where(c => captions.Contains(c.HeaderText)))
+                for (int row = 0; row < rows; row++) view[column.Index, row].Selected = true;
+        }
+
         internal static string[] Cells(ReviewForm screen, string column) =>
             screen.GetGrid().Rows.Select(r => Convert.ToString(r.Cells[column].Value)).ToArray();
 
@@ -151,6 +160,13 @@ namespace eZImport.Tests
             Assert.Equal(new[] { "Existing Customers", "New Customers", "New Customers" }, Cells(screen, "Status"));
 
             ((RadioButton)screen.Controls.Find("rbUpdateYes", true)[0]).Checked = true;
+            // The matched row's update is refused (the name is another customer's); put right, it
+            // is sent again as an update, not as an add of a name already in use.
+            UltraGridRow cole = screen.GetGrid().Rows[0];
+            cole.Cells["Name"].Value = "Baker Books";
+            Click(screen, "btnImport");
+            Assert.Equal("Error", Cells(screen, "Status")[0]);
+            cole.Cells["Name"].Value = "Cole Consulting";
             Click(screen, "btnImport");
 
             Assert.Equal(new[] { "Updated", "Imported", "Error" }, Cells(screen, "Status"));
@@ -160,6 +176,34 @@ namespace eZImport.Tests
             Assert.Equal("555-0301", (string)matched.Element("Phone"));
             Assert.Equal("Cole Consulting LLC", (string)matched.Element("CompanyName"));
             Assert.Equal("Riverton", (string)Named("Customer", "Evergreen Farms").Element("BillAddress").Element("City"));
+        }
+
+        [Fact]
+        public void CustomerGrid_APastedBlockGivesEachCellItsValue_OneValueFillsTheSelection()
+        {
+            Setup.DesktopCompany();
+            ReviewForm screen = OpenFromHub("Customer", Data("customers.csv", "customers.map"), Path.Combine(Setup.Folder, "customers.map"));
+            SelectCells(screen, 2, "Phone", "City");
+            Clipboard.SetText("555-0401\tAlton\r\n555-0402\tBrook\r\n");
+            screen.GetGrid().PerformAction(UltraGridAction.Paste);
+            Assert.Equal(new[] { "555-0401", "555-0402", "555-0303" }, Cells(screen, "Phone"));
+            Assert.Equal(new[] { "Alton", "Brook", "Lakeside" }, Cells(screen, "BillAddress.City"));
+
+            Clipboard.SetText("Hillview");
+            screen.GetGrid().PerformAction(UltraGridAction.Paste);
+            Assert.Equal(new[] { "Hillview", "Hillview", "Lakeside" }, Cells(screen, "BillAddress.City"));
+        }
+
+        [Fact]
+        public void InvoiceLines_StayOpenWhenTheGridSelectionIsCleared()
+        {
+            Setup.DesktopCompany();
+            ReviewForm screen = OpenFromHub("Invoice", Data("sales.csv", "sales.map", "sales.map_il", "sales.map_cu"), Path.Combine(Setup.Folder, "sales.map"));
+            DataGridView view = screen.GetGrid().Controls.OfType<DataGridView>().Single();
+            view.Rows[0].Selected = true;
+            Click(screen, "btnLines");
+            view.ClearSelection();
+            Assert.Contains(Application.OpenForms.OfType<fmLineItems>(), f => f.Visible);
         }
 
         [Theory]

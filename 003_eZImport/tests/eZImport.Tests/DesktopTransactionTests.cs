@@ -91,6 +91,12 @@ namespace eZImport.Tests
             Assert.DoesNotContain("True", Cells(screen, "Import"));
             Click(screen, "button1");   // Select All: the first line of each entry
             Assert.Equal(new[] { "True", "False", "True", "False", "True", "False" }, Cells(screen, "Import"));
+
+            // Moving up a cell leaves the selected cells as they are, whatever the clipboard holds.
+            SelectCells(screen, 2, "Memo");
+            Clipboard.SetText("Moved");
+            screen.GetGrid().PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.AboveCell);
+            Assert.Equal(new[] { "March rent", "March rent" }, Cells(screen, "Memo").Take(2));
         }
 
         [Fact]
