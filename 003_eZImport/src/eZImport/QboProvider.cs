@@ -624,7 +624,9 @@ namespace eZImport
                     _TimeActivity.HoursSpecified = true;
                     _TimeActivity.Minutes = durationTimeSpanAction.Minutes;
                     _TimeActivity.MinutesSpecified = true;
-                    _TimeActivity.PayrollItemRef = new ReferenceType() {Value = "YOUR_PAYROLL_ITEM_ID" };
+                    // The payroll item is sent only when the row names one.
+                    if (row.Table.Columns.Contains("PayrollItem") && !string.IsNullOrEmpty(row["PayrollItem"].ToString()))
+                        _TimeActivity.PayrollItemRef = new ReferenceType() {Value = row["PayrollItem"].ToString() };
 
                     if (row.Table.Columns.Contains("EntityRef.FullName") && !string.IsNullOrEmpty(row["EntityRef.FullName"].ToString()))
                     {
@@ -647,6 +649,7 @@ namespace eZImport
                                 _TimeActivity.NameOf = TimeActivityTypeEnum.Vendor;
                                 _TimeActivity.ItemElementName = ItemChoiceType5.VendorRef;
                                 _TimeActivity.AnyIntuitObject.type = "Vendor";
+                                _TimeActivity.NameOfSpecified = true;
                             }
                             else
                             {
@@ -2005,8 +2008,7 @@ namespace eZImport
 
         /// <summary>
         /// Builds one account-based expense line. errorMessage is cleared on entry and holds only
-        /// this line's lookup failures. A parse exception is logged, and the partly filled line is
-        /// returned without adding to errorMessage.
+        /// this line's lookup failures and, when a value does not parse, the exception's message.
         /// </summary>
         private Line GetExpenseLine(DataRow lineItem, ref string errorMessage)
         {
@@ -2061,9 +2063,10 @@ namespace eZImport
                 }
 
             }
-            catch (Exception)
+            catch (Exception ex)
             {
                 log.Error("Error thrown in createExpenseLine");
+                errorMessage = string.Format("{0}{1}{2}", errorMessage, ex.Message, System.Environment.NewLine);
             }
             finally
             {
@@ -2176,6 +2179,7 @@ namespace eZImport
             catch (Exception ex)
             {
                 log.Error("Error thrown in GetSalesItemLine", ex);
+                errorMessage = string.Format("{0}{1}{2}", errorMessage, ex.Message, System.Environment.NewLine);
             }
             finally
             {
@@ -2298,7 +2302,7 @@ namespace eZImport
                 }
                 if (receivedPayment.Table.Columns.Contains("Memo") && !string.IsNullOrEmpty(receivedPayment["Memo"].ToString()))
                 {
-                    _Payment.DocNumber = receivedPayment["Memo"].ToString();
+                    _Payment.PrivateNote = receivedPayment["Memo"].ToString();
                 }
 
                 // Three modes: a linked invoice, AutoApply, or neither, which is an error.
@@ -2367,7 +2371,7 @@ namespace eZImport
             {
                 log.Error("Error thrown on Received Payment Add", exceptionCertInfo);
                 receivedPayment["Status"] = "Error";
-                receivedPayment["StatusMessage"] = exceptionCertInfo.InnerException;
+                receivedPayment["StatusMessage"] = (exceptionCertInfo.InnerException ?? exceptionCertInfo).Message;
             }
             finally
             {
@@ -2645,7 +2649,7 @@ namespace eZImport
             {
                 log.Error("Error thrown on Invoice Add", exceptionCertInfo);
                 invoice["Status"] = "Error";
-                invoice["StatusMessage"] = exceptionCertInfo.InnerException;
+                invoice["StatusMessage"] = (exceptionCertInfo.InnerException ?? exceptionCertInfo).Message;
             }
             finally
             {

@@ -99,6 +99,20 @@ namespace eZImport.Tests
             ReviewForm again = Open(hub, importType, file, mapping);
             Assert.All(Cells(again, "Status"), s => Assert.Equal("Existing " + kind, s));
             Assert.All(Cells(again, "Import"), i => Assert.Equal("False", i));
+
+            // A line whose quantity, mapped as text, does not parse stops its sale with the reason;
+            // nothing is posted.
+            XDocument lineMap = XDocument.Load(mapping + "_il");
+            lineMap.Root.Elements().Single(m => (string)m.Element("DataItemName") == "Quantity").Element("DataType").Value = "String";
+            lineMap.Save(mapping + "_il");
+            string unreadable = Path.Combine(Setup.Folder, "unreadable.csv");
+            File.WriteAllLines(unreadable, new[] { File.ReadLines(file).First(), "R-102,Cool Cars,2024-04-03,Installation,On site,two,75.00," });
+            hub.Show();
+            ReviewForm refused = Open(hub, importType, unreadable, mapping);
+            Click(refused, "btnImport");
+            Assert.Equal(new[] { "Error" }, Cells(refused, "Status"));
+            Assert.Contains("line has errors", Cells(refused, "StatusMessage")[0]);
+            Assert.DoesNotContain(_qbo.Company(fileId).Elements(Ns + kind), t => (string)t.Element(Ns + "DocNumber") == "R-102");
         }
 
         [Theory]
