@@ -155,12 +155,12 @@ Module QIF
                     Case "T"
                         Try
                             linelen = firstletter.Length
-                            ' CDec follows the current culture's number format. A failed
+                            ' The amount is read with a dot for decimals whatever the culture. A failed
                             ' conversion is only logged, and the amount keeps its prior value (0
                             ' on a fresh row). A positive amount clears Account, so a category
                             ' from an L line before the T line is lost while one after it is kept.
                             ' Zero counts as a Check.
-                            bankTran.Amount = CDec(Strings.Right(firstletter, linelen - 1))
+                            bankTran.Amount = Decimal.Parse(Strings.Right(firstletter, linelen - 1), NumberStyles.Any, CultureInfo.InvariantCulture)
                             If bankTran.Amount > 0 Then
                                 bankTran.TranType = "Deposit"
                                 bankTran.Account = ""
@@ -519,7 +519,7 @@ Module QIF
                             linelen = firstletter.Length
                             ' Same order rule as the bank parser: a positive amount clears any
                             ' category read before it.
-                            bankTran.Amount = CDec(Strings.Right(firstletter, linelen - 1))
+                            bankTran.Amount = Decimal.Parse(Strings.Right(firstletter, linelen - 1), NumberStyles.Any, CultureInfo.InvariantCulture)
                             If bankTran.Amount > 0 Then
                                 bankTran.TranType = "CC Credit"
                                 bankTran.Account = ""

@@ -52,6 +52,13 @@ Public Class ReadDataTests
     End Sub
 
     <Fact>
+    Public Sub QifAmountsKeepTheirDecimalPointUnderACommaCulture()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        Assert.Equal({-45.2D, 1500D, -12D}, Read("bank.qif", ImportType.BankAccount).Select(Function(r) r.Amount))
+        Assert.Equal({-89.99D, 25D, -7.5D}, Read("card.qif", ImportType.CreditCard).Select(Function(r) r.Amount))
+    End Sub
+
+    <Fact>
     Public Sub BankQfxSgmlSkipsRepeatedFitid()
         Dim t = Read("bank.qfx", ImportType.BankAccount)
         Assert.Equal(3, t.Count)
