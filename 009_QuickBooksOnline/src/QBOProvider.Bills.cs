@@ -489,7 +489,8 @@ namespace QuickBooksOnline
         }
 
         /// <summary>
-        /// Filters bills by payee through the array overload.
+        /// Filters bills by payee through the array overload: the vendor whose full name is
+        /// lPayee, or none.
         /// </summary>
         public override BillsDataTable GetBills(string lPayee)
         {
@@ -509,7 +510,7 @@ namespace QuickBooksOnline
 
         /// <summary>
         /// Builds the filter and pages through results in the same way as GetCustomerCredits, but
-        /// also accepts "txnid".
+        /// also accepts "txnid" and "payee".
         /// </summary>
         public BillsDataTable GetBills(string[] filters, string[] filtervalues)
         {
@@ -534,6 +535,9 @@ namespace QuickBooksOnline
                         // Matches the transaction Id with like, which can match more than one row
                         // when the value contains wildcards.
                         whereclause += string.Format(" Id like '{0}' and ", filtervalues[ifilter]?.Replace("'", @"\'"));
+                        break;
+                    case "payee":
+                        whereclause += string.Format(" VendorRef = '{0}' and ", AllVendors.Rows.Cast<DataRow>().Where(v => v["FullName"].ToString() == filtervalues[ifilter]).Select(v => v["ListID"].ToString()).FirstOrDefault());
                         break;
                     case "balance":
                         whereclause += string.Format(" Balance > '0' and ");

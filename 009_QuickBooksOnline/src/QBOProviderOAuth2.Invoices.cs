@@ -799,8 +799,7 @@ namespace QuickBooksOnline
         #region Bill Queries
 
         /// <summary>
-        /// The "Payee" name has no case in the bill filter switch, so this overload produces the
-        /// default match-all filter.
+        /// The bills of the vendor whose full name is lPayee; none when no vendor has that name.
         /// </summary>
         public override CommonTables.BillsDataTable GetBills(string lPayee)
         {
@@ -841,6 +840,9 @@ namespace QuickBooksOnline
                         break;
                     case "txnid":
                         lFilter += string.Format(" Id like '{0}' and ", filtervalues[i].Replace("'", "\\'"));
+                        break;
+                    case "payee":
+                        lFilter += string.Format(" VendorRef = '{0}' and ", AllVendors.Rows.Cast<DataRow>().Where(v => v["FullName"].ToString() == filtervalues[i]).Select(v => v["ListID"].ToString()).FirstOrDefault());
                         break;
                     case "balance":
                         lFilter += string.Format(" Balance > '0' and ", new object[0]);

@@ -601,7 +601,7 @@ namespace QuickBooksOnline
         /// <summary>
         /// This posts the XML to the company endpoint for the current realm. It returns the
         /// response body on success, an empty string after a logged HTTP error with a body, and
-        /// null in every other case.
+        /// null in every other case. A network failure (timeout, name resolution) is thrown.
         /// </summary>
         public String PostXML(String xmlString, String url)
         {
@@ -662,8 +662,8 @@ namespace QuickBooksOnline
             catch (WebException e)
             {
                 // Only HTTP protocol errors are inspected. Other WebException statuses, such as
-                // timeouts or name-resolution failures, are swallowed and null is returned.
-                // Exceptions that are not WebExceptions propagate to the caller.
+                // timeouts or name-resolution failures, propagate to the caller like any other
+                // exception.
                 if (e.Status == WebExceptionStatus.ProtocolError)
                 {
                     HttpWebResponse response = e.Response as HttpWebResponse;
@@ -691,6 +691,7 @@ namespace QuickBooksOnline
                         }
                     }
                 }
+                else throw;
             }
 
             return responseString;
